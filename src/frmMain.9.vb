@@ -1,0 +1,400 @@
+Imports System.Xml
+Imports CorelDRAW
+
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' bb holds the settings XML, and it is saved to the path in bc.
+    ''' </summary>
+    Dim bb As XmlDocument
+    Dim bc As String
+    Private prog As System.Windows.Forms.ProgressBar
+    ''' <summary>
+    ''' wi scales both window widths used in changeForm.
+    ''' </summary>
+    Dim wi As Int16
+#Region "mergebitmap"
+Private Sub mbBitmap(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Dim vnx As Long
+    If exd.ActiveShape Is Nothing Then
+        MsgBox(pt(755), MsgBoxStyle.Exclamation, Nothing)
+    Else
+        On Error GoTo Exit_zh
+        Dim UserName As String
+        Dim Q As Boolean
+        ' The selection is stored before the click so the name search below covers what the user
+        ' had selected.
+        Dim SelRange As CorelDRAW.ShapeRange = exd.ActiveSelectionRange
+        Dim oX As Double, oY As Double
+        Dim State As Integer
+        Q = exd.ActiveDocument.GetUserClick(oX, oY, State, 10, False, cdrCursorShape.cdrCursorICrop)
+        exd.Optimization = True
+        Cursor = Cursors.WaitCursor
+        Dim objSel As CorelDRAW.Shape = exd.ActivePage.SelectShapesAtPoint(oX, oY, False)
+        If objSel.Shapes.Count > 1 Then
+            showProg(objSel.Shapes.Count, pt(765))
+            prog.Value = 0
+            Dim a As Int16 = 0
+            ' Strict "<" keeps the first shape when widths tie. Widths of 1000000 or more are
+            ' never chosen, so vnx stays 0.
+            Dim aw As Single = 1000000
+            For Each sh As CorelDRAW.Shape In objSel.Shapes
+                Dim ts As Single
+                Dim vn As Long
+                ts = sh.SizeWidth
+                vn = sh.StaticID
+                If ts < aw Then
+                    aw = ts
+                    vnx = vn
+                End If
+                prog.Value = 1
+                a = a + 1
+            Next
+            ' The narrowest shape under the click gives the name. Every shape in the stored
+            ' selection with that name is then selected.
+            Dim shp As CorelDRAW.Shape = objSel.Shapes.FindShape(StaticID:=vnx)
+            If shp Is Nothing Then
+                MsgBox(pt(747), , Nothing)
+            End If
+            UserName = shp.Name
+        Else
+            UserName = objSel.Shapes.Item(1).Name
+        End If
+        SelRange.Shapes.FindShapes(Name:=UserName).CreateSelection()
+    End If
+Exit_zh:
+    Stopped()
+End Sub
+#End Region
+#Region "mergebitmaporig"
+Private Sub mboBitmap(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    If exd.ActiveShape Is Nothing Then
+        MsgBox(pt(755), MsgBoxStyle.Exclamation, Nothing)
+    Else
+        On Error GoTo Exit_zh
+        ' Millimetres are set before the click, so the click point and all sizes below are read in
+        ' millimetres.
+        exd.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+        Dim SelRange As CorelDRAW.ShapeRange = exd.ActiveSelectionRange
+        Dim osiX As Double, siY As Double
+        Dim osState As Integer
+        Dim Q As Boolean = exd.ActiveDocument.GetUserClick(osiX, siY, osState, 10, False, cdrCursorShape.cdrCursorICrop)
+        exd.Optimization = True
+        Cursor = Cursors.WaitCursor
+        Dim objSel As CorelDRAW.Shape = exd.ActivePage.SelectShapesAtPoint(osiX, siY, False)
+        Dim ax, ay As Integer
+        ax = 0
+        ay = 0
+        Dim w As Double
+        Dim temp As Double
+        Dim h As Double
+        If objSel.Shapes.Count > 1 Then
+            Dim a As Int16 = 0
+            Dim aw As Double = 1000000
+            For ax = 1 To objSel.Shapes.Count
+                temp = objSel.Shapes.Item(ax).SizeWidth
+                If temp < aw Then
+                    aw = temp
+                    ay = ax
+                End If
+                prog.Value = 1
+                a = a + 1
+            Next
+            ' If no width is below 1000000, ay stays 0. Item(0) then raises an error, and the
+            ' error jumps to Exit_zh.
+            Dim s As Shape = objSel.Shapes.Item(ay)
+            w = s.OriginalWidth
+            h = s.OriginalHeight
+        Else
+            w = objSel.OriginalWidth
+            h = objSel.OriginalHeight
+        End If
+        Dim nSeq As ShapeRange
+        nSeq = New ShapeRange
+        For Each shp As Shape In SelRange.Shapes
+            ' This is an exact floating-point match. Only shapes with the same original width and
+            ' height as the clicked one are selected.
+            If shp.OriginalWidth = w And shp.OriginalHeight = h Then
+                nSeq.Add(shp)
+            End If
+        Next
+        nSeq.CreateSelection()
+    End If
+Exit_zh:
+    Stopped()
+End Sub
+#End Region
+#Region "chShape1"
+Private Sub chShape1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Try
+        ' With the document in millimetres, ToUnits reads each entered value as millimetres and
+        ' converts it to unitName.
+        exd.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+        bb.DocumentElement(pt(727)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(1).Value), unitName)))
+        bb.DocumentElement(pt(751)).InnerText = CStr(udUnit(3).Value)
+        ' Each change is written to the settings file at once, so the file always holds the last
+        ' values entered.
+        bb.Save(bc)
+    Catch ex As Exception
+        MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
+    End Try
+End Sub
+#End Region
+#Region "chShape2"
+Private Sub chShape2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Try
+        exd.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+        bb.DocumentElement(pt(720)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(3).Value), unitName)))
+        bb.DocumentElement(pt(729)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(5).Value), unitName)))
+        bb.DocumentElement(pt(727)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(0).Value), unitName)))
+        bb.Save(bc)
+    Catch ex As Exception
+        MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
+    End Try
+End Sub
+#End Region
+#Region "chShape3"
+Private Sub chShape3(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Try
+        exd.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+        bb.DocumentElement(pt(720)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(7).Value), unitName)))
+        bb.DocumentElement(pt(729)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(9).Value), unitName)))
+        bb.DocumentElement(pt(727)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(2).Value), unitName)))
+        bb.Save(bc)
+    Catch ex As Exception
+        MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
+    End Try
+End Sub
+#End Region
+#Region "chShape4"
+Private Sub chShape4(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Try
+        exd.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+        bb.DocumentElement(pt(720)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(11).Value), unitName)))
+        bb.DocumentElement(pt(729)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(13).Value), unitName)))
+        bb.DocumentElement(pt(727)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(4).Value), unitName)))
+        bb.Save(bc)
+    Catch ex As Exception
+        MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
+    End Try
+End Sub
+#End Region
+#Region "cancMainGB"
+Private Sub cancMainGB(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    ' Only the units panel is shown, and only the user button is highlighted.
+    gbShape1.Visible = False
+    gbMainUnits.Visible = True
+    gbLOK.Visible = False
+    gbLED.Visible = False
+    gbBitmap.Visible = False
+    gbOther.Visible = False
+    btnUserS.BackColor = Color.White
+    btnCarrS.BackColor = SystemColors.Control
+    btnCarrS.UseVisualStyleBackColor = True
+    btnLOKS.BackColor = SystemColors.Control
+    btnLOKS.UseVisualStyleBackColor = True
+    btnLEDS.BackColor = SystemColors.Control
+    btnLEDS.UseVisualStyleBackColor = True
+    btnBitmS.BackColor = SystemColors.Control
+    btnBitmS.UseVisualStyleBackColor = True
+End Sub
+#End Region
+#Region "temp desc"
+Private Sub mrBitmap4(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    If exd.ActiveShape Is Nothing Then
+        MsgBox(pt(755), MsgBoxStyle.Exclamation, Nothing)
+        Exit Sub
+    End If
+    ' The main window stays minimized while the modal dialog is open.
+    WindowState = FormWindowState.Minimized
+    My.Forms.frmMatrBit.ShowDialog()
+    ' Clearing the default instance makes the next open build a new dialog.
+    My.Forms.frmMatrBit = Nothing
+    WindowState = FormWindowState.Normal
+End Sub
+#End Region
+
+#Region "changeForm"
+Private Sub changeForm(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    ' The window switches only between the two widths scaled by wi. For example, with wi = 2 it
+    ' goes from 808 to 378 and back. Any other width leaves it unchanged.
+    If Me.Width = 404 * wi Then
+        Me.Width = 189 * wi
+        btnexp.Text = pt(781)
+    ElseIf Me.Width = 189 * wi Then
+        Me.Width = 404 * wi
+        btnexp.Text = pt(754)
+    End If
+End Sub
+#End Region
+#Region "chlShtr"
+Private Sub chlShtr(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    If chlSh.Checked = True Then
+        udShape(1).Enabled = True
+        ' Ticking the box clears the menu check. Unticking it does not set the check again.
+        ShpD120520ToolStripMenuItem.Checked = False
+        udSimp.Enabled = False
+        mR2.Enabled = False
+    Else
+        udShape(1).Enabled = False
+        udSimp.Enabled = True
+        mR2.Enabled = True
+    End If
+End Sub
+#End Region
+
+#Region "LaunchPrintDistributions"
+Private Sub LaunchPrintDistributions(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    btnPrintSet.Show()
+    Dim x2 As Long
+    Dim x1 As Long = Me.Left
+    Dim y2 As Long
+    Dim y1 As Long = Me.Top
+
+    ' The popup goes just below the button in screen coordinates. For example, form Left 100 +
+    ' button Left 20 + group Left 10 = 130.
+    x2 = btnPDMain.Left + gbMainUnits.Left
+    y2 = btnPDMain.Bottom
+    btnPrintSet.Left = x1 + x2 + 0
+    btnPrintSet.Top = y1 + y2 + 25
+End Sub
+#End Region
+
+#Region "SNAPPLACE"
+    Private Sub SpliceID(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        On Error GoTo Exit_zh
+        If exd.ActiveShape Is Nothing Then
+            MsgBox(pt(770), MsgBoxStyle.Exclamation, Nothing)
+        Else
+            Dim Sel As CorelDRAW.ShapeRange = exd.ActiveSelectionRange
+            Dim OrigS As CorelDRAW.Shape
+            Dim OrigN As CorelDRAW.Shape
+            Dim DupS As CorelDRAW.Shape
+            Dim Cnt As Integer
+
+            Dim SpliceSR As ShapeRange = Sel.Shapes.FindShapes(Query:=pt(818))
+            If SpliceSR.Shapes.Count = 0 Then
+                MsgBox(pt(770), MsgBoxStyle.Exclamation, Nothing)
+            Else
+                exd.ActiveDocument.BeginCommandGroup(pt(760))
+                exd.Optimization = True
+                Cursor = Cursors.WaitCursor
+                showProg(SpliceSR.Shapes.Count, pt(763))
+                prog.Value = 0
+                SetLayerVis()
+                ' The active shape is the template copied over each marker found in the selection.
+                OrigS = exd.ActiveShape
+                Cnt = 0
+                For Each s As Shape In SpliceSR.Shapes
+                    OrigN = s
+                    DupS = OrigS.Duplicate(0, 0)
+                    Dim SX As Double, SY As Double
+                    ' The position and angle are read before the marker is deleted so the copy can
+                    ' take its place and turn. The copy is moved first, then rotated by the same
+                    ' angle.
+                    OrigN.GetPosition(SX, SY)
+                    Dim AngOrigS As Double = OrigN.RotationAngle
+                    OrigN.Rotate(-AngOrigS)
+
+                    ' Both names are split on spaces and the fourth word is used, so every marked
+                    ' shape and the active shape need at least four words in their names. A
+                    ' shorter name raises an error that jumps to Exit_zh, leaving the splices
+                    ' already swapped in place.
+                    Dim SNameO() As String = Split(OrigN.Name, " ")
+                    Dim emNameO As String = SNameO(3)
+                    Dim SNameD() As String = Split(DupS.Name, " ")
+                    Dim emNameD As String = SNameD(3)
+
+                    OrigN.Delete()
+                    DupS.SetPosition(SX, SY)
+                    DupS.Rotate(AngOrigS)
+
+                    DupS.Name = Replace(DupS.Name, emNameO, emNameD)
+                    Cnt = Cnt + 1
+                    prog.Value = Cnt
+                Next
+                ' The active shape is the template for every copy, so it is deleted only after the
+                ' loop ends.
+                OrigS.Delete()
+                prog.Value = 0
+            End If
+        End If
+Exit_zh:
+        Stopped()
+    End Sub
+#End Region
+
+#Region "checkUpdates"
+    Private Sub checkUpdates(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If checkForSuc() = False Then
+            ' If either named process is running and the user clicks OK, the form closes and the
+            ' dialog is skipped.
+            Dim pr() As Process = Process.GetProcessesByName(pt(782))
+            If pr.Length > 0 Then
+                Dim result As MsgBoxResult = MsgBox(pt(798), MsgBoxStyle.Critical + MsgBoxStyle.SystemModal)
+                If result = MsgBoxResult.Ok Then
+                    Me.Close()
+                    Exit Sub
+                End If
+            End If
+            pr = System.Diagnostics.Process.GetProcessesByName(pt(795))
+            If pr.Length > 0 Then
+                Dim result2 As MsgBoxResult = MsgBox(pt(816), MsgBoxStyle.Critical + MsgBoxStyle.SystemModal)
+                If result2 = MsgBoxResult.Ok Then
+                    Me.Close()
+                    Exit Sub
+                End If
+            End If
+            frmYes.ShowDialog()
+        Else
+            MsgBox(pt(808), MsgBoxStyle.Information)
+        End If
+        My.Forms.Form1 = Nothing
+    End Sub
+#End Region
+
+#Region "spacing1"
+    Private Sub spacing1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        On Error GoTo Exit_zh
+        If exd.ActiveShape Is Nothing Then
+            MsgBox(pt(730), MsgBoxStyle.Exclamation, Nothing)
+            Exit Sub
+        End If
+        Dim SR As CorelDRAW.ShapeRange = exd.ActiveSelectionRange
+        ' Selected shapes are spaced evenly by their left edges. spacing2 spaces them by their
+        ' right edges.
+        SR.Distribute(cdrDistributeType.cdrDistributeLeft, False)
+Exit_zh:
+    End Sub
+#End Region
+
+#Region "spacing2"
+    Private Sub spacing2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        On Error GoTo Exit_zh
+        If exd.ActiveShape Is Nothing Then
+            MsgBox(pt(730), MsgBoxStyle.Exclamation, Nothing)
+            Exit Sub
+        End If
+        Dim SR As CorelDRAW.ShapeRange = exd.ActiveSelectionRange
+        SR.Distribute(cdrDistributeType.cdrDistributeRight, False)
+Exit_zh:
+    End Sub
+#End Region
+
+#Region "bitmapM color"
+    Private Sub LaunchMergeBitmap(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        btnBitmUnits.Show()
+        Dim x2 As Long
+        Dim x1 As Long = Me.Left
+        Dim y2 As Long
+        Dim y1 As Long = Me.Top
+
+        x2 = btnBitM.Left + gbMainUnits.Left
+        y2 = btnBitM.Bottom
+        btnBitmUnits.Left = x1 + x2 + 0
+        btnBitmUnits.Top = y1 + y2 + 25
+    End Sub
+#End Region
+
+End Class
