@@ -8,6 +8,14 @@ Partial Class frmMain
     Private dosya_xml As String
 
     ''' <summary>
+    ''' Entry i of the named list in the settings file, e.g. Kalem("Renkler", 0) is the first
+    ''' colour name.
+    ''' </summary>
+    Private Function Kalem(ByVal list As String, ByVal i As Integer) As String
+        Return e_Form.DocumentElement(list).ChildNodes(i).InnerText
+    End Function
+
+    ''' <summary>
     ''' Each handler passes its own box and the key arguments to Rakam, which decides whether the
     ''' key is kept.
     ''' </summary>
@@ -95,11 +103,11 @@ Partial Class frmMain
         Call Rakam(NumericUpDown22, e)
     End Sub
 
-    Private Sub NumericUpDown3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub NumericUpDown3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NumericUpDown3.KeyPress
         Call Rakam(NumericUpDown3, e)
     End Sub
 
-    Private Sub NumericUpDown2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub NumericUpDown2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NumericUpDown2.KeyPress
         Call Rakam(NumericUpDown2, e)
     End Sub
 

@@ -5,7 +5,7 @@ Partial Class frmMain
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponent() Handles Me.DoubleClick, Me.MouseDown, Me.FormClosing
+    Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmMain))
         Me.cmdb_Zero = New System.Windows.Forms.GroupBox

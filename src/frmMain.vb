@@ -247,6 +247,152 @@ Partial Public Class frmMain
     Friend WithEvents Label35 As System.Windows.Forms.Label
     Friend WithEvents CheckBox39 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox38 As System.Windows.Forms.CheckBox
+    Friend WithEvents cmdb_Zero As System.Windows.Forms.GroupBox
+    Friend WithEvents cmdb_Z18S As System.Windows.Forms.Button
+    Friend WithEvents lbl_ZeroF As System.Windows.Forms.Label
+    Friend WithEvents nupd_Zero As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cmdb_G0 As System.Windows.Forms.CheckBox
+    Friend WithEvents ImgList16 As System.Windows.Forms.PictureBox
+    Friend WithEvents ImgList32 As System.Windows.Forms.PictureBox
+    Friend WithEvents listCommand As System.Windows.Forms.ComboBox
+    Friend WithEvents cmdb_Recover As System.Windows.Forms.Button
+    Friend WithEvents cmdb_Stop As System.Windows.Forms.Button
+    Friend WithEvents cmdb_End As System.Windows.Forms.Button
+    Friend WithEvents cmdb_Start As System.Windows.Forms.Button
+    Friend WithEvents numEndY As System.Windows.Forms.NumericUpDown
+    Friend WithEvents numEndX As System.Windows.Forms.NumericUpDown
+    Friend WithEvents numStartY As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ckb_ChangeCavity As System.Windows.Forms.CheckBox
+    Friend WithEvents LabelPower As System.Windows.Forms.Label
+    Friend WithEvents numPower As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cmdb_PowerReset As System.Windows.Forms.Button
+    Friend WithEvents cmd_PowerAdd As System.Windows.Forms.Button
+    Friend WithEvents chkb_InitAngle As System.Windows.Forms.CheckBox
+    Friend WithEvents cmdb_PowerPause As System.Windows.Forms.Button
+    Friend WithEvents cmdb_PowerStart As System.Windows.Forms.Button
+    Friend WithEvents NumHight As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nup_Tec As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cmdb_PauseResume As System.Windows.Forms.Button
+    Friend WithEvents NumWidth As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cmdb_LaserON As System.Windows.Forms.Button
+    Friend WithEvents cmdb_LaserOFF As System.Windows.Forms.Button
+    Friend WithEvents CXLabel As System.Windows.Forms.Button
+    Friend WithEvents CYTemp As System.Windows.Forms.Button
+    Friend WithEvents CXTemp As System.Windows.Forms.Button
+    Friend WithEvents CYLabel As System.Windows.Forms.Button
+    Friend WithEvents cmdb_PulseResume As System.Windows.Forms.Button
+    Friend WithEvents cmdb_PulsePause As System.Windows.Forms.Button
+    Friend WithEvents cmdb_DotResume As System.Windows.Forms.Button
+    Friend WithEvents cmdb_DotPause As System.Windows.Forms.Button
+    Friend WithEvents BtnTray As System.Windows.Forms.Button
+    Friend WithEvents GBundDots As System.Windows.Forms.Button
+    Friend WithEvents cmdb_PulseEnd As System.Windows.Forms.Button
+    Friend WithEvents cmdb_DotEnd As System.Windows.Forms.Button
+    Friend WithEvents cmdb_Ball2End As System.Windows.Forms.Button
+    Friend WithEvents cmdb_Ball2Pause As System.Windows.Forms.Button
+    Friend WithEvents cmdb_Ball2Resume As System.Windows.Forms.Button
+    Friend WithEvents cmdb_IOEnd As System.Windows.Forms.Button
+    Friend WithEvents cmdb_IOResume As System.Windows.Forms.Button
+    Friend WithEvents cmdb_IOPause As System.Windows.Forms.Button
+    Friend WithEvents cmdb_MatrixRun As System.Windows.Forms.Button
+    Friend WithEvents cmdb_Ball3Pause As System.Windows.Forms.Button
+    Friend WithEvents cmdb_Ball3Resume As System.Windows.Forms.Button
+    Friend WithEvents cmdb_Ball3End As System.Windows.Forms.Button
+    Friend WithEvents cmdb_Matrix As System.Windows.Forms.Button
+    Friend WithEvents cmdb_ParamPause As System.Windows.Forms.Button
+    Friend WithEvents cmdb_ParamResume As System.Windows.Forms.Button
+    Friend WithEvents cmdb_ParamEnd As System.Windows.Forms.Button
+    Friend WithEvents chkb_Single As System.Windows.Forms.CheckBox
+    Friend WithEvents chkb_PowerOpen As System.Windows.Forms.CheckBox
+    Friend WithEvents LabelDY_Task As System.Windows.Forms.Label
+    Friend WithEvents lbl_LibSetpoint As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents cmdb_PulseStart As System.Windows.Forms.Button
+    Friend WithEvents numPixel As System.Windows.Forms.NumericUpDown
+    Friend WithEvents OutPut1Pulse As System.Windows.Forms.NumericUpDown
+    Friend WithEvents groupLaseroffatowing As System.Windows.Forms.GroupBox
+    Friend WithEvents ckbDot_Mode As System.Windows.Forms.CheckBox
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents OutPut2Pulse As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nup_StepBall As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ckb_Pulseoff As System.Windows.Forms.CheckBox
+    Friend WithEvents lblPulseFrequence As System.Windows.Forms.Label
+    Friend WithEvents cmdb_DotStart As System.Windows.Forms.Button
+    Friend WithEvents NumDelay As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ckb_Ymirror As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox11 As System.Windows.Forms.GroupBox
+    Friend WithEvents txb_LibPosition1 As System.Windows.Forms.TextBox
+    Friend WithEvents txb_LibPosition2 As System.Windows.Forms.TextBox
+    Friend WithEvents cmb_LibPosition As System.Windows.Forms.ComboBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents lbl_LibSpeed As System.Windows.Forms.Label
+    Friend WithEvents lbl_LibGroup As System.Windows.Forms.Label
+    Friend WithEvents lbl_LibSerial As System.Windows.Forms.Label
+    Friend WithEvents cmb_LibValue As System.Windows.Forms.ComboBox
+    Friend WithEvents PictureBox31 As System.Windows.Forms.PictureBox
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn_AddToPlot As System.Windows.Forms.Button
+    Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Button3D As System.Windows.Forms.Button
+    Friend WithEvents ToolStripMenuItem18 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem19 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem13 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblFrequency As System.Windows.Forms.Label
+    Friend WithEvents ContextMenuStrip9 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem11 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip8 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem21 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem22 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ckb_LaserOff As System.Windows.Forms.CheckBox
+    Friend WithEvents chkb_isUseTable2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ckb_Xmirror As System.Windows.Forms.CheckBox
+    Friend WithEvents radAbs As System.Windows.Forms.RadioButton
+    Friend WithEvents radIncrement As System.Windows.Forms.RadioButton
+    Friend WithEvents LogoImage As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox23 As System.Windows.Forms.PictureBox
+    Friend WithEvents LabelDX_Task As System.Windows.Forms.Label
+    Friend WithEvents nupd_LaserFreq As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cmdb_Ball2Start As System.Windows.Forms.Button
+    Friend WithEvents nupd_IOX As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nupd_IOY As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lbl_PowerAdjust As System.Windows.Forms.Label
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents cmdb_IOStart As System.Windows.Forms.Button
+    Friend WithEvents ToolStripMenuItem12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem14 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem15 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents rb_output2 As System.Windows.Forms.RadioButton
+    Friend WithEvents rb_output1 As System.Windows.Forms.RadioButton
+    Friend WithEvents rb_output0 As System.Windows.Forms.RadioButton
+    Friend WithEvents cmdb_Ball3Start As System.Windows.Forms.Button
+    Friend WithEvents PictureBox29 As System.Windows.Forms.PictureBox
+    Friend WithEvents NumLibY As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumLibX As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox35 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents cmb_LibGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents num_Spread As System.Windows.Forms.NumericUpDown
+    Friend WithEvents num_Coder As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cmdb_ParamStart As System.Windows.Forms.Button
+    Friend WithEvents PictureBox36 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox37 As System.Windows.Forms.PictureBox
+    Friend WithEvents lbl_Spread As System.Windows.Forms.Label
+    Friend WithEvents lbl_Coder As System.Windows.Forms.Label
+    Friend WithEvents rdoYrev As System.Windows.Forms.CheckBox
+    Friend WithEvents rdoYLib As System.Windows.Forms.CheckBox
+    Friend WithEvents ComboBox7 As System.Windows.Forms.ComboBox
+    Friend WithEvents NumericUpDown22 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown23 As System.Windows.Forms.NumericUpDown
 
     ''' <summary>
     ''' The document has no nodes until something loads or builds into it. Until then,
@@ -320,6 +466,8 @@ Partial Public Class frmMain
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+        settingsXml.Load(settingsPath)
+        e_Form = settingsXml : dosya_xml = settingsPath
     End Sub
 
 End Class

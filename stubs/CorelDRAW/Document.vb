@@ -1,0 +1,217 @@
+' Stand-in for the CorelDRAW object model: the document with its one page and layer, units, selection, undo and clicks.
+
+Namespace CorelDRAW
+
+    Public Class Document
+        Friend App As Application
+        Friend Selection As New List(Of Shape)
+        Friend Clicks As New Queue(Of Double())
+        Friend NextId As Integer = 1
+        Private ReadOnly Snapshots As New List(Of XElement)
+        Private Depth As Integer
+
+        Public ReadOnly Property Rulers As New Rulers
+        Public ReadOnly Property Pages As New Pages
+        Public Property ReferencePoint As cdrReferencePoint = cdrReferencePoint.cdrBottomLeft
+        ''' <summary>Unit of every coordinate and length passed to or returned by the object model; starts as the ruler unit.</summary>
+        Public Property Unit As cdrUnit = cdrUnit.cdrMillimeter
+
+        Friend Sub New(app As Application)
+            Me.App = app
+            Pages.List.Add(New Page(Me))
+        End Sub
+
+        Public ReadOnly Property ActivePage As Page
+            Get
+                Return Pages(1)
+            End Get
+        End Property
+
+        Public ReadOnly Property ActiveLayer As Layer
+            Get
+                Return ActivePage.ActiveLayer
+            End Get
+        End Property
+
+        Friend Function ToMM(v As Double) As Double
+            Return v * Geo.MmPer(Unit)
+        End Function
+
+        Friend Function FromMM(v As Double) As Double
+            Return v / Geo.MmPer(Unit)
+        End Function
+
+        ''' <summary>Converts value from fromUnit into the document unit.</summary>
+        Public Function ToUnits(value As Double, fromUnit As cdrUnit) As Double
+            Return value * Geo.MmPer(fromUnit) / Geo.MmPer(Unit)
+        End Function
+
+        Public Sub BeginCommandGroup(Optional name As String = "")
+            If Depth = 0 Then Snapshots.Add(DrawingFile.Snapshot(Me))
+            Depth += 1
+        End Sub
+
+        Public Sub EndCommandGroup()
+            Depth = Math.Max(0, Depth - 1)
+            App.Save()
+        End Sub
+
+        ''' <summary>Restores the drawing as it was before the last command group (levels groups back).</summary>
+        Public Sub Undo(Optional levels As Integer = 1)
+            For i = 1 To Math.Min(levels, Snapshots.Count)
+                Dim s = Snapshots(Snapshots.Count - 1)
+                Snapshots.RemoveAt(Snapshots.Count - 1)
+                DrawingFile.Restore(Me, s)
+            Next
+            Depth = 0
+            App.Save()
+        End Sub
+
+        ''' <summary>Answers the next click of the drawing file's queue: 1 when it went through, 0 (cancelled) when the queue is empty.</summary>
+        Public Function GetUserClick(ByRef x As Double, ByRef y As Double, ByRef shift As Integer, Optional timeOut As Integer = 10,
+                                     Optional snap As Boolean = False, Optional cursorShape As cdrCursorShape = cdrCursorShape.cdrCursorPick) As Integer
+            If Clicks.Count = 0 Then Return 0
+            Dim c = Clicks.Dequeue()
+            x = FromMM(c(0)) : y = FromMM(c(1)) : shift = CInt(c(2))
+            Return 1
+        End Function
+
+        ''' <summary>A new selection-kind shape over the current selection.</summary>
+        Friend Function SelectionShape() As Shape
+            Return New Shape(Me, cdrShapeType.cdrSelectionShape)
+        End Function
+
+        ''' <summary>Every shape on the layers, nested ones included.</summary>
+        Friend Iterator Function AllShapes() As IEnumerable(Of Shape)
+            For Each l In ActivePage.Layers.List
+                For Each s In l.Items
+                    For Each d In s.SelfAndDescendants() : Yield d : Next
+                Next
+            Next
+        End Function
+    End Class
+
+    Public Class Rulers
+        Public Property HUnits As cdrUnit = cdrUnit.cdrMillimeter
+        Public Property VUnits As cdrUnit = cdrUnit.cdrMillimeter
+    End Class
+
+    Public Class Pages
+        Friend List As New List(Of Page)
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return List.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(index As Integer) As Page
+            Get
+                Return List(index - 1)
+            End Get
+        End Property
+    End Class
+
+    Public Class Page
+        Friend Doc As Document
+        Public ReadOnly Property Layers As New Layers
+
+        Friend Sub New(d As Document)
+            Doc = d
+            Layers.List.Add(New Layer(d, "Layer 1"))
+        End Sub
+
+        Public ReadOnly Property ActiveLayer As Layer
+            Get
+                Return Layers(1)
+            End Get
+        End Property
+
+        ''' <summary>The shapes of all layers, topmost first.</summary>
+        Public ReadOnly Property Shapes As ShapeRange
+            Get
+                Return New ShapeRange(Layers.List.SelectMany(Function(l) l.Items).Reverse())
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Selects every shape whose outline lies within the hot area of the point, or whose area holds it
+        ''' (filled shapes, or any with selectUnfilled); the topmost one becomes the ActiveShape.
+        ''' Returns the selection as a selection-kind shape.
+        ''' </summary>
+        Public Function SelectShapesAtPoint(x As Double, y As Double, Optional selectUnfilled As Boolean = False, Optional hotArea As Double = -1) As Shape
+            Dim px = Doc.ToMM(x), py = Doc.ToMM(y), hot = If(hotArea < 0, Shape.DefaultHotArea, Doc.ToMM(hotArea))
+            Doc.Selection.Clear()
+            For Each s In Layers.List.SelectMany(Function(l) l.Items)
+                If s.Leaves().Any(Function(l) Geo.DistanceTo(l.Paths, px, py) <= hot OrElse
+                        ((selectUnfilled OrElse l.FillType <> cdrFillType.cdrNoFill) AndAlso Geo.Inside(l.Paths, px, py))) Then Doc.Selection.Add(s)
+            Next
+            Return Doc.SelectionShape()
+        End Function
+    End Class
+
+    Public Class Layers
+        Friend List As New List(Of Layer)
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return List.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(index As Integer) As Layer
+            Get
+                Return List(index - 1)
+            End Get
+        End Property
+    End Class
+
+    Public Class Layer
+        Friend Doc As Document
+        ''' <summary>Shapes in z-order, bottom first.</summary>
+        Friend Items As New List(Of Shape)
+        Public Property Name As String
+
+        Friend Sub New(d As Document, name As String)
+            Doc = d : Me.Name = name
+        End Sub
+
+        ''' <summary>The layer's shapes, topmost first.</summary>
+        Public ReadOnly Property Shapes As ShapeRange
+            Get
+                Return New ShapeRange(Enumerable.Reverse(Items))
+            End Get
+        End Property
+
+        Private Function Add(kind As cdrShapeType, p As PPath) As Shape
+            Dim s As New Shape(Doc, kind)
+            s.Paths.Add(p)
+            s.Container = Items
+            Items.Add(s)
+            Doc.Selection.Clear() : Doc.Selection.Add(s)
+            Return s
+        End Function
+
+        ''' <summary>A full ellipse about (cx, cy); radius2 = 0 makes a circle. Its nodes start at startAngle.</summary>
+        Public Function CreateEllipse2(centerX As Double, centerY As Double, radius1 As Double, Optional radius2 As Double = 0,
+                                       Optional startAngle As Double = 90, Optional endAngle As Double = 90, Optional pie As Boolean = False) As Shape
+            Dim rx = Doc.ToMM(radius1), ry = If(radius2 = 0, rx, Doc.ToMM(radius2))
+            Return Add(cdrShapeType.cdrEllipseShape, Geo.EllipsePath(Doc.ToMM(centerX), Doc.ToMM(centerY), rx, ry, startAngle))
+        End Function
+
+        ''' <summary>A rectangle with its bottom-left corner at (x, y); corner radii are not modelled.</summary>
+        Public Function CreateRectangle2(x As Double, y As Double, width As Double, height As Double, Optional radiusUL As Double = 0,
+                                         Optional radiusUR As Double = 0, Optional radiusLR As Double = 0, Optional radiusLL As Double = 0) As Shape
+            Dim x0 = Doc.ToMM(Math.Min(x, x + width)), y0 = Doc.ToMM(Math.Min(y, y + height))
+            Return Add(cdrShapeType.cdrRectangleShape, Geo.RectPath(x0, y0, Doc.ToMM(Math.Abs(width)), Doc.ToMM(Math.Abs(height))))
+        End Function
+
+        Public Function CreateLineSegment(startX As Double, startY As Double, endX As Double, endY As Double) As Shape
+            Dim p As New PPath
+            p.Nodes.Add(New PNode(Doc.ToMM(startX), Doc.ToMM(startY)))
+            p.Nodes.Add(New PNode(Doc.ToMM(endX), Doc.ToMM(endY)))
+            Return Add(cdrShapeType.cdrCurveShape, p)
+        End Function
+    End Class
+
+End Namespace

@@ -1,0 +1,116 @@
+' Stand-in for the CorelDRAW object model: a free list of shapes (1-based).
+
+Namespace CorelDRAW
+
+    Public Class ShapeRange
+        Implements IEnumerable(Of Shape)
+
+        Friend Items As New List(Of Shape)
+
+        Public Sub New()
+        End Sub
+
+        Friend Sub New(shapes As IEnumerable(Of Shape))
+            Items.AddRange(shapes)
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return Items.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(index As Integer) As Shape
+            Get
+                Return Items(index - 1)
+            End Get
+        End Property
+
+        ''' <summary>The range itself (a range's Shapes are its items).</summary>
+        Public ReadOnly Property Shapes As ShapeRange
+            Get
+                Return Me
+            End Get
+        End Property
+
+        Public ReadOnly Property FirstShape As Shape
+            Get
+                Return Items.FirstOrDefault()
+            End Get
+        End Property
+
+        Public Sub Add(shape As Shape)
+            Items.Add(shape)
+        End Sub
+
+        Public Sub AddRange(range As ShapeRange)
+            Items.AddRange(range.Items)
+        End Sub
+
+        Public Sub Remove(index As Integer)
+            Items.RemoveAt(index - 1)
+        End Sub
+
+        Public Sub CreateSelection()
+            If Items.Count = 0 Then Return
+            Dim d = Items(0).Doc
+            d.Selection.Clear()
+            d.Selection.AddRange(Items)
+        End Sub
+
+        Public Sub AddToSelection()
+            For Each s In Items : s.AddToSelection() : Next
+        End Sub
+
+        Public Sub RemoveFromSelection()
+            For Each s In Items : s.RemoveFromSelection() : Next
+        End Sub
+
+        Public Sub RotateEx(angle As Double, centerX As Double, centerY As Double)
+            For Each s In Items : s.RotateEx(angle, centerX, centerY) : Next
+        End Sub
+
+        Public Sub Delete()
+            For Each s In Items : s.Delete() : Next
+        End Sub
+
+        Public Sub OrderToBack()
+            Shape.OrderBack(Items)
+        End Sub
+
+        Public Sub OrderToFront()
+            Shape.OrderFront(Items)
+        End Sub
+
+        ''' <summary>Groups the shapes of the range; the group becomes the selection.</summary>
+        Public Function Group() As Shape
+            Return Shape.MakeGroup(Items(0).Doc, Items)
+        End Function
+
+        ''' <summary>Copies of every shape, each just above its original and moved by the offset.</summary>
+        Public Function Duplicate(Optional offsetX As Double = 0, Optional offsetY As Double = 0) As ShapeRange
+            Return New ShapeRange(Items.Select(Function(s) s.Duplicate(offsetX, offsetY)).ToList())
+        End Function
+
+        ''' <summary>The bounding box of all shapes of the range, in document units.</summary>
+        Public Sub GetBoundingBox(ByRef x As Double, ByRef y As Double, ByRef width As Double, ByRef height As Double, Optional useOutline As Boolean = False)
+            Dim b As Double() = Nothing
+            For Each s In Items
+                Dim sb = s.Bounds()
+                b = Geo.Grow(b, sb(0), sb(1), sb(2), sb(3))
+            Next
+            If b Is Nothing Then Return
+            Dim d = Items(0).Doc
+            x = d.FromMM(b(0)) : y = d.FromMM(b(1)) : width = d.FromMM(b(2) - b(0)) : height = d.FromMM(b(3) - b(1))
+        End Sub
+
+        Public Function GetEnumerator() As IEnumerator(Of Shape) Implements IEnumerable(Of Shape).GetEnumerator
+            Return Items.ToList().GetEnumerator()
+        End Function
+
+        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return GetEnumerator()
+        End Function
+    End Class
+
+End Namespace
