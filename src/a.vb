@@ -3,7 +3,24 @@
 ''' </summary>
 Module a
     Public z As CorelDRAW.Application = CreateObject("CorelDRAW.Application")
+    ' The other names the files use for the same Application.
     Public c_App As CorelDRAW.Application = z
+    Public CorelApp As CorelDRAW.Application = z
+    Public objApp As CorelDRAW.Application = z
+    Public VG As CorelDRAW.Application = z
+    Public vgapp As CorelDRAW.Application = z
+    Public exd As CorelDRAW.Application = z
+    Public iApp As CorelDRAW.Application = z
+    Public app As CorelDRAW.Application = z
+    Public MainApplication As CorelDRAW.Application = z
+    Public theAPP As CorelDRAW.Application = z
+    Public moApp As CorelDRAW.Application = z
+
+    ''' <summary>
+    ''' The working unit: it starts as the document's and follows the rulers once the main window
+    ''' has loaded.
+    ''' </summary>
+    Public ab As CorelDRAW.cdrUnit = z.ActiveDocument.Unit
 
     ''' <summary>
     ''' Lets digits, the decimal separator, the minus sign and Backspace through; every other key

@@ -8,6 +8,7 @@ Partial Class frmMain
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmMain))
+        Me.pnlTools = New System.Windows.Forms.FlowLayoutPanel
         Me.cmdb_Zero = New System.Windows.Forms.GroupBox
         Me.cmdb_Z18S = New System.Windows.Forms.Button
         Me.lbl_ZeroF = New System.Windows.Forms.Label
@@ -2621,12 +2622,20 @@ Partial Class frmMain
         Me.rdoYLib.Text = "values from Library"
         Me.rdoYLib.UseVisualStyleBackColor = True
         '
+        'pnlTools
+        '
+        Me.pnlTools.AutoScroll = True
+        Me.pnlTools.Location = New System.Drawing.Point(405, 0)
+        Me.pnlTools.Name = "pnlTools"
+        Me.pnlTools.Size = New System.Drawing.Size(575, 700)
+        '
         'frmMain
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.Control
-        Me.ClientSize = New System.Drawing.Size(402, 338)
+        Me.ClientSize = New System.Drawing.Size(980, 700)
+        Me.Controls.Add(Me.pnlTools)
         Me.Controls.Add(Me.Button18)
         Me.Controls.Add(Me.Button8)
         Me.Controls.Add(Me.ckb_LaserOff)

@@ -247,6 +247,7 @@ Partial Public Class frmMain
     Friend WithEvents Label35 As System.Windows.Forms.Label
     Friend WithEvents CheckBox39 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox38 As System.Windows.Forms.CheckBox
+    Friend WithEvents pnlTools As System.Windows.Forms.FlowLayoutPanel
     Friend WithEvents cmdb_Zero As System.Windows.Forms.GroupBox
     Friend WithEvents cmdb_Z18S As System.Windows.Forms.Button
     Friend WithEvents lbl_ZeroF As System.Windows.Forms.Label
