@@ -32,4 +32,29 @@ Module a
             e.Handled = True
         End If
     End Sub
+
+    ''' <summary>The working unit under the names the module template and the fill tool read.</summary>
+    Public ReadOnly Property Active_unit As CorelDRAW.cdrUnit
+        Get
+            Return ab
+        End Get
+    End Property
+
+    Public ReadOnly Property DefaultUnits As CorelDRAW.cdrUnit
+        Get
+            Return ab
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The registration check. No key is registered with this build, so it answers unregistered and
+    ''' the tools work as the unregistered program does.
+    ''' </summary>
+    Public Function yj() As Boolean
+        Return False
+    End Function
+
+    Public Function WarningShown() As Boolean
+        Return yj()
+    End Function
 End Module

@@ -2,7 +2,7 @@ Imports CorelDRAW
 
 Partial Public Class frmMain
 
-    Private Sub pi() Handles MyBase.Load, Me.MouseMove
+    Private Sub pi()
 
         ' All sizes below are used in document units, so the unit is set before any shape is made.
         VG.ActiveDocument.Unit = Active_unit
@@ -138,9 +138,8 @@ Partial Public Class frmMain
                 LED_CIRCLE = VG.ActiveLayer.CreateEllipse2(cd_w / 2, cd_l / 2, P_h / 2, 0, 90, 90)
                 env_col = btnColor.BackColor
                 LED_CIRCLE.Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
-                ' The outline is dropped only when every channel is below 255. A colour with any
-                ' full channel, such as pure red (255, 0, 0) or white, keeps its outline.
-                If env_col.R < 255 And env_col.G < 255 And env_col.B < 255 Then
+                ' As for the round module, only a pure white dot keeps its outline.
+                If env_col.R < 255 Or env_col.G < 255 Or env_col.B < 255 Then
                     LED_CIRCLE.Outline.SetNoOutline()
                 End If
 
@@ -186,13 +185,13 @@ Partial Public Class frmMain
                 LED_CIRCLE_S = VG.ActiveLayer.CreateEllipse2(cd_l / 2, cd_l / 2, P_h / 2, 0, 90, 90)
                 env_col = btnColor.BackColor
                 LED_CIRCLE_S.Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
-                If env_col.R < 255 And env_col.G < 255 And env_col.B < 255 Then
+                If env_col.R < 255 Or env_col.G < 255 Or env_col.B < 255 Then
                     LED_CIRCLE_S.Outline.SetNoOutline()
                 End If
                 LED_CIRCLE = VG.ActiveLayer.CreateEllipse2(cd_w - cd_l / 2, cd_l / 2, P_h / 2, 0, 90, 90)
                 env_col = btnColor.BackColor
                 LED_CIRCLE.Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
-                If env_col.R < 255 And env_col.G < 255 And env_col.B < 255 Then
+                If env_col.R < 255 Or env_col.G < 255 Or env_col.B < 255 Then
                     LED_CIRCLE.Outline.SetNoOutline()
                 End If
 
@@ -237,20 +236,20 @@ Partial Public Class frmMain
                 LED_CIRCLE_S = VG.ActiveLayer.CreateEllipse2(cd_l / 2, cd_l / 2, P_h / 2, 0, 90, 90)
                 env_col = btnColor.BackColor
                 LED_CIRCLE_S.Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
-                If env_col.R < 255 And env_col.G < 255 And env_col.B < 255 Then
+                If env_col.R < 255 Or env_col.G < 255 Or env_col.B < 255 Then
                     LED_CIRCLE_S.Outline.SetNoOutline()
                 End If
                 LED_CIRCLE = VG.ActiveLayer.CreateEllipse2(cd_w - cd_l / 2, cd_l / 2, P_h / 2, 0, 90, 90)
                 env_col = btnColor.BackColor
                 LED_CIRCLE.Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
-                If env_col.R < 255 And env_col.G < 255 And env_col.B < 255 Then
+                If env_col.R < 255 Or env_col.G < 255 Or env_col.B < 255 Then
                     LED_CIRCLE.Outline.SetNoOutline()
                 End If
                 ' The third dot goes at the centre, which for 120 x 40 is (60, 20).
                 RED_CIRCLE = VG.ActiveLayer.CreateEllipse2(cd_w / 2, cd_l / 2, P_h / 2, 0, 90, 90)
                 env_col = btnColor.BackColor
                 RED_CIRCLE.Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
-                If env_col.R < 255 And env_col.G < 255 And env_col.B < 255 Then
+                If env_col.R < 255 Or env_col.G < 255 Or env_col.B < 255 Then
                     RED_CIRCLE.Outline.SetNoOutline()
                 End If
 
@@ -310,7 +309,7 @@ Partial Public Class frmMain
                     ' 60 those corners are (25,15), (75,15), (25,45) and (75,45).
                     st_circle(i) = VG.ActiveLayer.CreateEllipse2(node_circle.Curve.Nodes.Item(i).PositionX, node_circle.Curve.Nodes.Item(i).PositionY, chp2, 0, 90, 90)
                     st_circle(i).Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
-                    If env_col.R < 255 And env_col.G < 255 And env_col.B < 255 Then
+                    If env_col.R < 255 Or env_col.G < 255 Or env_col.B < 255 Then
                         st_circle(i).Outline.SetNoOutline()
                     End If
                 Next
@@ -370,7 +369,7 @@ Partial Public Class frmMain
                 For i As Integer = 1 To 4
                     st_circle4r(i) = VG.ActiveLayer.CreateEllipse2(pltop4r.Curve.Nodes.Item(i).PositionX, pltop4r.Curve.Nodes.Item(i).PositionY, chp2, 0, 90, 90)
                     st_circle4r(i).Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
-                    If env_col.R < 255 And env_col.G < 255 And env_col.B < 255 Then
+                    If env_col.R < 255 Or env_col.G < 255 Or env_col.B < 255 Then
                         st_circle4r(i).Outline.SetNoOutline()
                     End If
                 Next
@@ -380,7 +379,7 @@ Partial Public Class frmMain
                 ' dots and drawn with the colour read before the loop.
                 PL34r = VG.ActiveLayer.CreateEllipse2(msh5 / 2, hdt5 / 2, chp2, 0, 90, 90)
                 PL34r.Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
-                If env_col.R < 255 And env_col.G < 255 And env_col.B < 255 Then
+                If env_col.R < 255 Or env_col.G < 255 Or env_col.B < 255 Then
                     PL34r.Outline.SetNoOutline()
                 End If
 
@@ -429,13 +428,13 @@ Partial Public Class frmMain
                 led_circle3 = VG.ActiveLayer.CreateEllipse2(hdt3 / 2, hdt3 / 2, chp2 / 2, 0, 90, 90)
                 env_col = btnColor.BackColor
                 led_circle3.Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
-                If env_col.R < 255 And env_col.G < 255 And env_col.B < 255 Then
+                If env_col.R < 255 Or env_col.G < 255 Or env_col.B < 255 Then
                     led_circle3.Outline.SetNoOutline()
                 End If
                 led_circle23 = VG.ActiveLayer.CreateEllipse2(msh3 - hdt3 / 2, hdt3 / 2, chp2 / 2, 0, 90, 90)
                 env_col = btnColor.BackColor
                 led_circle23.Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
-                If env_col.R < 255 And env_col.G < 255 And env_col.B < 255 Then
+                If env_col.R < 255 Or env_col.G < 255 Or env_col.B < 255 Then
                     led_circle23.Outline.SetNoOutline()
                 End If
                 led_circle23.AddToSelection()
@@ -465,6 +464,11 @@ Partial Public Class frmMain
 
 
         End If
+    End Sub
+
+    ''' <summary>The name the fill tool uses for pi(), the module template.</summary>
+    Private Sub PrepareForGeneration()
+        pi()
     End Sub
 
 End Class

@@ -86,7 +86,7 @@ Partial Public Class frmMain
         ' last step.
         rng.CreateSelection()
     End Sub
-    Private Sub GenObj_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GenObj_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GenObj.Click
         If vgapp.ActiveShape Is Nothing Then
             MsgBox("Nie zaznaczono żadnego obiektu wyjściowego.", MsgBoxStyle.Exclamation)
             GoTo errTag
@@ -313,7 +313,7 @@ errTag:
     End Sub
     Public Sub Stopped()
 
-        If vgapp.Documents.Count < 1 Then vgapp.ActiveDocument.EndCommandGroup()
+        If vgapp.Documents.Count > 0 Then vgapp.ActiveDocument.EndCommandGroup()
 
         prgBar.Value = 0
         frmProgress.Hide()
@@ -350,7 +350,7 @@ errTag:
         frmProgress.Controls.Add(prgBar)
     End Sub
 
-    Private Sub UndoGen_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub UndoGen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UndoGen.Click
 
         On Error GoTo errtak
         vgapp.Optimization = True
@@ -440,5 +440,10 @@ eho:
     End Sub
 
 #End Region
+
+    ''' <summary>The name the outline, centre-line and arc tools use for InstatiantiateObjectsAlongPath.</summary>
+    Private Sub ph(ByVal path As CorelDRAW.Shape, ByVal spacing As Double, ByVal width As Double, ByVal element As CorelDRAW.Shape)
+        InstatiantiateObjectsAlongPath(path, spacing, width, element)
+    End Sub
 
 End Class

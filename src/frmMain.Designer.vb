@@ -2621,6 +2621,387 @@ Partial Class frmMain
         Me.rdoYLib.TabIndex = 33
         Me.rdoYLib.Text = "values from Library"
         Me.rdoYLib.UseVisualStyleBackColor = True
+        Me.ContextMenuStrip2 = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.ContextMenuStrip5 = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.grbMenus = New System.Windows.Forms.GroupBox
+        Me.btnMatrix = New System.Windows.Forms.Button
+        Me.btnUnder = New System.Windows.Forms.Button
+        Me.Button12 = New System.Windows.Forms.Button
+        Me.grbMenus.SuspendLayout()
+        '
+        'grbMenus
+        '
+        Me.grbMenus.Controls.Add(Me.btnMatrix)
+        Me.grbMenus.Controls.Add(Me.btnUnder)
+        Me.grbMenus.Controls.Add(Me.Button12)
+        Me.grbMenus.Name = "grbMenus"
+        Me.grbMenus.Size = New System.Drawing.Size(270, 55)
+        Me.grbMenus.TabStop = False
+        Me.grbMenus.Text = "Tools"
+        '
+        'btnMatrix
+        '
+        Me.btnMatrix.Location = New System.Drawing.Point(6, 19)
+        Me.btnMatrix.Name = "btnMatrix"
+        Me.btnMatrix.Size = New System.Drawing.Size(60, 25)
+        Me.btnMatrix.Text = "Matrix"
+        Me.btnMatrix.UseVisualStyleBackColor = True
+        '
+        'btnUnder
+        '
+        Me.btnUnder.Location = New System.Drawing.Point(70, 19)
+        Me.btnUnder.Name = "btnUnder"
+        Me.btnUnder.Size = New System.Drawing.Size(60, 25)
+        Me.btnUnder.Text = "Under"
+        Me.btnUnder.UseVisualStyleBackColor = True
+        '
+        'Button12
+        '
+        Me.Button12.Location = New System.Drawing.Point(134, 19)
+        Me.Button12.Name = "Button12"
+        Me.Button12.Size = New System.Drawing.Size(60, 25)
+        Me.Button12.Text = "Spacing"
+        Me.Button12.UseVisualStyleBackColor = True
+        Me.pnlTools.Controls.Add(Me.grbMenus)
+        Me.grbMenus.ResumeLayout(False)
+        Me.grbMenus.PerformLayout()
+        '
+        'ContextMenuStrip2
+        '
+        Me.ContextMenuStrip2.Name = "ContextMenuStrip2"
+        Me.ContextMenuStrip2.Size = New System.Drawing.Size(61, 4)
+        '
+        'ContextMenuStrip5
+        '
+        Me.ContextMenuStrip5.Name = "ContextMenuStrip5"
+        Me.ContextMenuStrip5.Size = New System.Drawing.Size(61, 4)
+
+        Me.grbModule = New System.Windows.Forms.GroupBox
+        Me.lblShape = New System.Windows.Forms.Label
+        Me.cmbShape = New System.Windows.Forms.ComboBox
+        Me.lblStdL = New System.Windows.Forms.Label
+        Me.txtStdL = New System.Windows.Forms.TextBox
+        Me.btnColor = New System.Windows.Forms.Button
+        Me.ch3 = New System.Windows.Forms.CheckBox
+        Me.ch4 = New System.Windows.Forms.CheckBox
+        Me.cmbThk = New System.Windows.Forms.ComboBox
+        Me.cmbPosition = New System.Windows.Forms.ComboBox
+        Me.txtRepeat = New System.Windows.Forms.TextBox
+        Me.grbModule.SuspendLayout()
+        '
+        'grbModule
+        '
+        Me.grbModule.Controls.Add(Me.lblShape)
+        Me.grbModule.Controls.Add(Me.cmbShape)
+        Me.grbModule.Controls.Add(Me.lblStdL)
+        Me.grbModule.Controls.Add(Me.txtStdL)
+        Me.grbModule.Controls.Add(Me.btnColor)
+        Me.grbModule.Controls.Add(Me.ch3)
+        Me.grbModule.Controls.Add(Me.ch4)
+        Me.grbModule.Controls.Add(Me.cmbThk)
+        Me.grbModule.Controls.Add(Me.cmbPosition)
+        Me.grbModule.Controls.Add(Me.txtRepeat)
+        Me.grbModule.Name = "grbModule"
+        Me.grbModule.Size = New System.Drawing.Size(270, 150)
+        Me.grbModule.TabStop = False
+        Me.grbModule.Text = "LED module"
+        '
+        'lblShape
+        '
+        Me.lblShape.Location = New System.Drawing.Point(6, 19)
+        Me.lblShape.Name = "lblShape"
+        Me.lblShape.Size = New System.Drawing.Size(50, 13)
+        Me.lblShape.Text = "Module"
+        '
+        'cmbShape
+        '
+        Me.cmbShape.Location = New System.Drawing.Point(60, 16)
+        Me.cmbShape.Name = "cmbShape"
+        Me.cmbShape.Size = New System.Drawing.Size(200, 21)
+        Me.cmbShape.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        '
+        'cmbShape
+        '
+        Me.cmbShape.Items.AddRange(New Object() {"Round", "1 LED", "2 LED", "3 LED", "4 LED", "5 LED", "6 LED row", "RGB round"})
+        '
+        'lblStdL
+        '
+        Me.lblStdL.Location = New System.Drawing.Point(6, 46)
+        Me.lblStdL.Name = "lblStdL"
+        Me.lblStdL.Size = New System.Drawing.Size(50, 13)
+        Me.lblStdL.Text = "Size"
+        '
+        'txtStdL
+        '
+        Me.txtStdL.Location = New System.Drawing.Point(60, 43)
+        Me.txtStdL.Name = "txtStdL"
+        Me.txtStdL.Size = New System.Drawing.Size(110, 20)
+        Me.txtStdL.Text = "120 x 40"
+        '
+        'btnColor
+        '
+        Me.btnColor.Location = New System.Drawing.Point(176, 41)
+        Me.btnColor.Name = "btnColor"
+        Me.btnColor.Size = New System.Drawing.Size(84, 23)
+        Me.btnColor.BackColor = System.Drawing.Color.Red
+        '
+        'ch3
+        '
+        Me.ch3.Location = New System.Drawing.Point(6, 70)
+        Me.ch3.Name = "ch3"
+        Me.ch3.Size = New System.Drawing.Size(80, 17)
+        Me.ch3.Text = "Dots"
+        Me.ch3.Checked = True
+        Me.ch3.UseVisualStyleBackColor = True
+        '
+        'ch4
+        '
+        Me.ch4.Location = New System.Drawing.Point(90, 70)
+        Me.ch4.Name = "ch4"
+        Me.ch4.Size = New System.Drawing.Size(90, 17)
+        Me.ch4.Text = "Turn 90°"
+        Me.ch4.UseVisualStyleBackColor = True
+        '
+        'cmbThk
+        '
+        Me.cmbThk.Location = New System.Drawing.Point(6, 94)
+        Me.cmbThk.Name = "cmbThk"
+        Me.cmbThk.Size = New System.Drawing.Size(80, 21)
+        Me.cmbThk.Text = "3:thin"
+        '
+        'cmbThk
+        '
+        Me.cmbThk.Items.AddRange(New Object() {"3:thin", "5:thick"})
+        '
+        'cmbPosition
+        '
+        Me.cmbPosition.Location = New System.Drawing.Point(92, 94)
+        Me.cmbPosition.Name = "cmbPosition"
+        Me.cmbPosition.Size = New System.Drawing.Size(80, 21)
+        Me.cmbPosition.Text = "Top"
+        '
+        'cmbPosition
+        '
+        Me.cmbPosition.Items.AddRange(New Object() {"Top", "Bottom"})
+        '
+        'txtRepeat
+        '
+        Me.txtRepeat.Location = New System.Drawing.Point(178, 94)
+        Me.txtRepeat.Name = "txtRepeat"
+        Me.txtRepeat.Size = New System.Drawing.Size(82, 20)
+        Me.txtRepeat.Text = "1"
+        Me.pnlTools.Controls.Add(Me.grbModule)
+        Me.grbModule.ResumeLayout(False)
+        Me.grbModule.PerformLayout()
+        Me.cmbShape.SelectedIndex = 0
+        Me.grbGenObj = New System.Windows.Forms.GroupBox
+        Me.txCross = New System.Windows.Forms.CheckBox
+        Me.txCrossClr = New System.Windows.Forms.CheckBox
+        Me.UsePath = New System.Windows.Forms.CheckBox
+        Me.GroupModeBox = New System.Windows.Forms.CheckBox
+        Me.chkDocker = New System.Windows.Forms.CheckBox
+        Me.rot90Right = New System.Windows.Forms.CheckBox
+        Me.rot90Left = New System.Windows.Forms.CheckBox
+        Me.rot90Top = New System.Windows.Forms.CheckBox
+        Me.rot90Bottom = New System.Windows.Forms.CheckBox
+        Me.lblObjRotation = New System.Windows.Forms.Label
+        Me.ObjRotation = New System.Windows.Forms.NumericUpDown
+        Me.lblObjWidth = New System.Windows.Forms.Label
+        Me.ObjWidth = New System.Windows.Forms.NumericUpDown
+        Me.lblObjSpace = New System.Windows.Forms.Label
+        Me.ObjSpaceBetween = New System.Windows.Forms.NumericUpDown
+        Me.lblObjOffset = New System.Windows.Forms.Label
+        Me.ObjOffset = New System.Windows.Forms.NumericUpDown
+        Me.GenObj = New System.Windows.Forms.Button
+        Me.UndoGen = New System.Windows.Forms.Button
+        CType(Me.ObjRotation, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ObjWidth, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ObjSpaceBetween, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ObjOffset, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.grbGenObj.SuspendLayout()
+        '
+        'grbGenObj
+        '
+        Me.grbGenObj.Controls.Add(Me.txCross)
+        Me.grbGenObj.Controls.Add(Me.txCrossClr)
+        Me.grbGenObj.Controls.Add(Me.UsePath)
+        Me.grbGenObj.Controls.Add(Me.GroupModeBox)
+        Me.grbGenObj.Controls.Add(Me.chkDocker)
+        Me.grbGenObj.Controls.Add(Me.rot90Right)
+        Me.grbGenObj.Controls.Add(Me.rot90Left)
+        Me.grbGenObj.Controls.Add(Me.rot90Top)
+        Me.grbGenObj.Controls.Add(Me.rot90Bottom)
+        Me.grbGenObj.Controls.Add(Me.lblObjRotation)
+        Me.grbGenObj.Controls.Add(Me.ObjRotation)
+        Me.grbGenObj.Controls.Add(Me.lblObjWidth)
+        Me.grbGenObj.Controls.Add(Me.ObjWidth)
+        Me.grbGenObj.Controls.Add(Me.lblObjSpace)
+        Me.grbGenObj.Controls.Add(Me.ObjSpaceBetween)
+        Me.grbGenObj.Controls.Add(Me.lblObjOffset)
+        Me.grbGenObj.Controls.Add(Me.ObjOffset)
+        Me.grbGenObj.Controls.Add(Me.GenObj)
+        Me.grbGenObj.Controls.Add(Me.UndoGen)
+        Me.grbGenObj.Name = "grbGenObj"
+        Me.grbGenObj.Size = New System.Drawing.Size(270, 200)
+        Me.grbGenObj.TabStop = False
+        Me.grbGenObj.Text = "Rows of an element"
+        '
+        'txCross
+        '
+        Me.txCross.Location = New System.Drawing.Point(6, 19)
+        Me.txCross.Name = "txCross"
+        Me.txCross.Size = New System.Drawing.Size(125, 17)
+        Me.txCross.Text = "Pick the element"
+        Me.txCross.UseVisualStyleBackColor = True
+        '
+        'txCrossClr
+        '
+        Me.txCrossClr.Location = New System.Drawing.Point(135, 19)
+        Me.txCrossClr.Name = "txCrossClr"
+        Me.txCrossClr.Size = New System.Drawing.Size(130, 17)
+        Me.txCrossClr.Text = "Colour from target"
+        Me.txCrossClr.UseVisualStyleBackColor = True
+        '
+        'UsePath
+        '
+        Me.UsePath.Location = New System.Drawing.Point(6, 40)
+        Me.UsePath.Name = "UsePath"
+        Me.UsePath.Size = New System.Drawing.Size(125, 17)
+        Me.UsePath.Text = "Rows by height"
+        Me.UsePath.UseVisualStyleBackColor = True
+        '
+        'GroupModeBox
+        '
+        Me.GroupModeBox.Location = New System.Drawing.Point(135, 40)
+        Me.GroupModeBox.Name = "GroupModeBox"
+        Me.GroupModeBox.Size = New System.Drawing.Size(130, 17)
+        Me.GroupModeBox.Text = "Check overlaps"
+        Me.GroupModeBox.UseVisualStyleBackColor = True
+        '
+        'chkDocker
+        '
+        Me.chkDocker.Location = New System.Drawing.Point(6, 61)
+        Me.chkDocker.Name = "chkDocker"
+        Me.chkDocker.Size = New System.Drawing.Size(125, 17)
+        Me.chkDocker.Text = "Docker"
+        Me.chkDocker.UseVisualStyleBackColor = True
+        '
+        'rot90Right
+        '
+        Me.rot90Right.Location = New System.Drawing.Point(6, 82)
+        Me.rot90Right.Name = "rot90Right"
+        Me.rot90Right.Size = New System.Drawing.Size(60, 17)
+        Me.rot90Right.Text = "Right"
+        Me.rot90Right.UseVisualStyleBackColor = True
+        '
+        'rot90Left
+        '
+        Me.rot90Left.Location = New System.Drawing.Point(70, 82)
+        Me.rot90Left.Name = "rot90Left"
+        Me.rot90Left.Size = New System.Drawing.Size(60, 17)
+        Me.rot90Left.Text = "Left"
+        Me.rot90Left.UseVisualStyleBackColor = True
+        '
+        'rot90Top
+        '
+        Me.rot90Top.Location = New System.Drawing.Point(134, 82)
+        Me.rot90Top.Name = "rot90Top"
+        Me.rot90Top.Size = New System.Drawing.Size(60, 17)
+        Me.rot90Top.Text = "Top"
+        Me.rot90Top.UseVisualStyleBackColor = True
+        '
+        'rot90Bottom
+        '
+        Me.rot90Bottom.Location = New System.Drawing.Point(198, 82)
+        Me.rot90Bottom.Name = "rot90Bottom"
+        Me.rot90Bottom.Size = New System.Drawing.Size(66, 17)
+        Me.rot90Bottom.Text = "Bottom"
+        Me.rot90Bottom.UseVisualStyleBackColor = True
+        '
+        'lblObjRotation
+        '
+        Me.lblObjRotation.Location = New System.Drawing.Point(6, 106)
+        Me.lblObjRotation.Name = "lblObjRotation"
+        Me.lblObjRotation.Size = New System.Drawing.Size(60, 13)
+        Me.lblObjRotation.Text = "Angle"
+        '
+        'ObjRotation
+        '
+        Me.ObjRotation.Location = New System.Drawing.Point(70, 103)
+        Me.ObjRotation.Name = "ObjRotation"
+        Me.ObjRotation.Size = New System.Drawing.Size(60, 20)
+        Me.ObjRotation.DecimalPlaces = 2
+        Me.ObjRotation.Maximum = New Decimal(New Integer() {360, 0, 0, 0})
+        Me.ObjRotation.Minimum = New Decimal(New Integer() {360, 0, 0, -2147483648})
+        '
+        'lblObjWidth
+        '
+        Me.lblObjWidth.Location = New System.Drawing.Point(136, 106)
+        Me.lblObjWidth.Name = "lblObjWidth"
+        Me.lblObjWidth.Size = New System.Drawing.Size(60, 13)
+        Me.lblObjWidth.Text = "Inset"
+        '
+        'ObjWidth
+        '
+        Me.ObjWidth.Location = New System.Drawing.Point(200, 103)
+        Me.ObjWidth.Name = "ObjWidth"
+        Me.ObjWidth.Size = New System.Drawing.Size(60, 20)
+        Me.ObjWidth.DecimalPlaces = 2
+        Me.ObjWidth.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        '
+        'lblObjSpace
+        '
+        Me.lblObjSpace.Location = New System.Drawing.Point(6, 132)
+        Me.lblObjSpace.Name = "lblObjSpace"
+        Me.lblObjSpace.Size = New System.Drawing.Size(60, 13)
+        Me.lblObjSpace.Text = "Row gap"
+        '
+        'ObjSpaceBetween
+        '
+        Me.ObjSpaceBetween.Location = New System.Drawing.Point(70, 129)
+        Me.ObjSpaceBetween.Name = "ObjSpaceBetween"
+        Me.ObjSpaceBetween.Size = New System.Drawing.Size(60, 20)
+        Me.ObjSpaceBetween.DecimalPlaces = 2
+        Me.ObjSpaceBetween.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        '
+        'lblObjOffset
+        '
+        Me.lblObjOffset.Location = New System.Drawing.Point(136, 132)
+        Me.lblObjOffset.Name = "lblObjOffset"
+        Me.lblObjOffset.Size = New System.Drawing.Size(60, 13)
+        Me.lblObjOffset.Text = "Spacing"
+        '
+        'ObjOffset
+        '
+        Me.ObjOffset.Location = New System.Drawing.Point(200, 129)
+        Me.ObjOffset.Name = "ObjOffset"
+        Me.ObjOffset.Size = New System.Drawing.Size(60, 20)
+        Me.ObjOffset.DecimalPlaces = 2
+        Me.ObjOffset.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        '
+        'GenObj
+        '
+        Me.GenObj.Location = New System.Drawing.Point(6, 160)
+        Me.GenObj.Name = "GenObj"
+        Me.GenObj.Size = New System.Drawing.Size(125, 25)
+        Me.GenObj.Text = "Fill"
+        Me.GenObj.UseVisualStyleBackColor = True
+        '
+        'UndoGen
+        '
+        Me.UndoGen.Location = New System.Drawing.Point(135, 160)
+        Me.UndoGen.Name = "UndoGen"
+        Me.UndoGen.Size = New System.Drawing.Size(125, 25)
+        Me.UndoGen.Text = "Undo"
+        Me.UndoGen.UseVisualStyleBackColor = True
+        Me.pnlTools.Controls.Add(Me.grbGenObj)
+        CType(Me.ObjRotation, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ObjWidth, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ObjSpaceBetween, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ObjOffset, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.grbGenObj.ResumeLayout(False)
+        Me.grbGenObj.PerformLayout()
+
         '
         'pnlTools
         '
@@ -2635,6 +3016,7 @@ Partial Class frmMain
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.Control
         Me.ClientSize = New System.Drawing.Size(980, 700)
+        Me.ContextMenuStrip = Me.ContextMenuStrip1
         Me.Controls.Add(Me.pnlTools)
         Me.Controls.Add(Me.Button18)
         Me.Controls.Add(Me.Button8)

@@ -248,6 +248,37 @@ Partial Public Class frmMain
     Friend WithEvents CheckBox39 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox38 As System.Windows.Forms.CheckBox
     Friend WithEvents pnlTools As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents grbMenus As System.Windows.Forms.GroupBox
+    Friend WithEvents grbModule As System.Windows.Forms.GroupBox
+    Friend WithEvents cmbShape As System.Windows.Forms.ComboBox
+    Friend WithEvents txtStdL As System.Windows.Forms.TextBox
+    Friend WithEvents btnColor As System.Windows.Forms.Button
+    Friend WithEvents ch3 As System.Windows.Forms.CheckBox
+    Friend WithEvents ch4 As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbThk As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbPosition As System.Windows.Forms.ComboBox
+    Friend WithEvents txtRepeat As System.Windows.Forms.TextBox
+    Friend WithEvents grbGenObj As System.Windows.Forms.GroupBox
+    Friend WithEvents txCross As System.Windows.Forms.CheckBox
+    Friend WithEvents txCrossClr As System.Windows.Forms.CheckBox
+    Friend WithEvents UsePath As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupModeBox As System.Windows.Forms.CheckBox
+    Friend WithEvents chkDocker As System.Windows.Forms.CheckBox
+    Friend WithEvents rot90Right As System.Windows.Forms.CheckBox
+    Friend WithEvents rot90Left As System.Windows.Forms.CheckBox
+    Friend WithEvents rot90Top As System.Windows.Forms.CheckBox
+    Friend WithEvents rot90Bottom As System.Windows.Forms.CheckBox
+    Friend WithEvents ObjRotation As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ObjWidth As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ObjSpaceBetween As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ObjOffset As System.Windows.Forms.NumericUpDown
+    Friend WithEvents GenObj As System.Windows.Forms.Button
+    Friend WithEvents UndoGen As System.Windows.Forms.Button
+    Friend WithEvents lblShape As System.Windows.Forms.Label
+    Friend WithEvents lblStdL As System.Windows.Forms.Label
+    Friend WithEvents lblObjRotation As System.Windows.Forms.Label
+    Friend WithEvents lblObjSpace As System.Windows.Forms.Label
+    Friend WithEvents lblObjOffset As System.Windows.Forms.Label
     Friend WithEvents cmdb_Zero As System.Windows.Forms.GroupBox
     Friend WithEvents cmdb_Z18S As System.Windows.Forms.Button
     Friend WithEvents lbl_ZeroF As System.Windows.Forms.Label
@@ -405,6 +436,12 @@ Partial Public Class frmMain
     ''' variable. Later changes to that variable do not move the settings file for this instance.
     ''' </summary>
     Dim settingsPath As String = Environ("appdata") & "\CorelDRAW\LEDTool.xml"
+    ''' <summary>The size of an LED dot in millimetres, kept in the settings file.</summary>
+    ReadOnly Property htt As Double
+        Get
+            Return Val(settingsXml.DocumentElement("htt").InnerText)
+        End Get
+    End Property
     ''' <summary>
     ''' These three types differ in precision. Single keeps about seven significant digits, so a
     ''' value such as 0.1 stored in singleValue does not compare equal to the same 0.1 stored in
@@ -469,6 +506,13 @@ Partial Public Class frmMain
         InitializeComponent()
         settingsXml.Load(settingsPath)
         e_Form = settingsXml : dosya_xml = settingsPath
+        frmProgress = progressForm : prgBar = progressIndicator
+    End Sub
+
+    ''' <summary>Each tool button opens its menu below it.</summary>
+    Private Sub ToolMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnMatrix.Click, btnUnder.Click, Button12.Click, Button16.Click
+        Dim menus As New Dictionary(Of Object, ContextMenuStrip) From {{btnMatrix, ContextMenuStrip3}, {btnUnder, ContextMenuStrip6}, {Button12, ContextMenuStrip5}, {Button16, ContextMenuStrip7}}
+        menus(sender).Show(CType(sender, Control), 0, CType(sender, Control).Height)
     End Sub
 
 End Class

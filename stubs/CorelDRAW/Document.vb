@@ -148,6 +148,21 @@ Namespace CorelDRAW
             Next
             Return Doc.SelectionShape()
         End Function
+
+        ''' <summary>
+        ''' Selects the top-level shapes whose bounding box lies inside the rectangle, or touches it when
+        ''' touching is set; returns the selection as a selection-kind shape.
+        ''' </summary>
+        Public Function SelectShapesFromRectangle(x1 As Double, y1 As Double, x2 As Double, y2 As Double, Optional touching As Boolean = False) As Shape
+            Dim l = Doc.ToMM(Math.Min(x1, x2)), r = Doc.ToMM(Math.Max(x1, x2)), b = Doc.ToMM(Math.Min(y1, y2)), t = Doc.ToMM(Math.Max(y1, y2))
+            Doc.Selection.Clear()
+            For Each s In Layers.List.SelectMany(Function(ly) ly.Items)
+                Dim bb = s.Bounds()
+                If If(touching, bb(0) <= r AndAlso bb(2) >= l AndAlso bb(1) <= t AndAlso bb(3) >= b,
+                      bb(0) >= l AndAlso bb(2) <= r AndAlso bb(1) >= b AndAlso bb(3) <= t) Then Doc.Selection.Add(s)
+            Next
+            Return Doc.SelectionShape()
+        End Function
     End Class
 
     Public Class Layers

@@ -92,9 +92,9 @@ Namespace CorelDRAW
     End Enum
 
     Public Enum cdrContourDirection
-        cdrContourToCenter = 0
-        cdrContourInside = 1
-        cdrContourOutside = 2
+        cdrContourInside = 0
+        cdrContourOutside = 1
+        cdrContourToCenter = 2
     End Enum
 
     Public Enum cdrContourEndCapType

@@ -111,6 +111,27 @@ Namespace CorelDRAW
         Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
             Return GetEnumerator()
         End Function
+        ''' <summary>
+        ''' The shapes of the range (and their descendants when recursive) whose name matches name (with *
+        ''' and ? wildcards), whose type is type (cdrNoShape: any) and that meet the query. Only the plain
+        ''' queries @name='…' and @type='…' are read; a query text it cannot read is ignored.
+        ''' </summary>
+        Public Function FindShapes(Optional name As String = Nothing, Optional type As cdrShapeType = cdrShapeType.cdrNoShape,
+                                   Optional recursive As Boolean = True, Optional query As String = Nothing) As ShapeRange
+            Dim found As New ShapeRange
+            Dim m = If(query Is Nothing, Nothing, Text.RegularExpressions.Regex.Match(query, "^\s*@(name|type)\s*=\s*'([^']*)'\s*$"))
+            For Each s In Items.SelectMany(Function(x) If(recursive, x.SelfAndDescendants(), {x}))
+                If name IsNot Nothing AndAlso Not s.Name Like name Then Continue For
+                If type <> cdrShapeType.cdrNoShape AndAlso s.Type <> type Then Continue For
+                If m IsNot Nothing AndAlso m.Success Then
+                    If m.Groups(1).Value = "name" AndAlso Not s.Name Like m.Groups(2).Value Then Continue For
+                    If m.Groups(1).Value = "type" AndAlso Not s.Type.ToString().Substring(3).StartsWith(m.Groups(2).Value, StringComparison.OrdinalIgnoreCase) Then Continue For
+                End If
+                found.Add(s)
+            Next
+            Return found
+        End Function
+
     End Class
 
 End Namespace

@@ -1,0 +1,65 @@
+Imports CorelDRAW
+
+Public Class FillTests
+    Private Shared Sub Template(ByVal w As frmMain, ByVal shape As Integer, ByVal size As String)
+        w.cmbShape.SelectedIndex = shape
+        w.txtStdL.Text = size
+        w.btnColor.BackColor = System.Drawing.Color.Red
+        w.GetType().GetMethod("pi", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(w, Nothing)
+    End Sub
+
+    <Fact>
+    Public Sub TemplateMakesTheModuleAtTheOrigin()
+        Dim w = Ui.Window()
+        Ui.NewDrawing()
+        Ui.Do(Sub()
+                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.ab = cdrUnit.cdrMillimeter
+                  Template(w, 0, "10")
+                  Dim round = a.z.ActiveShape
+                  Assert.Equal("+Rd:Round:10:3:1:Top", round.Name)
+                  Assert.Equal(10, round.SizeWidth, 3)
+                  Assert.Equal(0, round.CenterX, 3)
+                  Assert.Equal(cdrOutlineType.cdrNoOutline, round.Outline.Type)
+                  w.ch3.Checked = True
+                  Template(w, 2, "120 x 40")
+                  Dim two = a.z.ActiveShape
+                  Assert.Equal(cdrShapeType.cdrGroupShape, two.Type)
+                  Assert.Equal("+Rd:2 LED:120 x 40:3:1:Top", two.Name)
+                  Dim dots = two.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.SizeWidth < 10).OrderBy(Function(s) s.CenterX).ToList()
+                  Assert.Equal({20.0, 100.0}, dots.Select(Function(s) Math.Round(s.CenterX, 3)))
+                  Assert.All(dots, Sub(s) Assert.Equal(20, s.CenterY, 3))
+                  Assert.All(dots, Sub(s) Assert.Equal(cdrOutlineType.cdrNoOutline, s.Outline.Type))
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FillLaysHalfTheRowsInsideAndUndoRestores()
+        Dim w = Ui.Window()
+        Ui.NewDrawing()
+        Ui.Do(Sub()
+                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.ab = cdrUnit.cdrMillimeter
+                  w.cmbShape.SelectedIndex = 0 : w.txtStdL.Text = "5"
+                  w.ObjWidth.Value = 0 : w.ObjSpaceBetween.Value = 5 : w.ObjOffset.Value = 5
+                  a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 60)
+                  w.GenObj.PerformClick()
+              End Sub)
+        Dim copies = a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name.StartsWith("+Rd")).ToList()
+        Assert.NotEmpty(copies)
+        Assert.All(copies, Sub(s) Assert.InRange(s.CenterX, 0, 100))
+        Assert.All(copies, Sub(s) Assert.InRange(s.CenterY, 0, 60))
+        ' 55 high inside the 0.5 mm margins: 5 rows of 10, halved unregistered, laid as rows 0 to 2.
+        Assert.Equal(3, copies.Select(Function(s) Math.Round(s.CenterY, 2)).Distinct().Count())
+        Assert.Single(Ui.Messages)
+        Ui.Do(Sub() w.UndoGen.PerformClick())
+        Assert.Equal(1, a.z.ActiveLayer.Shapes.Count)
+    End Sub
+
+    <Fact>
+    Public Sub FillWithNothingSelectedOnlyWarns()
+        Dim w = Ui.Window()
+        Ui.NewDrawing()
+        Ui.Do(Sub() w.GenObj.PerformClick())
+        Assert.Single(Ui.Messages)
+        Assert.Equal(0, a.z.ActiveLayer.Shapes.Count)
+    End Sub
+End Class
