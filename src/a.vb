@@ -57,4 +57,17 @@ Module a
     Public Function WarningShown() As Boolean
         Return yj()
     End Function
+
+    ''' <summary>
+    ''' Reads a number as the settings files store it (a point before the decimals) into the text the
+    ''' current culture reads; ag is its inverse.
+    ''' </summary>
+    Public Function af(ByVal stored As String) As String
+        Return stored.Replace(".", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
+    End Function
+
+    ''' <summary>Writes a number in the current culture's text as the settings files store it.</summary>
+    Public Function ag(ByVal value As String) As String
+        Return value.Replace(Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, ".")
+    End Function
 End Module
