@@ -32,4 +32,37 @@ Module a
             e.Handled = True
         End If
     End Sub
+
+    ''' <summary>Names the files give the working unit: each reads and writes ab.</summary>
+    Public Property MYUNIT As CorelDRAW.cdrUnit
+        Get
+            Return ab
+        End Get
+        Set(ByVal value As CorelDRAW.cdrUnit)
+            ab = value
+        End Set
+    End Property
+    Public Property mUnitCustom As CorelDRAW.cdrUnit
+        Get
+            Return ab
+        End Get
+        Set(ByVal value As CorelDRAW.cdrUnit)
+            ab = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Stored-number reader: settings files keep numbers with "." as the decimal separator; this gives
+    ''' the text with the current culture's separator, ready for CDbl. ag is its inverse.
+    ''' </summary>
+    Public Function s2s(ByVal s As String) As String
+        Return Replace(s, ".", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
+    End Function
+    Public Function ag(ByVal s As String) As String
+        Return Replace(s, Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, ".")
+    End Function
+    ' The same reader, writer and key filter under frmEdit's names.
+    Public _Def As Func(Of String, String) = AddressOf s2s
+    Public _ToString As Func(Of String, String) = AddressOf ag
+    Public _KpNum As Action(Of Control, KeyPressEventArgs) = AddressOf Rakam
 End Module

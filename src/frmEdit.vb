@@ -5,6 +5,7 @@ Public Class frmEdit
     ''' </summary>
     Dim _path As String = Environ("appdata") + "\LEDTool6\templates.xml"
     Dim txtCell As TextBox
+    Const t1 As String = "offsets in the working unit"
 
     ''' <summary>
     ''' Fills the template list from the first child of the root element, in document order, so a
@@ -50,8 +51,8 @@ Public Class frmEdit
             ' Templates 0 and 7 store one offset list; the others store separate horizontal and
             ' vertical lists.
             If ComboBox1.SelectedIndex = 0 Or ComboBox1.SelectedIndex = 7 Then
-                DataGridView1.Columns.Clear()
                 DataGridView1.Rows.Clear()
+                DataGridView1.Columns.Clear()
                 DataGridView1.Columns.Add("Offset", "Offset")
                 DataGridView1.Columns.Add("Thickness", "Thickness(pt)")
                 DataGridView1.Columns.Add("Pantone", "Pantone")
@@ -87,8 +88,8 @@ Public Class frmEdit
             End If
 
             If ComboBox1.SelectedIndex > 0 And ComboBox1.SelectedIndex < 7 Then
-                DataGridView1.Columns.Clear()
                 DataGridView1.Rows.Clear()
+                DataGridView1.Columns.Clear()
                 ' Save reads these cells by position: 0 horizontal, 1 vertical, 2 thickness, 3
                 ' Pantone.
                 DataGridView1.Columns.Add("Offset", "Horiz. Offset")
@@ -208,8 +209,8 @@ Public Class frmEdit
                         End If
                     Next c
                 Next l
-                'aceasta e pentru sistemele 1 + 7
-                If ComboBox1.SelectedIndex = 0 Or ComboBox1.SelectedIndex = 6 Then
+                'aceasta e pentru sistemele 1 + 8
+                If ComboBox1.SelectedIndex = 0 Or ComboBox1.SelectedIndex = 7 Then
                     ls = _Def(DataGridView1.Rows(0).Cells(0).Value.ToString)
                     If ls = String.Empty Then
                         ls = 0
@@ -253,8 +254,8 @@ Public Class frmEdit
                     myXML.Save(_path)
                     MsgBox("Changes were saved successfully.", MsgBoxStyle.Information + MsgBoxStyle.SystemModal)
                 End If
-                'aceasta e pentru sistemele 2 - 6
-                If ComboBox1.SelectedIndex > 0 And ComboBox1.SelectedIndex < 6 Then
+                'aceasta e pentru sistemele 2 - 7
+                If ComboBox1.SelectedIndex > 0 And ComboBox1.SelectedIndex < 7 Then
                     ' Both offset columns are converted back to millimetres; thickness and Pantone
                     ' are stored as entered.
                     Dim ls1 As String = _Def(DataGridView1.Rows(0).Cells(0).Value.ToString)

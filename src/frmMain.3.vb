@@ -13,6 +13,29 @@ Partial Public Class frmMain
     Dim STRETCHFACT As Double
     Dim HORZCNT As Short
     Dim VERTCNT As Short
+    Dim sUnits As String
+    Const OEMAPP As Boolean = False
+    Const sProfileName As String = ""
+    Const APPTITLE As String = "LEDToo6"
+    Const sROUNDTO As String = " (in "
+    ' Hole colours, circle (o) and text (t), as parallel lists of colour names.
+    Const sOColours As String = "Black,Red,Blue"
+    Const sTColours As String = "White,Yellow,White"
+    ' Element names in the settings file (LEDTool.xml); PGCOLOUR is the background colour the
+    ' window's double-click toggles.
+    Const PGCOLOUR As String = "Panel"
+    Const LCNGOFFSET As String = "LCNGOFFSET"
+    Const XDISTANCE As String = "XDISTANCE"
+    Const YDISTANCE As String = "YDISTANCE"
+    Const XBORDER As String = "XBORDER"
+    Const EPSH As String = "EPSH"
+    Const EPSV As String = "EPSV"
+    ' Attribute names of each hole shape (the children of the root's first child).
+    Const KEYSQUAREROTATOR As String = "size"
+    Const KEYCIRCLEROTATOR As String = "width"
+    Const KEYTEXTROTATOR As String = "height"
+    Const KEYENTRYCUTCUREVEWIDTH As String = "entrywidth"
+    Const KEYENTRYCUTEVEHEIGHT As String = "entryheight"
 #End Region
 #Region "declare form load event"
 
@@ -21,7 +44,7 @@ Partial Public Class frmMain
     ''' exception shows a message and skips every later step, so controls after the failing step
     ''' keep their designer values.
     ''' </summary>
-    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load, Me.MouseMove
+    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             'setup units
             Select Case CorelApp.ActiveDocument.Rulers.HUnits
@@ -33,22 +56,22 @@ Partial Public Class frmMain
                     MINCR = 0.025
                     MYUNIT = CorelDRAW.cdrUnit.cdrMillimeter
                 Case CorelDRAW.cdrUnit.cdrCentimeter
-                    sUnits = "inches"
+                    sUnits = "cm"
                     INCR = 0.1@
                     MINCR = 0.003
                     MYUNIT = CorelDRAW.cdrUnit.cdrCentimeter
                 Case CorelDRAW.cdrUnit.cdrMeter
-                    sUnits = "feet"
+                    sUnits = "m"
                     INCR = 0.001@
                     MINCR = 0.001
                     MYUNIT = CorelDRAW.cdrUnit.cdrMeter
                 Case CorelDRAW.cdrUnit.cdrInch
-                    sUnits = "points"
+                    sUnits = "inches"
                     INCR = 0.04@
                     MINCR = 0.001
                     MYUNIT = CorelDRAW.cdrUnit.cdrInch
                 Case CorelDRAW.cdrUnit.cdrFoot
-                    sUnits = "picas"
+                    sUnits = "feet"
                     INCR = 0.004@
                     MINCR = 0.001
                     MYUNIT = CorelDRAW.cdrUnit.cdrFoot
@@ -190,7 +213,7 @@ Partial Public Class frmMain
 #End Region
 #Region "routine to configure form controls - drill lacing tab"
 
-    Private Sub cmbDrillLacing_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbDrillLacing_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbDrillLacing.SelectedIndexChanged
         ' Index 0 ("Default") shows panel 1 and index 1 ("Custom") shows panel 2, matching the
         ' order the items are added on load. Any other index leaves both panels as they are.
         If cmbDrillLacing.SelectedIndex = 0 Then
@@ -203,7 +226,7 @@ Partial Public Class frmMain
         End If
     End Sub
     'enable/disable horizontal distance controls
-    Private Sub checkbox1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub checkbox1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkNoHDistance.CheckedChanged
         ' A checked box disables the entry/exit cut choice and the horizontal count and border.
         If chkNoHDistance.Checked = True Then
             cmbVCut.Enabled = False
@@ -216,7 +239,7 @@ Partial Public Class frmMain
         End If
     End Sub
     'Vertical distance check box
-    Private Sub chkNoVertDistance_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkNoVertDistance_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkNoVertDistance.CheckedChanged
         If chkNoVertDistance.Checked = True Then
             txtYDistance.Enabled = False
             ' While checked, Y mirrors X. It is copied here and again on every X change.
@@ -225,14 +248,14 @@ Partial Public Class frmMain
             txtYDistance.Enabled = True
         End If
     End Sub
-    Private Sub txtXDistance_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtXDistance_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtXDistance.ValueChanged
         If chkNoVertDistance.Checked = True Then
             txtYDistance.Value = txtXDistance.Value
         End If
 
     End Sub
     'hole center checkbox
-    Private Sub chkHoleCenter_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkHoleCenter_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkHoleCenter.CheckedChanged
         ' While checked, the hole centre mirrors the V-cut value. It is copied here and on each
         ' V-cut change.
         If chkHoleCenter.Checked = True Then
@@ -243,7 +266,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub txtVCCut_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtVCCut_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtVCut.ValueChanged
         If chkHoleCenter.Checked = True Then
             txtHoleCenter.Value = txtVCut.Value
         End If
@@ -256,7 +279,7 @@ Partial Public Class frmMain
     ''' others get SystemColors.Control and then UseVisualStyleBackColor = True. Setting BackColor
     ''' clears that flag, so this order makes them draw as normal buttons again.
     ''' </summary>
-    Private Sub btnVCut_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnVCut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnVCut.Click
         pnlVCutOptions.Visible = True
         pnlManualOptions.Visible = False
         pnlEllipseTaper.Visible = False
@@ -276,7 +299,7 @@ Partial Public Class frmMain
         btnEntryCut.UseVisualStyleBackColor = True
     End Sub
     'show sub panels
-    Private Sub btnManual_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnManual_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnManual.Click
         ' Manual opens a separate modeless form below the button instead of switching panels. X =
         ' form left + button left + panel left, and Y = form top + button bottom + 26. Example:
         ' form at (100,50), button left 20, panel left 10, button bottom 40 gives (130,116). The
@@ -291,7 +314,7 @@ Partial Public Class frmMain
         ManualCutForm.Left = CInt(FPosX + fpos + 0)
         ManualCutForm.Top = CInt(FPosy + rposy + 26)
     End Sub
-    Private Sub btnEllipseTaper_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnEllipseTaper_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEllipseTaper.Click
         pnlVCutOptions.Visible = False
         pnlManualOptions.Visible = False
         pnlEllipseTaper.Visible = True
@@ -311,7 +334,7 @@ Partial Public Class frmMain
         btnEntryCut.UseVisualStyleBackColor = True
     End Sub
 
-    Private Sub btnEntryExitCutter_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnEntryExitCutter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEntryExitCutter.Click
         pnlVCutOptions.Visible = False
         pnlManualOptions.Visible = False
         pnlEllipseTaper.Visible = False
@@ -335,7 +358,7 @@ Partial Public Class frmMain
 #Region "combobox event handlers"
 
     'set hole shape to selected item
-    Private Sub cmbHoleShape_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbHoleShape_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbHoleShape.SelectedIndexChanged
         Try
             'updates images
             XMLDOC.Load(XMLFULLPATH)
@@ -388,7 +411,7 @@ Partial Public Class frmMain
 
     End Sub
     'pick colours (circle and text) from config file
-    Private Sub cmbHoleClr_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbHoleClr_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbHoleClr.SelectedIndexChanged
         Dim lCol As Integer
         Dim sCol As String = sTColours
         lCol = cmbHoleClr.SelectedIndex
@@ -397,7 +420,7 @@ Partial Public Class frmMain
         pnlHoleColour.BackColor = System.Drawing.Color.FromName(Split(sCol, ",")(lCol))
     End Sub
     'set entry exit cut
-    Private Sub cmbHoleSize_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbHoleSize_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbHoleSize.SelectedIndexChanged
         Try
             Dim ech, ecw, eci, ecv As String
             ' The size index picks the matching entry in the entry-cut width and height lists, so
@@ -421,7 +444,7 @@ Partial Public Class frmMain
 #Region "field adn combo box report"
 
     'pop a window
-    Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         frmEdit.ShowDialog()
         frmEdit = Nothing
     End Sub

@@ -2621,6 +2621,674 @@ Partial Class frmMain
         Me.rdoYLib.TabIndex = 33
         Me.rdoYLib.Text = "values from Library"
         Me.rdoYLib.UseVisualStyleBackColor = True
+        Me.grbHoles = New System.Windows.Forms.GroupBox
+        Me.lblhole = New System.Windows.Forms.Label
+        Me.cmbHoleShape = New System.Windows.Forms.ComboBox
+        Me.btnEdit = New System.Windows.Forms.Button
+        Me.cmbHoleSize = New System.Windows.Forms.ComboBox
+        Me.cmbHoleClr = New System.Windows.Forms.ComboBox
+        Me.pnlHoleColour = New System.Windows.Forms.Panel
+        Me.lblCutout = New System.Windows.Forms.Label
+        Me.txtCutoutX = New System.Windows.Forms.NumericUpDown
+        Me.txtCutoutY = New System.Windows.Forms.NumericUpDown
+        '
+        'grbHoles
+        '
+        Me.grbHoles.Controls.Add(Me.txtCutoutY)
+        Me.grbHoles.Controls.Add(Me.txtCutoutX)
+        Me.grbHoles.Controls.Add(Me.lblCutout)
+        Me.grbHoles.Controls.Add(Me.pnlHoleColour)
+        Me.grbHoles.Controls.Add(Me.cmbHoleClr)
+        Me.grbHoles.Controls.Add(Me.cmbHoleSize)
+        Me.grbHoles.Controls.Add(Me.btnEdit)
+        Me.grbHoles.Controls.Add(Me.cmbHoleShape)
+        Me.grbHoles.Controls.Add(Me.lblhole)
+        Me.grbHoles.Name = "grbHoles"
+        Me.grbHoles.Size = New System.Drawing.Size(270, 148)
+        Me.grbHoles.TabStop = False
+        Me.grbHoles.Text = "Holes"
+        '
+        'lblhole
+        '
+        Me.lblhole.AutoSize = True
+        Me.lblhole.Location = New System.Drawing.Point(8, 18)
+        Me.lblhole.Name = "lblhole"
+        Me.lblhole.Size = New System.Drawing.Size(56, 13)
+        Me.lblhole.Text = "Shape"
+        '
+        'cmbHoleShape
+        '
+        Me.cmbHoleShape.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbHoleShape.Location = New System.Drawing.Point(70, 15)
+        Me.cmbHoleShape.Name = "cmbHoleShape"
+        Me.cmbHoleShape.Size = New System.Drawing.Size(120, 21)
+        '
+        'btnEdit
+        '
+        Me.btnEdit.Location = New System.Drawing.Point(196, 14)
+        Me.btnEdit.Name = "btnEdit"
+        Me.btnEdit.Size = New System.Drawing.Size(66, 23)
+        Me.btnEdit.Text = "Edit..."
+        Me.btnEdit.UseVisualStyleBackColor = True
+        '
+        'cmbHoleSize
+        '
+        Me.cmbHoleSize.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbHoleSize.Location = New System.Drawing.Point(70, 42)
+        Me.cmbHoleSize.Name = "cmbHoleSize"
+        Me.cmbHoleSize.Size = New System.Drawing.Size(120, 21)
+        '
+        'cmbHoleClr
+        '
+        Me.cmbHoleClr.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbHoleClr.Location = New System.Drawing.Point(70, 69)
+        Me.cmbHoleClr.Name = "cmbHoleClr"
+        Me.cmbHoleClr.Size = New System.Drawing.Size(120, 21)
+        '
+        'pnlHoleColour
+        '
+        Me.pnlHoleColour.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.pnlHoleColour.Location = New System.Drawing.Point(196, 69)
+        Me.pnlHoleColour.Name = "pnlHoleColour"
+        Me.pnlHoleColour.Size = New System.Drawing.Size(21, 21)
+        '
+        'lblCutout
+        '
+        Me.lblCutout.AutoSize = True
+        Me.lblCutout.Location = New System.Drawing.Point(8, 98)
+        Me.lblCutout.Name = "lblCutout"
+        Me.lblCutout.Size = New System.Drawing.Size(62, 13)
+        Me.lblCutout.Text = "Cutout size"
+        '
+        'txtCutoutX
+        '
+        Me.txtCutoutX.DecimalPlaces = 3
+        Me.txtCutoutX.Location = New System.Drawing.Point(8, 116)
+        Me.txtCutoutX.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtCutoutX.Name = "txtCutoutX"
+        Me.txtCutoutX.Size = New System.Drawing.Size(70, 21)
+        '
+        'txtCutoutY
+        '
+        Me.txtCutoutY.DecimalPlaces = 3
+        Me.txtCutoutY.Location = New System.Drawing.Point(84, 116)
+        Me.txtCutoutY.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtCutoutY.Name = "txtCutoutY"
+        Me.txtCutoutY.Size = New System.Drawing.Size(70, 21)
+        Me.pnlTools.Controls.Add(Me.grbHoles)
+        Me.grbDrillLacing = New System.Windows.Forms.GroupBox
+        Me.cmbDrillLacing = New System.Windows.Forms.ComboBox
+        Me.lblRoundTo = New System.Windows.Forms.Label
+        Me.chkNoHDistance = New System.Windows.Forms.CheckBox
+        Me.chkNoVertDistance = New System.Windows.Forms.CheckBox
+        Me.pnlDrillLacing1 = New System.Windows.Forms.Panel
+        Me.txtXDistance = New System.Windows.Forms.NumericUpDown
+        Me.lblUnits1 = New System.Windows.Forms.Label
+        Me.txtYDistance = New System.Windows.Forms.NumericUpDown
+        Me.lblUnits2 = New System.Windows.Forms.Label
+        Me.txtHTimes = New System.Windows.Forms.NumericUpDown
+        Me.txtXHorzBorder = New System.Windows.Forms.NumericUpDown
+        Me.lblUnits4 = New System.Windows.Forms.Label
+        Me.txtEpsH = New System.Windows.Forms.NumericUpDown
+        Me.txtEpsV = New System.Windows.Forms.NumericUpDown
+        Me.lblDrillLacing = New System.Windows.Forms.Label
+        Me.pnlDrillLacing2 = New System.Windows.Forms.Panel
+        Me.txtXDistance2 = New System.Windows.Forms.NumericUpDown
+        Me.lblUnits5 = New System.Windows.Forms.Label
+        Me.txtXDistance3 = New System.Windows.Forms.NumericUpDown
+        Me.lblUnits7 = New System.Windows.Forms.Label
+        Me.txtXDistance4 = New System.Windows.Forms.NumericUpDown
+        Me.lblUnits8 = New System.Windows.Forms.Label
+        Me.txtYDistance2 = New System.Windows.Forms.NumericUpDown
+        Me.lblUnits9 = New System.Windows.Forms.Label
+        Me.txtYDistance3 = New System.Windows.Forms.NumericUpDown
+        Me.lblUnits10 = New System.Windows.Forms.Label
+        Me.txtBorder2 = New System.Windows.Forms.NumericUpDown
+        Me.lblUnits13 = New System.Windows.Forms.Label
+        Me.txtBorder3 = New System.Windows.Forms.NumericUpDown
+        Me.lblUnits14 = New System.Windows.Forms.Label
+        Me.txtBorder4 = New System.Windows.Forms.NumericUpDown
+        Me.txtBorder5 = New System.Windows.Forms.NumericUpDown
+        Me.txtBorder6 = New System.Windows.Forms.NumericUpDown
+        '
+        'grbDrillLacing
+        '
+        Me.grbDrillLacing.Controls.Add(Me.pnlDrillLacing2)
+        Me.grbDrillLacing.Controls.Add(Me.pnlDrillLacing1)
+        Me.grbDrillLacing.Controls.Add(Me.chkNoVertDistance)
+        Me.grbDrillLacing.Controls.Add(Me.chkNoHDistance)
+        Me.grbDrillLacing.Controls.Add(Me.lblRoundTo)
+        Me.grbDrillLacing.Controls.Add(Me.cmbDrillLacing)
+        Me.grbDrillLacing.Name = "grbDrillLacing"
+        Me.grbDrillLacing.Size = New System.Drawing.Size(270, 246)
+        Me.grbDrillLacing.TabStop = False
+        Me.grbDrillLacing.Text = "Drill lacing"
+        '
+        'cmbDrillLacing
+        '
+        Me.cmbDrillLacing.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbDrillLacing.Location = New System.Drawing.Point(8, 15)
+        Me.cmbDrillLacing.Name = "cmbDrillLacing"
+        Me.cmbDrillLacing.Size = New System.Drawing.Size(100, 21)
+        '
+        'lblRoundTo
+        '
+        Me.lblRoundTo.AutoSize = True
+        Me.lblRoundTo.Location = New System.Drawing.Point(116, 18)
+        Me.lblRoundTo.Name = "lblRoundTo"
+        Me.lblRoundTo.Size = New System.Drawing.Size(23, 13)
+        Me.lblRoundTo.Text = "mm"
+        '
+        'chkNoHDistance
+        '
+        Me.chkNoHDistance.AutoSize = True
+        Me.chkNoHDistance.Location = New System.Drawing.Point(8, 44)
+        Me.chkNoHDistance.Name = "chkNoHDistance"
+        Me.chkNoHDistance.Size = New System.Drawing.Size(120, 17)
+        Me.chkNoHDistance.Text = "No horiz. distance"
+        Me.chkNoHDistance.UseVisualStyleBackColor = True
+        '
+        'chkNoVertDistance
+        '
+        Me.chkNoVertDistance.AutoSize = True
+        Me.chkNoVertDistance.Location = New System.Drawing.Point(136, 44)
+        Me.chkNoVertDistance.Name = "chkNoVertDistance"
+        Me.chkNoVertDistance.Size = New System.Drawing.Size(120, 17)
+        Me.chkNoVertDistance.Text = "Y same as X"
+        Me.chkNoVertDistance.UseVisualStyleBackColor = True
+        '
+        'pnlDrillLacing1
+        '
+        Me.pnlDrillLacing1.Controls.Add(Me.lblDrillLacing)
+        Me.pnlDrillLacing1.Controls.Add(Me.txtEpsV)
+        Me.pnlDrillLacing1.Controls.Add(Me.txtEpsH)
+        Me.pnlDrillLacing1.Controls.Add(Me.lblUnits4)
+        Me.pnlDrillLacing1.Controls.Add(Me.txtXHorzBorder)
+        Me.pnlDrillLacing1.Controls.Add(Me.txtHTimes)
+        Me.pnlDrillLacing1.Controls.Add(Me.lblUnits2)
+        Me.pnlDrillLacing1.Controls.Add(Me.txtYDistance)
+        Me.pnlDrillLacing1.Controls.Add(Me.lblUnits1)
+        Me.pnlDrillLacing1.Controls.Add(Me.txtXDistance)
+        Me.pnlDrillLacing1.Location = New System.Drawing.Point(3, 66)
+        Me.pnlDrillLacing1.Name = "pnlDrillLacing1"
+        Me.pnlDrillLacing1.Size = New System.Drawing.Size(264, 84)
+        '
+        'txtXDistance
+        '
+        Me.txtXDistance.DecimalPlaces = 3
+        Me.txtXDistance.Location = New System.Drawing.Point(5, 3)
+        Me.txtXDistance.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtXDistance.Name = "txtXDistance"
+        Me.txtXDistance.Size = New System.Drawing.Size(70, 21)
+        '
+        'lblUnits1
+        '
+        Me.lblUnits1.AutoSize = True
+        Me.lblUnits1.Location = New System.Drawing.Point(80, 5)
+        Me.lblUnits1.Name = "lblUnits1"
+        Me.lblUnits1.Size = New System.Drawing.Size(23, 13)
+        Me.lblUnits1.Text = "mm"
+        '
+        'txtYDistance
+        '
+        Me.txtYDistance.DecimalPlaces = 3
+        Me.txtYDistance.Location = New System.Drawing.Point(130, 3)
+        Me.txtYDistance.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtYDistance.Name = "txtYDistance"
+        Me.txtYDistance.Size = New System.Drawing.Size(70, 21)
+        '
+        'lblUnits2
+        '
+        Me.lblUnits2.AutoSize = True
+        Me.lblUnits2.Location = New System.Drawing.Point(205, 5)
+        Me.lblUnits2.Name = "lblUnits2"
+        Me.lblUnits2.Size = New System.Drawing.Size(23, 13)
+        Me.lblUnits2.Text = "mm"
+        '
+        'txtHTimes
+        '
+        Me.txtHTimes.DecimalPlaces = 0
+        Me.txtHTimes.Location = New System.Drawing.Point(5, 30)
+        Me.txtHTimes.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtHTimes.Name = "txtHTimes"
+        Me.txtHTimes.Size = New System.Drawing.Size(70, 21)
+        '
+        'txtXHorzBorder
+        '
+        Me.txtXHorzBorder.DecimalPlaces = 3
+        Me.txtXHorzBorder.Location = New System.Drawing.Point(130, 30)
+        Me.txtXHorzBorder.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtXHorzBorder.Name = "txtXHorzBorder"
+        Me.txtXHorzBorder.Size = New System.Drawing.Size(70, 21)
+        '
+        'lblUnits4
+        '
+        Me.lblUnits4.AutoSize = True
+        Me.lblUnits4.Location = New System.Drawing.Point(205, 32)
+        Me.lblUnits4.Name = "lblUnits4"
+        Me.lblUnits4.Size = New System.Drawing.Size(23, 13)
+        Me.lblUnits4.Text = "mm"
+        '
+        'txtEpsH
+        '
+        Me.txtEpsH.DecimalPlaces = 3
+        Me.txtEpsH.Location = New System.Drawing.Point(5, 57)
+        Me.txtEpsH.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtEpsH.Name = "txtEpsH"
+        Me.txtEpsH.Size = New System.Drawing.Size(70, 21)
+        '
+        'txtEpsV
+        '
+        Me.txtEpsV.DecimalPlaces = 3
+        Me.txtEpsV.Location = New System.Drawing.Point(130, 57)
+        Me.txtEpsV.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtEpsV.Name = "txtEpsV"
+        Me.txtEpsV.Size = New System.Drawing.Size(70, 21)
+        '
+        'lblDrillLacing
+        '
+        Me.lblDrillLacing.AutoSize = True
+        Me.lblDrillLacing.Location = New System.Drawing.Point(205, 59)
+        Me.lblDrillLacing.Name = "lblDrillLacing"
+        Me.lblDrillLacing.Size = New System.Drawing.Size(23, 13)
+        Me.lblDrillLacing.Text = "mm"
+        '
+        'pnlDrillLacing2
+        '
+        Me.pnlDrillLacing2.Controls.Add(Me.txtBorder6)
+        Me.pnlDrillLacing2.Controls.Add(Me.txtBorder5)
+        Me.pnlDrillLacing2.Controls.Add(Me.txtBorder4)
+        Me.pnlDrillLacing2.Controls.Add(Me.lblUnits14)
+        Me.pnlDrillLacing2.Controls.Add(Me.txtBorder3)
+        Me.pnlDrillLacing2.Controls.Add(Me.lblUnits13)
+        Me.pnlDrillLacing2.Controls.Add(Me.txtBorder2)
+        Me.pnlDrillLacing2.Controls.Add(Me.lblUnits10)
+        Me.pnlDrillLacing2.Controls.Add(Me.txtYDistance3)
+        Me.pnlDrillLacing2.Controls.Add(Me.lblUnits9)
+        Me.pnlDrillLacing2.Controls.Add(Me.txtYDistance2)
+        Me.pnlDrillLacing2.Controls.Add(Me.lblUnits8)
+        Me.pnlDrillLacing2.Controls.Add(Me.txtXDistance4)
+        Me.pnlDrillLacing2.Controls.Add(Me.lblUnits7)
+        Me.pnlDrillLacing2.Controls.Add(Me.txtXDistance3)
+        Me.pnlDrillLacing2.Controls.Add(Me.lblUnits5)
+        Me.pnlDrillLacing2.Controls.Add(Me.txtXDistance2)
+        Me.pnlDrillLacing2.Location = New System.Drawing.Point(3, 66)
+        Me.pnlDrillLacing2.Name = "pnlDrillLacing2"
+        Me.pnlDrillLacing2.Size = New System.Drawing.Size(264, 165)
+        Me.pnlDrillLacing2.Visible = False
+        '
+        'txtXDistance2
+        '
+        Me.txtXDistance2.DecimalPlaces = 3
+        Me.txtXDistance2.Location = New System.Drawing.Point(5, 3)
+        Me.txtXDistance2.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtXDistance2.Name = "txtXDistance2"
+        Me.txtXDistance2.Size = New System.Drawing.Size(70, 21)
+        '
+        'lblUnits5
+        '
+        Me.lblUnits5.AutoSize = True
+        Me.lblUnits5.Location = New System.Drawing.Point(80, 5)
+        Me.lblUnits5.Name = "lblUnits5"
+        Me.lblUnits5.Size = New System.Drawing.Size(23, 13)
+        Me.lblUnits5.Text = "mm"
+        '
+        'txtXDistance3
+        '
+        Me.txtXDistance3.DecimalPlaces = 3
+        Me.txtXDistance3.Location = New System.Drawing.Point(130, 3)
+        Me.txtXDistance3.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtXDistance3.Name = "txtXDistance3"
+        Me.txtXDistance3.Size = New System.Drawing.Size(70, 21)
+        '
+        'lblUnits7
+        '
+        Me.lblUnits7.AutoSize = True
+        Me.lblUnits7.Location = New System.Drawing.Point(205, 5)
+        Me.lblUnits7.Name = "lblUnits7"
+        Me.lblUnits7.Size = New System.Drawing.Size(23, 13)
+        Me.lblUnits7.Text = "mm"
+        '
+        'txtXDistance4
+        '
+        Me.txtXDistance4.DecimalPlaces = 3
+        Me.txtXDistance4.Location = New System.Drawing.Point(5, 30)
+        Me.txtXDistance4.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtXDistance4.Name = "txtXDistance4"
+        Me.txtXDistance4.Size = New System.Drawing.Size(70, 21)
+        '
+        'lblUnits8
+        '
+        Me.lblUnits8.AutoSize = True
+        Me.lblUnits8.Location = New System.Drawing.Point(80, 32)
+        Me.lblUnits8.Name = "lblUnits8"
+        Me.lblUnits8.Size = New System.Drawing.Size(23, 13)
+        Me.lblUnits8.Text = "mm"
+        '
+        'txtYDistance2
+        '
+        Me.txtYDistance2.DecimalPlaces = 3
+        Me.txtYDistance2.Location = New System.Drawing.Point(130, 30)
+        Me.txtYDistance2.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtYDistance2.Name = "txtYDistance2"
+        Me.txtYDistance2.Size = New System.Drawing.Size(70, 21)
+        '
+        'lblUnits9
+        '
+        Me.lblUnits9.AutoSize = True
+        Me.lblUnits9.Location = New System.Drawing.Point(205, 32)
+        Me.lblUnits9.Name = "lblUnits9"
+        Me.lblUnits9.Size = New System.Drawing.Size(23, 13)
+        Me.lblUnits9.Text = "mm"
+        '
+        'txtYDistance3
+        '
+        Me.txtYDistance3.DecimalPlaces = 3
+        Me.txtYDistance3.Location = New System.Drawing.Point(5, 57)
+        Me.txtYDistance3.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtYDistance3.Name = "txtYDistance3"
+        Me.txtYDistance3.Size = New System.Drawing.Size(70, 21)
+        '
+        'lblUnits10
+        '
+        Me.lblUnits10.AutoSize = True
+        Me.lblUnits10.Location = New System.Drawing.Point(80, 59)
+        Me.lblUnits10.Name = "lblUnits10"
+        Me.lblUnits10.Size = New System.Drawing.Size(23, 13)
+        Me.lblUnits10.Text = "mm"
+        '
+        'txtBorder2
+        '
+        Me.txtBorder2.DecimalPlaces = 3
+        Me.txtBorder2.Location = New System.Drawing.Point(130, 57)
+        Me.txtBorder2.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtBorder2.Name = "txtBorder2"
+        Me.txtBorder2.Size = New System.Drawing.Size(70, 21)
+        '
+        'lblUnits13
+        '
+        Me.lblUnits13.AutoSize = True
+        Me.lblUnits13.Location = New System.Drawing.Point(205, 59)
+        Me.lblUnits13.Name = "lblUnits13"
+        Me.lblUnits13.Size = New System.Drawing.Size(23, 13)
+        Me.lblUnits13.Text = "mm"
+        '
+        'txtBorder3
+        '
+        Me.txtBorder3.DecimalPlaces = 3
+        Me.txtBorder3.Location = New System.Drawing.Point(5, 84)
+        Me.txtBorder3.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtBorder3.Name = "txtBorder3"
+        Me.txtBorder3.Size = New System.Drawing.Size(70, 21)
+        '
+        'lblUnits14
+        '
+        Me.lblUnits14.AutoSize = True
+        Me.lblUnits14.Location = New System.Drawing.Point(80, 86)
+        Me.lblUnits14.Name = "lblUnits14"
+        Me.lblUnits14.Size = New System.Drawing.Size(23, 13)
+        Me.lblUnits14.Text = "mm"
+        '
+        'txtBorder4
+        '
+        Me.txtBorder4.DecimalPlaces = 3
+        Me.txtBorder4.Location = New System.Drawing.Point(130, 84)
+        Me.txtBorder4.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtBorder4.Name = "txtBorder4"
+        Me.txtBorder4.Size = New System.Drawing.Size(70, 21)
+        '
+        'txtBorder5
+        '
+        Me.txtBorder5.DecimalPlaces = 3
+        Me.txtBorder5.Location = New System.Drawing.Point(5, 111)
+        Me.txtBorder5.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtBorder5.Name = "txtBorder5"
+        Me.txtBorder5.Size = New System.Drawing.Size(70, 21)
+        '
+        'txtBorder6
+        '
+        Me.txtBorder6.DecimalPlaces = 3
+        Me.txtBorder6.Location = New System.Drawing.Point(130, 111)
+        Me.txtBorder6.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtBorder6.Name = "txtBorder6"
+        Me.txtBorder6.Size = New System.Drawing.Size(70, 21)
+        Me.pnlTools.Controls.Add(Me.grbDrillLacing)
+        Me.grbVCut = New System.Windows.Forms.GroupBox
+        Me.cmbVCut = New System.Windows.Forms.ComboBox
+        Me.btnVCut = New System.Windows.Forms.Button
+        Me.btnManual = New System.Windows.Forms.Button
+        Me.btnEllipseTaper = New System.Windows.Forms.Button
+        Me.btnEntryExitCutter = New System.Windows.Forms.Button
+        Me.btnEntryCut = New System.Windows.Forms.Button
+        Me.pnlVCutOptions = New System.Windows.Forms.Panel
+        Me.txtVCut = New System.Windows.Forms.NumericUpDown
+        Me.lblVCuts = New System.Windows.Forms.Label
+        Me.chkHoleCenter = New System.Windows.Forms.CheckBox
+        Me.txtHoleCenter = New System.Windows.Forms.NumericUpDown
+        Me.lblHoleCenters = New System.Windows.Forms.Label
+        Me.pnlManualOptions = New System.Windows.Forms.Panel
+        Me.pnlEllipseTaper = New System.Windows.Forms.Panel
+        Me.txtobjheight = New System.Windows.Forms.NumericUpDown
+        Me.lblObjectHeight = New System.Windows.Forms.Label
+        Me.lblEllipseTaperLabel = New System.Windows.Forms.Label
+        Me.pnlEntryExitCutter = New System.Windows.Forms.Panel
+        Me.txtEntryCutWidth = New System.Windows.Forms.TextBox
+        Me.txtEntryCutHeight = New System.Windows.Forms.TextBox
+        Me.pnlEntryCut = New System.Windows.Forms.Panel
+        Me.pnlExitCut = New System.Windows.Forms.Panel
+        Me.pnlLeadIn = New System.Windows.Forms.Panel
+        Me.pnlLeadOut = New System.Windows.Forms.Panel
+        '
+        'grbVCut
+        '
+        Me.grbVCut.Controls.Add(Me.pnlLeadOut)
+        Me.grbVCut.Controls.Add(Me.pnlLeadIn)
+        Me.grbVCut.Controls.Add(Me.pnlExitCut)
+        Me.grbVCut.Controls.Add(Me.pnlEntryCut)
+        Me.grbVCut.Controls.Add(Me.pnlEntryExitCutter)
+        Me.grbVCut.Controls.Add(Me.pnlEllipseTaper)
+        Me.grbVCut.Controls.Add(Me.pnlManualOptions)
+        Me.grbVCut.Controls.Add(Me.pnlVCutOptions)
+        Me.grbVCut.Controls.Add(Me.btnEntryCut)
+        Me.grbVCut.Controls.Add(Me.btnEntryExitCutter)
+        Me.grbVCut.Controls.Add(Me.btnEllipseTaper)
+        Me.grbVCut.Controls.Add(Me.btnManual)
+        Me.grbVCut.Controls.Add(Me.btnVCut)
+        Me.grbVCut.Controls.Add(Me.cmbVCut)
+        Me.grbVCut.Name = "grbVCut"
+        Me.grbVCut.Size = New System.Drawing.Size(270, 172)
+        Me.grbVCut.TabStop = False
+        Me.grbVCut.Text = "Entry/exit cuts"
+        '
+        'cmbVCut
+        '
+        Me.cmbVCut.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbVCut.Location = New System.Drawing.Point(8, 15)
+        Me.cmbVCut.Name = "cmbVCut"
+        Me.cmbVCut.Size = New System.Drawing.Size(100, 21)
+        '
+        'btnVCut
+        '
+        Me.btnVCut.Location = New System.Drawing.Point(8, 42)
+        Me.btnVCut.Name = "btnVCut"
+        Me.btnVCut.Size = New System.Drawing.Size(50, 23)
+        Me.btnVCut.Text = "V-cut"
+        Me.btnVCut.UseVisualStyleBackColor = True
+        '
+        'btnManual
+        '
+        Me.btnManual.Location = New System.Drawing.Point(59, 42)
+        Me.btnManual.Name = "btnManual"
+        Me.btnManual.Size = New System.Drawing.Size(50, 23)
+        Me.btnManual.Text = "Manual"
+        Me.btnManual.UseVisualStyleBackColor = True
+        '
+        'btnEllipseTaper
+        '
+        Me.btnEllipseTaper.Location = New System.Drawing.Point(110, 42)
+        Me.btnEllipseTaper.Name = "btnEllipseTaper"
+        Me.btnEllipseTaper.Size = New System.Drawing.Size(50, 23)
+        Me.btnEllipseTaper.Text = "Ellipse"
+        Me.btnEllipseTaper.UseVisualStyleBackColor = True
+        '
+        'btnEntryExitCutter
+        '
+        Me.btnEntryExitCutter.Location = New System.Drawing.Point(161, 42)
+        Me.btnEntryExitCutter.Name = "btnEntryExitCutter"
+        Me.btnEntryExitCutter.Size = New System.Drawing.Size(50, 23)
+        Me.btnEntryExitCutter.Text = "Cutter"
+        Me.btnEntryExitCutter.UseVisualStyleBackColor = True
+        '
+        'btnEntryCut
+        '
+        Me.btnEntryCut.Location = New System.Drawing.Point(212, 42)
+        Me.btnEntryCut.Name = "btnEntryCut"
+        Me.btnEntryCut.Size = New System.Drawing.Size(50, 23)
+        Me.btnEntryCut.Text = "Entry"
+        Me.btnEntryCut.UseVisualStyleBackColor = True
+        '
+        'pnlVCutOptions
+        '
+        Me.pnlVCutOptions.Controls.Add(Me.lblHoleCenters)
+        Me.pnlVCutOptions.Controls.Add(Me.txtHoleCenter)
+        Me.pnlVCutOptions.Controls.Add(Me.chkHoleCenter)
+        Me.pnlVCutOptions.Controls.Add(Me.lblVCuts)
+        Me.pnlVCutOptions.Controls.Add(Me.txtVCut)
+        Me.pnlVCutOptions.Location = New System.Drawing.Point(3, 70)
+        Me.pnlVCutOptions.Name = "pnlVCutOptions"
+        Me.pnlVCutOptions.Size = New System.Drawing.Size(264, 95)
+        '
+        'txtVCut
+        '
+        Me.txtVCut.DecimalPlaces = 3
+        Me.txtVCut.Location = New System.Drawing.Point(5, 3)
+        Me.txtVCut.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtVCut.Name = "txtVCut"
+        Me.txtVCut.Size = New System.Drawing.Size(70, 21)
+        '
+        'lblVCuts
+        '
+        Me.lblVCuts.AutoSize = True
+        Me.lblVCuts.Location = New System.Drawing.Point(80, 5)
+        Me.lblVCuts.Name = "lblVCuts"
+        Me.lblVCuts.Size = New System.Drawing.Size(23, 13)
+        Me.lblVCuts.Text = "mm"
+        '
+        'chkHoleCenter
+        '
+        Me.chkHoleCenter.AutoSize = True
+        Me.chkHoleCenter.Location = New System.Drawing.Point(5, 32)
+        Me.chkHoleCenter.Name = "chkHoleCenter"
+        Me.chkHoleCenter.Size = New System.Drawing.Size(120, 17)
+        Me.chkHoleCenter.Text = "Hole centre = V-cut"
+        Me.chkHoleCenter.UseVisualStyleBackColor = True
+        '
+        'txtHoleCenter
+        '
+        Me.txtHoleCenter.DecimalPlaces = 3
+        Me.txtHoleCenter.Location = New System.Drawing.Point(130, 30)
+        Me.txtHoleCenter.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtHoleCenter.Name = "txtHoleCenter"
+        Me.txtHoleCenter.Size = New System.Drawing.Size(70, 21)
+        '
+        'lblHoleCenters
+        '
+        Me.lblHoleCenters.AutoSize = True
+        Me.lblHoleCenters.Location = New System.Drawing.Point(205, 32)
+        Me.lblHoleCenters.Name = "lblHoleCenters"
+        Me.lblHoleCenters.Size = New System.Drawing.Size(23, 13)
+        Me.lblHoleCenters.Text = "mm"
+        '
+        'pnlManualOptions
+        '
+        Me.pnlManualOptions.Location = New System.Drawing.Point(3, 70)
+        Me.pnlManualOptions.Name = "pnlManualOptions"
+        Me.pnlManualOptions.Size = New System.Drawing.Size(264, 95)
+        Me.pnlManualOptions.Visible = False
+        '
+        'pnlEllipseTaper
+        '
+        Me.pnlEllipseTaper.Controls.Add(Me.lblEllipseTaperLabel)
+        Me.pnlEllipseTaper.Controls.Add(Me.lblObjectHeight)
+        Me.pnlEllipseTaper.Controls.Add(Me.txtobjheight)
+        Me.pnlEllipseTaper.Location = New System.Drawing.Point(3, 70)
+        Me.pnlEllipseTaper.Name = "pnlEllipseTaper"
+        Me.pnlEllipseTaper.Size = New System.Drawing.Size(264, 95)
+        Me.pnlEllipseTaper.Visible = False
+        '
+        'txtobjheight
+        '
+        Me.txtobjheight.DecimalPlaces = 3
+        Me.txtobjheight.Location = New System.Drawing.Point(5, 3)
+        Me.txtobjheight.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        Me.txtobjheight.Name = "txtobjheight"
+        Me.txtobjheight.Size = New System.Drawing.Size(70, 21)
+        '
+        'lblObjectHeight
+        '
+        Me.lblObjectHeight.AutoSize = True
+        Me.lblObjectHeight.Location = New System.Drawing.Point(80, 5)
+        Me.lblObjectHeight.Name = "lblObjectHeight"
+        Me.lblObjectHeight.Size = New System.Drawing.Size(23, 13)
+        Me.lblObjectHeight.Text = "mm"
+        '
+        'lblEllipseTaperLabel
+        '
+        Me.lblEllipseTaperLabel.AutoSize = True
+        Me.lblEllipseTaperLabel.Location = New System.Drawing.Point(130, 5)
+        Me.lblEllipseTaperLabel.Name = "lblEllipseTaperLabel"
+        Me.lblEllipseTaperLabel.Size = New System.Drawing.Size(23, 13)
+        Me.lblEllipseTaperLabel.Text = "mm"
+        '
+        'pnlEntryExitCutter
+        '
+        Me.pnlEntryExitCutter.Controls.Add(Me.txtEntryCutHeight)
+        Me.pnlEntryExitCutter.Controls.Add(Me.txtEntryCutWidth)
+        Me.pnlEntryExitCutter.Location = New System.Drawing.Point(3, 70)
+        Me.pnlEntryExitCutter.Name = "pnlEntryExitCutter"
+        Me.pnlEntryExitCutter.Size = New System.Drawing.Size(264, 95)
+        Me.pnlEntryExitCutter.Visible = False
+        '
+        'txtEntryCutWidth
+        '
+        Me.txtEntryCutWidth.Location = New System.Drawing.Point(5, 3)
+        Me.txtEntryCutWidth.Name = "txtEntryCutWidth"
+        Me.txtEntryCutWidth.Size = New System.Drawing.Size(70, 21)
+        '
+        'txtEntryCutHeight
+        '
+        Me.txtEntryCutHeight.Location = New System.Drawing.Point(80, 3)
+        Me.txtEntryCutHeight.Name = "txtEntryCutHeight"
+        Me.txtEntryCutHeight.Size = New System.Drawing.Size(70, 21)
+        '
+        'pnlEntryCut
+        '
+        Me.pnlEntryCut.Location = New System.Drawing.Point(3, 70)
+        Me.pnlEntryCut.Name = "pnlEntryCut"
+        Me.pnlEntryCut.Size = New System.Drawing.Size(264, 95)
+        Me.pnlEntryCut.Visible = False
+        '
+        'pnlExitCut
+        '
+        Me.pnlExitCut.Location = New System.Drawing.Point(3, 70)
+        Me.pnlExitCut.Name = "pnlExitCut"
+        Me.pnlExitCut.Size = New System.Drawing.Size(264, 95)
+        Me.pnlExitCut.Visible = False
+        '
+        'pnlLeadIn
+        '
+        Me.pnlLeadIn.Location = New System.Drawing.Point(3, 70)
+        Me.pnlLeadIn.Name = "pnlLeadIn"
+        Me.pnlLeadIn.Size = New System.Drawing.Size(264, 95)
+        Me.pnlLeadIn.Visible = False
+        '
+        'pnlLeadOut
+        '
+        Me.pnlLeadOut.Location = New System.Drawing.Point(3, 70)
+        Me.pnlLeadOut.Name = "pnlLeadOut"
+        Me.pnlLeadOut.Size = New System.Drawing.Size(264, 95)
+        Me.pnlLeadOut.Visible = False
+        Me.pnlTools.Controls.Add(Me.grbVCut)
         '
         'pnlTools
         '

@@ -248,6 +248,75 @@ Partial Public Class frmMain
     Friend WithEvents CheckBox39 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox38 As System.Windows.Forms.CheckBox
     Friend WithEvents pnlTools As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents grbHoles As System.Windows.Forms.GroupBox
+    Friend WithEvents lblhole As System.Windows.Forms.Label
+    Friend WithEvents cmbHoleShape As System.Windows.Forms.ComboBox
+    Friend WithEvents btnEdit As System.Windows.Forms.Button
+    Friend WithEvents cmbHoleSize As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbHoleClr As System.Windows.Forms.ComboBox
+    Friend WithEvents pnlHoleColour As System.Windows.Forms.Panel
+    Friend WithEvents lblCutout As System.Windows.Forms.Label
+    Friend WithEvents txtCutoutX As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtCutoutY As System.Windows.Forms.NumericUpDown
+    Friend WithEvents grbDrillLacing As System.Windows.Forms.GroupBox
+    Friend WithEvents cmbDrillLacing As System.Windows.Forms.ComboBox
+    Friend WithEvents lblRoundTo As System.Windows.Forms.Label
+    Friend WithEvents chkNoHDistance As System.Windows.Forms.CheckBox
+    Friend WithEvents chkNoVertDistance As System.Windows.Forms.CheckBox
+    Friend WithEvents pnlDrillLacing1 As System.Windows.Forms.Panel
+    Friend WithEvents txtXDistance As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblUnits1 As System.Windows.Forms.Label
+    Friend WithEvents txtYDistance As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblUnits2 As System.Windows.Forms.Label
+    Friend WithEvents txtHTimes As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtXHorzBorder As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblUnits4 As System.Windows.Forms.Label
+    Friend WithEvents txtEpsH As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtEpsV As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblDrillLacing As System.Windows.Forms.Label
+    Friend WithEvents pnlDrillLacing2 As System.Windows.Forms.Panel
+    Friend WithEvents txtXDistance2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblUnits5 As System.Windows.Forms.Label
+    Friend WithEvents txtXDistance3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblUnits7 As System.Windows.Forms.Label
+    Friend WithEvents txtXDistance4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblUnits8 As System.Windows.Forms.Label
+    Friend WithEvents txtYDistance2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblUnits9 As System.Windows.Forms.Label
+    Friend WithEvents txtYDistance3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblUnits10 As System.Windows.Forms.Label
+    Friend WithEvents txtBorder2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblUnits13 As System.Windows.Forms.Label
+    Friend WithEvents txtBorder3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblUnits14 As System.Windows.Forms.Label
+    Friend WithEvents txtBorder4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtBorder5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtBorder6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents grbVCut As System.Windows.Forms.GroupBox
+    Friend WithEvents cmbVCut As System.Windows.Forms.ComboBox
+    Friend WithEvents btnVCut As System.Windows.Forms.Button
+    Friend WithEvents btnManual As System.Windows.Forms.Button
+    Friend WithEvents btnEllipseTaper As System.Windows.Forms.Button
+    Friend WithEvents btnEntryExitCutter As System.Windows.Forms.Button
+    Friend WithEvents btnEntryCut As System.Windows.Forms.Button
+    Friend WithEvents pnlVCutOptions As System.Windows.Forms.Panel
+    Friend WithEvents txtVCut As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblVCuts As System.Windows.Forms.Label
+    Friend WithEvents chkHoleCenter As System.Windows.Forms.CheckBox
+    Friend WithEvents txtHoleCenter As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblHoleCenters As System.Windows.Forms.Label
+    Friend WithEvents pnlManualOptions As System.Windows.Forms.Panel
+    Friend WithEvents pnlEllipseTaper As System.Windows.Forms.Panel
+    Friend WithEvents txtobjheight As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblObjectHeight As System.Windows.Forms.Label
+    Friend WithEvents lblEllipseTaperLabel As System.Windows.Forms.Label
+    Friend WithEvents pnlEntryExitCutter As System.Windows.Forms.Panel
+    Friend WithEvents txtEntryCutWidth As System.Windows.Forms.TextBox
+    Friend WithEvents txtEntryCutHeight As System.Windows.Forms.TextBox
+    Friend WithEvents pnlEntryCut As System.Windows.Forms.Panel
+    Friend WithEvents pnlExitCut As System.Windows.Forms.Panel
+    Friend WithEvents pnlLeadIn As System.Windows.Forms.Panel
+    Friend WithEvents pnlLeadOut As System.Windows.Forms.Panel
     Friend WithEvents cmdb_Zero As System.Windows.Forms.GroupBox
     Friend WithEvents cmdb_Z18S As System.Windows.Forms.Button
     Friend WithEvents lbl_ZeroF As System.Windows.Forms.Label
@@ -469,6 +538,7 @@ Partial Public Class frmMain
         InitializeComponent()
         settingsXml.Load(settingsPath)
         e_Form = settingsXml : dosya_xml = settingsPath
+        XMLDOC = settingsXml : XMLFULLPATH = settingsPath
     End Sub
 
 End Class
