@@ -70,4 +70,31 @@ Module a
     Public Function ag(ByVal value As String) As String
         Return value.Replace(Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, ".")
     End Function
+
+    ''' <summary>Names the files give the working unit: each reads and writes ab.</summary>
+    Public Property MYUNIT As CorelDRAW.cdrUnit
+        Get
+            Return ab
+        End Get
+        Set(ByVal value As CorelDRAW.cdrUnit)
+            ab = value
+        End Set
+    End Property
+    Public Property mUnitCustom As CorelDRAW.cdrUnit
+        Get
+            Return ab
+        End Get
+        Set(ByVal value As CorelDRAW.cdrUnit)
+            ab = value
+        End Set
+    End Property
+
+    ''' <summary>The stored-number reader under frmMain.3's name.</summary>
+    Public Function s2s(ByVal s As String) As String
+        Return af(s)
+    End Function
+    ' The same reader, writer and key filter under frmEdit's names.
+    Public _Def As Func(Of String, String) = AddressOf s2s
+    Public _ToString As Func(Of String, String) = AddressOf ag
+    Public _KpNum As Action(Of Control, KeyPressEventArgs) = AddressOf Rakam
 End Module
