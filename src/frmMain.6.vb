@@ -13,7 +13,7 @@ Partial Public Class frmMain
     ''' Fills each selected shape with copies of an LED shape laid out in a square or staggered
     ''' grid. Any error jumps to the exit label, so Stopped() always runs.
     ''' </summary>
-    Private Sub CreateLedMatrix(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CreateLedMatrix(ByVal sender As Object, ByVal e As EventArgs) Handles MatrixToolStripMenuItem.Click
         Dim rotationX As Double, rotationY As Double
         Dim shiftState As Long
         Dim rowOverlap As Double, gridHeight As Double
@@ -138,7 +138,7 @@ Partial Public Class frmMain
                 ' A positive offset fills an inward contour, which is deleted after filling. At
                 ' zero the outline itself is the area.
                 If contourOffset > 0 Then
-                    contourRange = targetShape.CreateContour(cdrContourDirection.cdrContourToCenter, contourOffset, 1, cdrFountainFillBlendType.cdrDirectFountainFillBlend, Nothing, Nothing, Nothing, 0, 0, cdrContourEndCapType.cdrContourSquareCap, cdrContourCornerType.cdrContourCornerMiteredOffsetBevel, 0).Separate()
+                    contourRange = targetShape.CreateContour(cdrContourDirection.cdrContourInside, contourOffset, 1, cdrFountainFillBlendType.cdrDirectFountainFillBlend, Nothing, Nothing, Nothing, 0, 0, cdrContourEndCapType.cdrContourSquareCap, cdrContourCornerType.cdrContourCornerMiteredOffsetBevel, 0).Separate()
 
                     contourRange.AddToSelection()
                     targetShape.RemoveFromSelection()
@@ -259,12 +259,12 @@ Exit_CreateLedMatrix:
         Stopped()
     End Sub
 
-    Private Sub UndoLedMatrix(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub UndoLedMatrix(ByVal sender As Object, ByVal e As EventArgs) Handles btnUndoMatrix.Click
         On Error GoTo Exit_UndoLedMatrix
 
         ' Optimization is reset and every window refreshed afterwards, even when Undo fails.
         a.z.Optimization = True
-        a.z.ActiveDocument.Undo(0)
+        a.z.ActiveDocument.Undo()
 Exit_UndoLedMatrix:
         a.z.Optimization = False
         If a.z.Documents.Count < 1 Then a.z.ActiveWindow.Refresh()
@@ -272,5 +272,17 @@ Exit_UndoLedMatrix:
         a.z.Windows.Refresh()
     End Sub
 #End Region
+
+    ''' <summary>
+    ''' Gives the copy the colour of the topmost filled shape under (x, y) other than itself; with none there the copy is
+    ''' deleted and pg set, so the caller skips it.
+    ''' </summary>
+    Private Sub ph(ByVal copy As Shape, ByVal x As Double, ByVal y As Double)
+        Dim under As ShapeRange = a.z.ActivePage.SelectShapesAtPoint(x, y, False, 0).Shapes
+        For i As Integer = under.Count To 1 Step -1
+            If under(i) IsNot copy AndAlso under(i).Fill.Type = cdrFillType.cdrUniformFill Then copy.Fill.ApplyUniformFill(under(i).Fill.UniformColor) : Exit Sub
+        Next
+        copy.Delete() : pg = True
+    End Sub
 
 End Class

@@ -3002,6 +3002,184 @@ Partial Class frmMain
         Me.grbGenObj.ResumeLayout(False)
         Me.grbGenObj.PerformLayout()
 
+        Me.grbMatrix = New System.Windows.Forms.GroupBox
+        Me.chkCustomLed = New System.Windows.Forms.CheckBox
+        Me.chkKeepColor = New System.Windows.Forms.CheckBox
+        Me.chkSampleColor = New System.Windows.Forms.CheckBox
+        Me.chkOptimization = New System.Windows.Forms.CheckBox
+        Me.lblMatrixAngle = New System.Windows.Forms.Label
+        Me.nudAngle = New System.Windows.Forms.NumericUpDown
+        Me.lblMatrixContour = New System.Windows.Forms.Label
+        Me.nudContour = New System.Windows.Forms.NumericUpDown
+        Me.lblRowSpacing = New System.Windows.Forms.Label
+        Me.nudRowSpacing = New System.Windows.Forms.NumericUpDown
+        Me.lblColumnSpacing = New System.Windows.Forms.Label
+        Me.nudColumnSpacing = New System.Windows.Forms.NumericUpDown
+        Me.lblLayout = New System.Windows.Forms.Label
+        Me.cboLayout = New System.Windows.Forms.ComboBox
+        Me.btnUndoMatrix = New System.Windows.Forms.Button
+        Me.MatrixToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        CType(Me.nudAngle, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudContour, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudRowSpacing, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudColumnSpacing, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.grbMatrix.SuspendLayout()
+        '
+        'grbMatrix
+        '
+        Me.grbMatrix.Controls.Add(Me.chkCustomLed)
+        Me.grbMatrix.Controls.Add(Me.chkKeepColor)
+        Me.grbMatrix.Controls.Add(Me.chkSampleColor)
+        Me.grbMatrix.Controls.Add(Me.chkOptimization)
+        Me.grbMatrix.Controls.Add(Me.lblMatrixAngle)
+        Me.grbMatrix.Controls.Add(Me.nudAngle)
+        Me.grbMatrix.Controls.Add(Me.lblMatrixContour)
+        Me.grbMatrix.Controls.Add(Me.nudContour)
+        Me.grbMatrix.Controls.Add(Me.lblRowSpacing)
+        Me.grbMatrix.Controls.Add(Me.nudRowSpacing)
+        Me.grbMatrix.Controls.Add(Me.lblColumnSpacing)
+        Me.grbMatrix.Controls.Add(Me.nudColumnSpacing)
+        Me.grbMatrix.Controls.Add(Me.lblLayout)
+        Me.grbMatrix.Controls.Add(Me.cboLayout)
+        Me.grbMatrix.Controls.Add(Me.btnUndoMatrix)
+        Me.grbMatrix.Name = "grbMatrix"
+        Me.grbMatrix.Size = New System.Drawing.Size(270, 185)
+        Me.grbMatrix.TabStop = False
+        Me.grbMatrix.Text = "LED matrix"
+        '
+        'chkCustomLed
+        '
+        Me.chkCustomLed.Location = New System.Drawing.Point(6, 19)
+        Me.chkCustomLed.Name = "chkCustomLed"
+        Me.chkCustomLed.Size = New System.Drawing.Size(125, 17)
+        Me.chkCustomLed.Text = "Pick the LED"
+        Me.chkCustomLed.UseVisualStyleBackColor = True
+        '
+        'chkKeepColor
+        '
+        Me.chkKeepColor.Location = New System.Drawing.Point(135, 19)
+        Me.chkKeepColor.Name = "chkKeepColor"
+        Me.chkKeepColor.Size = New System.Drawing.Size(130, 17)
+        Me.chkKeepColor.Text = "Colour from target"
+        Me.chkKeepColor.UseVisualStyleBackColor = True
+        '
+        'chkSampleColor
+        '
+        Me.chkSampleColor.Location = New System.Drawing.Point(6, 40)
+        Me.chkSampleColor.Name = "chkSampleColor"
+        Me.chkSampleColor.Size = New System.Drawing.Size(125, 17)
+        Me.chkSampleColor.Text = "Colour from drawing"
+        Me.chkSampleColor.UseVisualStyleBackColor = True
+        '
+        'chkOptimization
+        '
+        Me.chkOptimization.Location = New System.Drawing.Point(135, 40)
+        Me.chkOptimization.Name = "chkOptimization"
+        Me.chkOptimization.Size = New System.Drawing.Size(130, 17)
+        Me.chkOptimization.Text = "Optimization"
+        Me.chkOptimization.UseVisualStyleBackColor = True
+        '
+        'lblMatrixAngle
+        '
+        Me.lblMatrixAngle.Location = New System.Drawing.Point(6, 66)
+        Me.lblMatrixAngle.Name = "lblMatrixAngle"
+        Me.lblMatrixAngle.Size = New System.Drawing.Size(60, 13)
+        Me.lblMatrixAngle.Text = "Angle"
+        '
+        'nudAngle
+        '
+        Me.nudAngle.Location = New System.Drawing.Point(70, 63)
+        Me.nudAngle.Name = "nudAngle"
+        Me.nudAngle.Size = New System.Drawing.Size(60, 20)
+        Me.nudAngle.DecimalPlaces = 2
+        Me.nudAngle.Maximum = New Decimal(New Integer() {360, 0, 0, 0})
+        Me.nudAngle.Minimum = New Decimal(New Integer() {360, 0, 0, -2147483648})
+        '
+        'lblMatrixContour
+        '
+        Me.lblMatrixContour.Location = New System.Drawing.Point(136, 66)
+        Me.lblMatrixContour.Name = "lblMatrixContour"
+        Me.lblMatrixContour.Size = New System.Drawing.Size(60, 13)
+        Me.lblMatrixContour.Text = "Inset"
+        '
+        'nudContour
+        '
+        Me.nudContour.Location = New System.Drawing.Point(200, 63)
+        Me.nudContour.Name = "nudContour"
+        Me.nudContour.Size = New System.Drawing.Size(60, 20)
+        Me.nudContour.DecimalPlaces = 2
+        Me.nudContour.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        '
+        'lblRowSpacing
+        '
+        Me.lblRowSpacing.Location = New System.Drawing.Point(6, 92)
+        Me.lblRowSpacing.Name = "lblRowSpacing"
+        Me.lblRowSpacing.Size = New System.Drawing.Size(60, 13)
+        Me.lblRowSpacing.Text = "Row gap"
+        '
+        'nudRowSpacing
+        '
+        Me.nudRowSpacing.Location = New System.Drawing.Point(70, 89)
+        Me.nudRowSpacing.Name = "nudRowSpacing"
+        Me.nudRowSpacing.Size = New System.Drawing.Size(60, 20)
+        Me.nudRowSpacing.DecimalPlaces = 2
+        Me.nudRowSpacing.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        '
+        'lblColumnSpacing
+        '
+        Me.lblColumnSpacing.Location = New System.Drawing.Point(136, 92)
+        Me.lblColumnSpacing.Name = "lblColumnSpacing"
+        Me.lblColumnSpacing.Size = New System.Drawing.Size(60, 13)
+        Me.lblColumnSpacing.Text = "Column gap"
+        '
+        'nudColumnSpacing
+        '
+        Me.nudColumnSpacing.Location = New System.Drawing.Point(200, 89)
+        Me.nudColumnSpacing.Name = "nudColumnSpacing"
+        Me.nudColumnSpacing.Size = New System.Drawing.Size(60, 20)
+        Me.nudColumnSpacing.DecimalPlaces = 2
+        Me.nudColumnSpacing.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        '
+        'lblLayout
+        '
+        Me.lblLayout.Location = New System.Drawing.Point(6, 118)
+        Me.lblLayout.Name = "lblLayout"
+        Me.lblLayout.Size = New System.Drawing.Size(60, 13)
+        Me.lblLayout.Text = "Layout"
+        '
+        'cboLayout
+        '
+        Me.cboLayout.Location = New System.Drawing.Point(70, 115)
+        Me.cboLayout.Name = "cboLayout"
+        Me.cboLayout.Size = New System.Drawing.Size(190, 21)
+        Me.cboLayout.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        '
+        'cboLayout
+        '
+        Me.cboLayout.Items.AddRange(New Object() {"Square", "Staggered"})
+        '
+        'btnUndoMatrix
+        '
+        Me.btnUndoMatrix.Location = New System.Drawing.Point(6, 145)
+        Me.btnUndoMatrix.Name = "btnUndoMatrix"
+        Me.btnUndoMatrix.Size = New System.Drawing.Size(254, 25)
+        Me.btnUndoMatrix.Text = "Undo"
+        Me.btnUndoMatrix.UseVisualStyleBackColor = True
+        '
+        'MatrixToolStripMenuItem
+        '
+        Me.ContextMenuStrip3.Items.Add(Me.MatrixToolStripMenuItem)
+        Me.MatrixToolStripMenuItem.Name = "MatrixToolStripMenuItem"
+        Me.MatrixToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.MatrixToolStripMenuItem.Text = "Matrix"
+        Me.pnlTools.Controls.Add(Me.grbMatrix)
+        CType(Me.nudAngle, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudContour, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudRowSpacing, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudColumnSpacing, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.grbMatrix.ResumeLayout(False)
+        Me.grbMatrix.PerformLayout()
+        Me.cboLayout.SelectedIndex = 0
         '
         'pnlTools
         '

@@ -248,6 +248,21 @@ Partial Public Class frmMain
     Friend WithEvents CheckBox39 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox38 As System.Windows.Forms.CheckBox
     Friend WithEvents pnlTools As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents grbMatrix As System.Windows.Forms.GroupBox
+    Friend WithEvents chkCustomLed As System.Windows.Forms.CheckBox
+    Friend WithEvents chkKeepColor As System.Windows.Forms.CheckBox
+    Friend WithEvents chkSampleColor As System.Windows.Forms.CheckBox
+    Friend WithEvents chkOptimization As System.Windows.Forms.CheckBox
+    Friend WithEvents lblMatrixAngle As System.Windows.Forms.Label
+    Friend WithEvents nudAngle As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblMatrixContour As System.Windows.Forms.Label
+    Friend WithEvents lblRowSpacing As System.Windows.Forms.Label
+    Friend WithEvents nudRowSpacing As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblColumnSpacing As System.Windows.Forms.Label
+    Friend WithEvents nudColumnSpacing As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblLayout As System.Windows.Forms.Label
+    Friend WithEvents cboLayout As System.Windows.Forms.ComboBox
+    Friend WithEvents btnUndoMatrix As System.Windows.Forms.Button
     Friend WithEvents grbMenus As System.Windows.Forms.GroupBox
     Friend WithEvents grbModule As System.Windows.Forms.GroupBox
     Friend WithEvents cmbShape As System.Windows.Forms.ComboBox
@@ -507,6 +522,7 @@ Partial Public Class frmMain
         settingsXml.Load(settingsPath)
         e_Form = settingsXml : dosya_xml = settingsPath
         frmProgress = progressForm : prgBar = progressIndicator
+        ov = progressIndicator
     End Sub
 
     ''' <summary>Each tool button opens its menu below it.</summary>

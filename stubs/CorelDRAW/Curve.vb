@@ -69,6 +69,13 @@ Namespace CorelDRAW
                 Return Sh.Doc.FromMM(Sh.Paths.Sum(Function(p) p.Length()))
             End Get
         End Property
+
+        ''' <summary>On the margin within the hot area of the curve, else inside by even-odd over the closed subpaths, else outside.</summary>
+        Public Function IsOnCurve(x As Double, y As Double, Optional hotArea As Double = -1) As cdrPositionOfPointOverShape
+            Dim px = Sh.Doc.ToMM(x), py = Sh.Doc.ToMM(y), hot = If(hotArea < 0, Shape.DefaultHotArea, Sh.Doc.ToMM(hotArea))
+            If Geo.DistanceTo(Sh.Paths, px, py) <= hot Then Return cdrPositionOfPointOverShape.cdrOnMarginOfShape
+            Return If(Geo.Inside(Sh.Paths, px, py), cdrPositionOfPointOverShape.cdrInsideShape, cdrPositionOfPointOverShape.cdrOutsideShape)
+        End Function
     End Class
 
     Public Class SubPaths

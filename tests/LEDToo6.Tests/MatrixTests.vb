@@ -1,0 +1,83 @@
+Imports CorelDRAW
+
+Public Class MatrixTests
+    ''' <summary>A 100 x 60 rectangle selected, 5 mm round LEDs from the module template, spacing 5; runs the menu item.</summary>
+    Private Shared Function Fill(ByVal layout As Integer, ByVal inset As Decimal) As List(Of Shape)
+        Dim w = Ui.Window()
+        Ui.NewDrawing()
+        Ui.Do(Sub()
+                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.ab = cdrUnit.cdrMillimeter
+                  w.cmbShape.SelectedIndex = 0 : w.txtStdL.Text = "5"
+                  w.nudRowSpacing.Value = 5 : w.nudColumnSpacing.Value = 5 : w.nudContour.Value = inset
+                  w.nudAngle.Value = 0 : w.cboLayout.SelectedIndex = layout
+                  a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 60).Fill.UniformColor.RGBAssign(0, 0, 255)
+                  Assert.Contains(w.MatrixToolStripMenuItem, w.ContextMenuStrip3.Items.Cast(Of ToolStripItem))
+                  w.MatrixToolStripMenuItem.PerformClick()
+              End Sub)
+        Return a.z.ActiveLayer.Shapes.Cast(Of Shape).Where(Function(s) s.Name.StartsWith("+Rd")).ToList()
+    End Function
+
+    Private Shared Function Rows(ByVal copies As List(Of Shape)) As List(Of Double())
+        Return copies.GroupBy(Function(s) Math.Round(s.CenterY, 2)).OrderBy(Function(g) g.Key).
+            Select(Function(g) g.Select(Function(s) Math.Round(s.CenterX, 2)).OrderBy(Function(x) x).ToArray()).ToList()
+    End Function
+
+    <Fact>
+    Public Sub SquareGridFillsHalfTheRowsInsideAndUndoRestores()
+        Dim copies = Fill(0, 0)
+        ' Columns CInt(95 / 10) = 10 and rows CInt(55 / 10) = 6 put centres every 10 from 0; those on the outline are
+        ' skipped, and unregistered only rows 0 to 3 are tried.
+        Dim grid = Rows(copies)
+        Assert.Equal({10.0, 20.0, 30.0}, copies.Select(Function(s) Math.Round(s.CenterY, 2)).Distinct().OrderBy(Function(y) y))
+        Assert.All(grid, Sub(r) Assert.Equal({10.0, 20, 30, 40, 50, 60, 70, 80, 90}, r))
+        Assert.Equal({"bn-1908636330"}, Ui.Messages)
+        Dim all = a.z.ActiveLayer.Shapes.Cast(Of Shape).ToList()
+        Assert.Equal(28, all.Count)
+        Assert.Equal(cdrShapeType.cdrCurveShape, all.Last().Type)
+        Assert.False(all.Last().Name.StartsWith("+Rd"))
+        Dim w = Ui.Window()
+        Ui.Do(Sub() w.btnUndoMatrix.PerformClick())
+        Assert.Equal(cdrShapeType.cdrRectangleShape, a.z.ActiveLayer.Shapes.Cast(Of Shape).Single().Type)
+        Ui.NewDrawing()
+    End Sub
+
+    <Fact>
+    Public Sub StaggeredLayoutShiftsOddRowsHalfAPitch()
+        Dim grid = Rows(Fill(1, 0))
+        ' Row pitch 10 * tan 60° / 2 = 8.66 from 4.02; odd rows start half a pitch (5) to the right.
+        Assert.Equal(4, grid.Count)
+        Assert.Equal({10.0, 20, 30, 40, 50, 60, 70, 80, 90}, grid(0))
+        Assert.Equal({5.0, 15, 25, 35, 45, 55, 65, 75, 85, 95}, grid(1))
+        Assert.Equal(grid(0), grid(2))
+        Assert.Equal(grid(1), grid(3))
+        Ui.NewDrawing()
+    End Sub
+
+    <Fact>
+    Public Sub InsetFillsOneInnerContourAndLeavesNoRing()
+        Dim copies = Fill(0, 5)
+        ' The inset area 90 x 50 from (5, 5): columns CInt(8.5) = 8 and rows CInt(4.5) = 4, halved, from 10.
+        Assert.Equal(27, copies.Count)
+        Assert.All(Rows(copies), Sub(r) Assert.Equal({10.0, 20, 30, 40, 50, 60, 70, 80, 90}, r))
+        Assert.Equal(28, a.z.ActiveLayer.Shapes.Count)
+        Ui.NewDrawing()
+    End Sub
+
+    <Fact>
+    Public Sub NothingSelectedOrAGroupOnlyWarns()
+        Dim w = Ui.Window()
+        Ui.NewDrawing()
+        Ui.Do(Sub() w.MatrixToolStripMenuItem.PerformClick())
+        Assert.Equal(0, a.z.ActiveLayer.Shapes.Count)
+        Ui.Do(Sub()
+                  Dim first = a.z.ActiveLayer.CreateRectangle2(0, 0, 10, 10)
+                  a.z.ActiveLayer.CreateRectangle2(20, 0, 10, 10)
+                  first.AddToSelection()
+                  a.z.ActiveSelection.Group()
+                  w.MatrixToolStripMenuItem.PerformClick()
+              End Sub)
+        Assert.Equal({"bn-1908636491", "bn-1908636458"}, Ui.Messages)
+        Assert.Equal(1, a.z.ActiveLayer.Shapes.Count)
+        Ui.NewDrawing()
+    End Sub
+End Class
