@@ -70,4 +70,10 @@ Module a
     Public Function ag(ByVal value As String) As String
         Return value.Replace(Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, ".")
     End Function
+    ''' <summary>The working unit under the name the laser settings write with.</summary>
+    Public ReadOnly Property DefaultUnit As CorelDRAW.cdrUnit
+        Get
+            Return ab
+        End Get
+    End Property
 End Module

@@ -9,7 +9,7 @@ Partial Public Class frmMain
     Private om As XmlDocument
     Private oo As String
 
-    Private Sub ConvertForCNCToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ConvertForCNCToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SelectUnderTheShapeToolStripMenuItem.Click
         If MainApplication.ActiveShape Is Nothing Then
             MsgBox(apitxt(-1908636491), MsgBoxStyle.Exclamation)
         ElseIf MainApplication.ActiveSelection.Shapes.Count > 1 Then
@@ -125,7 +125,7 @@ Stopped:
         Stopped()
     End Sub
 
-    Private Sub CheckForUpdateToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub CheckForUpdateToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CheckForUpdatesToolStripMenuItem.Click
         ' Network or read errors end the handler without a message.
         On Error GoTo Stopped
 
@@ -164,7 +164,7 @@ Stopped:
 Stopped:
     End Sub
 
-    Private Sub SetAllSpeedToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub SetAllSpeedToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SetAllSpeedToolStripMenuItem.Click
 
         Try
             ' The file is reloaded on every click, so values saved by nudCarveSpeed4_ValueChanged
@@ -181,7 +181,7 @@ Stopped:
     End Sub
 
 
-    Private Sub GetSubPathSearchSpeedToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub GetSubPathSearchSpeedToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GetSubPathSearchSpeedToolStripMenuItem.Click
         On Error GoTo Err_GetSubPathSearchSpeedToolStripMenuItem_Click
         Dim MySelection As CorelDRAW.Shape
         Dim CurrenShape As CorelDRAW.Shape
@@ -230,7 +230,7 @@ Err_GetSubPathSearchSpeedToolStripMenuItem_Click:
     End Sub
 
 
-    Private Sub GetTextAngleToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub GetTextAngleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GetTextAngleToolStripMenuItem.Click
         On Error GoTo Err_GetSubPathSearchSpeedToolStripMenuItem_Click
         Dim MySelection As CorelDRAW.Shape
         Dim CurrenShape As CorelDRAW.Shape
@@ -266,7 +266,7 @@ Err_GetSubPathSearchSpeedToolStripMenuItem_Click:
 Err_GetSubPathSearchSpeedToolStripMenuItem_Click:
     End Sub
 
-    Private Sub SetAllSpeedToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub SetAllSpeedToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles SetAllSpeedToolStripMenuItem1.Click
         Try
             om.Load(oo)
             Me.GraviergeschwindigkeitNumericUpDown.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(apif(om.DocumentElement.Item(apitxt(-1908636653)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
@@ -277,7 +277,7 @@ Err_GetSubPathSearchSpeedToolStripMenuItem_Click:
         End Try
     End Sub
 
-    Private Sub SetAllSpeedToolStripMenuItem2_Click(sender As Object, e As EventArgs)
+    Private Sub SetAllSpeedToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles SetAllSpeedToolStripMenuItem2.Click
         Try
             om.Load(oo)
             Me.LaserspeedTextBox102.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(apif(om.DocumentElement.Item(apitxt(-1908636653)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
@@ -288,7 +288,7 @@ Err_GetSubPathSearchSpeedToolStripMenuItem_Click:
         End Try
     End Sub
 
-    Private Sub SetAllSpeedToolStripMenuItem3_Click(sender As Object, e As EventArgs)
+    Private Sub SetAllSpeedToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles SetAllSpeedToolStripMenuItem3.Click
         Try
             om.Load(oo)
             Me.LaserspeedTextBox0111.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(apif(om.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
@@ -299,17 +299,18 @@ Err_GetSubPathSearchSpeedToolStripMenuItem_Click:
         End Try
     End Sub
 
-    Private Sub setAllSpeedToolStripMenuItem4_Click(sender As Object, e As EventArgs)
+    Private Sub setAllSpeedToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles setAllSpeedToolStripMenuItem4.Click
         Try
             om.Load(oo)
+            Dim power As String = apif(om.DocumentElement.Item(apitxt(-1908636633)).InnerText)
             Me.LaserspeedTextBox2.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(apif(om.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
-            Me.LaserpowerNumericUpDown7.Value = apif(om.DocumentElement.Item(apitxt(-1908636633)).InnerText)
+            Me.LaserpowerNumericUpDown7.Value = power
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem6.Click
         ToolbarSearchControl.Show()
         Dim X, Y, W, h As Long
 
@@ -325,7 +326,7 @@ Err_GetSubPathSearchSpeedToolStripMenuItem_Click:
 
     End Sub
 
-    Private Sub nudCarveSpeed4_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub nudCarveSpeed4_ValueChanged(sender As Object, e As EventArgs) Handles LaserspeedTextBox2.ValueChanged, LaserpowerNumericUpDown7.ValueChanged
         Try
             ' Changes the unit of the whole active document, not only this conversion.
             MainApplication.ActiveDocument.Unit = CorelDRAW.cdrUnit.cdrMillimeter
@@ -337,4 +338,26 @@ Err_GetSubPathSearchSpeedToolStripMenuItem_Click:
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
     End Sub
+    Private Sub btnLaserSpeed_Click(sender As Object, e As EventArgs) Handles btnLaserSpeed.Click
+        ContextMenuStripLaser.Show(btnLaserSpeed, 0, btnLaserSpeed.Height)
+    End Sub
+
+    Private Function apitxt(ByVal N As Integer) As String
+        Return h.bn(N)
+    End Function
+
+    Private Function apif(ByVal s As String) As String
+        Return af(s)
+    End Function
+
+    Private Function apais(ByVal s As String) As String
+        Return ag(s)
+    End Function
+
+    ' TEMP until frmMain.6.vb joins
+    Private ReadOnly Property ov As ProgressBar
+        Get
+            Return progressIndicator
+        End Get
+    End Property
 End Class

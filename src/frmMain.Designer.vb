@@ -3002,6 +3002,355 @@ Partial Class frmMain
         Me.grbGenObj.ResumeLayout(False)
         Me.grbGenObj.PerformLayout()
 
+        Me.grbLaser = New System.Windows.Forms.GroupBox
+        Me.ContextMenuStripLaser = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.btnLaserSpeed = New System.Windows.Forms.Button
+        Me.cBoxChangeRemoveDifference = New System.Windows.Forms.ComboBox
+        Me.lblLaser1 = New System.Windows.Forms.Label
+        Me.LaserspeedTextBox10 = New System.Windows.Forms.NumericUpDown
+        Me.LaserspeedTextBox11 = New System.Windows.Forms.NumericUpDown
+        Me.DecimalLineDistanceTextBox1 = New System.Windows.Forms.NumericUpDown
+        Me.lblLaser2 = New System.Windows.Forms.Label
+        Me.GraviergeschwindigkeitNumericUpDown = New System.Windows.Forms.NumericUpDown
+        Me.SchnittgeschwindigkeitNumericUpDown = New System.Windows.Forms.NumericUpDown
+        Me.ZeilenabstandNumericUpDown2 = New System.Windows.Forms.NumericUpDown
+        Me.lblLaser3 = New System.Windows.Forms.Label
+        Me.LaserspeedTextBox102 = New System.Windows.Forms.NumericUpDown
+        Me.LaserspeedTextBox112 = New System.Windows.Forms.NumericUpDown
+        Me.DecimalLineDistanceTextBox11 = New System.Windows.Forms.NumericUpDown
+        Me.lblLaser4 = New System.Windows.Forms.Label
+        Me.LaserspeedTextBox0111 = New System.Windows.Forms.NumericUpDown
+        Me.LaserpowerNumericUpDown6 = New System.Windows.Forms.NumericUpDown
+        Me.lblLaser5 = New System.Windows.Forms.Label
+        Me.LaserspeedTextBox2 = New System.Windows.Forms.NumericUpDown
+        Me.LaserpowerNumericUpDown7 = New System.Windows.Forms.NumericUpDown
+        Me.lblLaser6 = New System.Windows.Forms.Label
+        Me.LaserAngleNumericUpDown = New System.Windows.Forms.NumericUpDown
+        Me.AllschriftWinkelCorelNumericUpDown = New System.Windows.Forms.NumericUpDown
+        Me.SetAllSpeedToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.SetAllSpeedToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
+        Me.SetAllSpeedToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem
+        Me.SetAllSpeedToolStripMenuItem3 = New System.Windows.Forms.ToolStripMenuItem
+        Me.setAllSpeedToolStripMenuItem4 = New System.Windows.Forms.ToolStripMenuItem
+        Me.GetSubPathSearchSpeedToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.GetTextAngleToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.SelectUnderTheShapeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.CheckForUpdatesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.VersionToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        CType(Me.LaserspeedTextBox10, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.LaserspeedTextBox11, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DecimalLineDistanceTextBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.GraviergeschwindigkeitNumericUpDown, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.SchnittgeschwindigkeitNumericUpDown, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ZeilenabstandNumericUpDown2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.LaserspeedTextBox102, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.LaserspeedTextBox112, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DecimalLineDistanceTextBox11, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.LaserspeedTextBox0111, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.LaserpowerNumericUpDown6, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.LaserspeedTextBox2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.LaserpowerNumericUpDown7, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.LaserAngleNumericUpDown, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.AllschriftWinkelCorelNumericUpDown, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.grbLaser.SuspendLayout()
+        '
+        'grbLaser
+        '
+        Me.grbLaser.Controls.Add(Me.btnLaserSpeed)
+        Me.grbLaser.Controls.Add(Me.cBoxChangeRemoveDifference)
+        Me.grbLaser.Controls.Add(Me.lblLaser1)
+        Me.grbLaser.Controls.Add(Me.LaserspeedTextBox10)
+        Me.grbLaser.Controls.Add(Me.LaserspeedTextBox11)
+        Me.grbLaser.Controls.Add(Me.DecimalLineDistanceTextBox1)
+        Me.grbLaser.Controls.Add(Me.lblLaser2)
+        Me.grbLaser.Controls.Add(Me.GraviergeschwindigkeitNumericUpDown)
+        Me.grbLaser.Controls.Add(Me.SchnittgeschwindigkeitNumericUpDown)
+        Me.grbLaser.Controls.Add(Me.ZeilenabstandNumericUpDown2)
+        Me.grbLaser.Controls.Add(Me.lblLaser3)
+        Me.grbLaser.Controls.Add(Me.LaserspeedTextBox102)
+        Me.grbLaser.Controls.Add(Me.LaserspeedTextBox112)
+        Me.grbLaser.Controls.Add(Me.DecimalLineDistanceTextBox11)
+        Me.grbLaser.Controls.Add(Me.lblLaser4)
+        Me.grbLaser.Controls.Add(Me.LaserspeedTextBox0111)
+        Me.grbLaser.Controls.Add(Me.LaserpowerNumericUpDown6)
+        Me.grbLaser.Controls.Add(Me.lblLaser5)
+        Me.grbLaser.Controls.Add(Me.LaserspeedTextBox2)
+        Me.grbLaser.Controls.Add(Me.LaserpowerNumericUpDown7)
+        Me.grbLaser.Controls.Add(Me.lblLaser6)
+        Me.grbLaser.Controls.Add(Me.LaserAngleNumericUpDown)
+        Me.grbLaser.Controls.Add(Me.AllschriftWinkelCorelNumericUpDown)
+        Me.grbLaser.Name = "grbLaser"
+        Me.grbLaser.Size = New System.Drawing.Size(270, 210)
+        Me.grbLaser.TabStop = False
+        Me.grbLaser.Text = "Laser speeds and angles"
+        '
+        'btnLaserSpeed
+        '
+        Me.btnLaserSpeed.Location = New System.Drawing.Point(6, 19)
+        Me.btnLaserSpeed.Name = "btnLaserSpeed"
+        Me.btnLaserSpeed.Size = New System.Drawing.Size(80, 23)
+        Me.btnLaserSpeed.Text = "Settings"
+        Me.btnLaserSpeed.UseVisualStyleBackColor = True
+        '
+        'cBoxChangeRemoveDifference
+        '
+        Me.cBoxChangeRemoveDifference.Location = New System.Drawing.Point(92, 20)
+        Me.cBoxChangeRemoveDifference.Name = "cBoxChangeRemoveDifference"
+        Me.cBoxChangeRemoveDifference.Size = New System.Drawing.Size(168, 21)
+        '
+        'lblLaser1
+        '
+        Me.lblLaser1.Location = New System.Drawing.Point(6, 52)
+        Me.lblLaser1.Name = "lblLaser1"
+        Me.lblLaser1.Size = New System.Drawing.Size(42, 13)
+        Me.lblLaser1.Text = "Set 1"
+        '
+        'LaserspeedTextBox10
+        '
+        Me.LaserspeedTextBox10.Location = New System.Drawing.Point(50, 50)
+        Me.LaserspeedTextBox10.Name = "LaserspeedTextBox10"
+        Me.LaserspeedTextBox10.Size = New System.Drawing.Size(68, 20)
+        Me.LaserspeedTextBox10.DecimalPlaces = 3
+        Me.LaserspeedTextBox10.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        '
+        'LaserspeedTextBox11
+        '
+        Me.LaserspeedTextBox11.Location = New System.Drawing.Point(122, 50)
+        Me.LaserspeedTextBox11.Name = "LaserspeedTextBox11"
+        Me.LaserspeedTextBox11.Size = New System.Drawing.Size(68, 20)
+        Me.LaserspeedTextBox11.DecimalPlaces = 3
+        Me.LaserspeedTextBox11.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        '
+        'DecimalLineDistanceTextBox1
+        '
+        Me.DecimalLineDistanceTextBox1.Location = New System.Drawing.Point(194, 50)
+        Me.DecimalLineDistanceTextBox1.Name = "DecimalLineDistanceTextBox1"
+        Me.DecimalLineDistanceTextBox1.Size = New System.Drawing.Size(68, 20)
+        Me.DecimalLineDistanceTextBox1.DecimalPlaces = 3
+        Me.DecimalLineDistanceTextBox1.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        '
+        'lblLaser2
+        '
+        Me.lblLaser2.Location = New System.Drawing.Point(6, 78)
+        Me.lblLaser2.Name = "lblLaser2"
+        Me.lblLaser2.Size = New System.Drawing.Size(42, 13)
+        Me.lblLaser2.Text = "Set 2"
+        '
+        'GraviergeschwindigkeitNumericUpDown
+        '
+        Me.GraviergeschwindigkeitNumericUpDown.Location = New System.Drawing.Point(50, 76)
+        Me.GraviergeschwindigkeitNumericUpDown.Name = "GraviergeschwindigkeitNumericUpDown"
+        Me.GraviergeschwindigkeitNumericUpDown.Size = New System.Drawing.Size(68, 20)
+        Me.GraviergeschwindigkeitNumericUpDown.DecimalPlaces = 3
+        Me.GraviergeschwindigkeitNumericUpDown.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        '
+        'SchnittgeschwindigkeitNumericUpDown
+        '
+        Me.SchnittgeschwindigkeitNumericUpDown.Location = New System.Drawing.Point(122, 76)
+        Me.SchnittgeschwindigkeitNumericUpDown.Name = "SchnittgeschwindigkeitNumericUpDown"
+        Me.SchnittgeschwindigkeitNumericUpDown.Size = New System.Drawing.Size(68, 20)
+        Me.SchnittgeschwindigkeitNumericUpDown.DecimalPlaces = 3
+        Me.SchnittgeschwindigkeitNumericUpDown.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        '
+        'ZeilenabstandNumericUpDown2
+        '
+        Me.ZeilenabstandNumericUpDown2.Location = New System.Drawing.Point(194, 76)
+        Me.ZeilenabstandNumericUpDown2.Name = "ZeilenabstandNumericUpDown2"
+        Me.ZeilenabstandNumericUpDown2.Size = New System.Drawing.Size(68, 20)
+        Me.ZeilenabstandNumericUpDown2.DecimalPlaces = 3
+        Me.ZeilenabstandNumericUpDown2.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        '
+        'lblLaser3
+        '
+        Me.lblLaser3.Location = New System.Drawing.Point(6, 104)
+        Me.lblLaser3.Name = "lblLaser3"
+        Me.lblLaser3.Size = New System.Drawing.Size(42, 13)
+        Me.lblLaser3.Text = "Set 3"
+        '
+        'LaserspeedTextBox102
+        '
+        Me.LaserspeedTextBox102.Location = New System.Drawing.Point(50, 102)
+        Me.LaserspeedTextBox102.Name = "LaserspeedTextBox102"
+        Me.LaserspeedTextBox102.Size = New System.Drawing.Size(68, 20)
+        Me.LaserspeedTextBox102.DecimalPlaces = 3
+        Me.LaserspeedTextBox102.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        '
+        'LaserspeedTextBox112
+        '
+        Me.LaserspeedTextBox112.Location = New System.Drawing.Point(122, 102)
+        Me.LaserspeedTextBox112.Name = "LaserspeedTextBox112"
+        Me.LaserspeedTextBox112.Size = New System.Drawing.Size(68, 20)
+        Me.LaserspeedTextBox112.DecimalPlaces = 3
+        Me.LaserspeedTextBox112.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        '
+        'DecimalLineDistanceTextBox11
+        '
+        Me.DecimalLineDistanceTextBox11.Location = New System.Drawing.Point(194, 102)
+        Me.DecimalLineDistanceTextBox11.Name = "DecimalLineDistanceTextBox11"
+        Me.DecimalLineDistanceTextBox11.Size = New System.Drawing.Size(68, 20)
+        Me.DecimalLineDistanceTextBox11.DecimalPlaces = 3
+        Me.DecimalLineDistanceTextBox11.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        '
+        'lblLaser4
+        '
+        Me.lblLaser4.Location = New System.Drawing.Point(6, 130)
+        Me.lblLaser4.Name = "lblLaser4"
+        Me.lblLaser4.Size = New System.Drawing.Size(42, 13)
+        Me.lblLaser4.Text = "Set 4"
+        '
+        'LaserspeedTextBox0111
+        '
+        Me.LaserspeedTextBox0111.Location = New System.Drawing.Point(50, 128)
+        Me.LaserspeedTextBox0111.Name = "LaserspeedTextBox0111"
+        Me.LaserspeedTextBox0111.Size = New System.Drawing.Size(68, 20)
+        Me.LaserspeedTextBox0111.DecimalPlaces = 3
+        Me.LaserspeedTextBox0111.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        '
+        'LaserpowerNumericUpDown6
+        '
+        Me.LaserpowerNumericUpDown6.Location = New System.Drawing.Point(122, 128)
+        Me.LaserpowerNumericUpDown6.Name = "LaserpowerNumericUpDown6"
+        Me.LaserpowerNumericUpDown6.Size = New System.Drawing.Size(68, 20)
+        '
+        'lblLaser5
+        '
+        Me.lblLaser5.Location = New System.Drawing.Point(6, 156)
+        Me.lblLaser5.Name = "lblLaser5"
+        Me.lblLaser5.Size = New System.Drawing.Size(42, 13)
+        Me.lblLaser5.Text = "Carve"
+        '
+        'LaserspeedTextBox2
+        '
+        Me.LaserspeedTextBox2.Location = New System.Drawing.Point(50, 154)
+        Me.LaserspeedTextBox2.Name = "LaserspeedTextBox2"
+        Me.LaserspeedTextBox2.Size = New System.Drawing.Size(68, 20)
+        Me.LaserspeedTextBox2.DecimalPlaces = 3
+        Me.LaserspeedTextBox2.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
+        '
+        'LaserpowerNumericUpDown7
+        '
+        Me.LaserpowerNumericUpDown7.Location = New System.Drawing.Point(122, 154)
+        Me.LaserpowerNumericUpDown7.Name = "LaserpowerNumericUpDown7"
+        Me.LaserpowerNumericUpDown7.Size = New System.Drawing.Size(68, 20)
+        '
+        'lblLaser6
+        '
+        Me.lblLaser6.Location = New System.Drawing.Point(6, 182)
+        Me.lblLaser6.Name = "lblLaser6"
+        Me.lblLaser6.Size = New System.Drawing.Size(42, 13)
+        Me.lblLaser6.Text = "Angle"
+        '
+        'LaserAngleNumericUpDown
+        '
+        Me.LaserAngleNumericUpDown.Location = New System.Drawing.Point(50, 180)
+        Me.LaserAngleNumericUpDown.Name = "LaserAngleNumericUpDown"
+        Me.LaserAngleNumericUpDown.Size = New System.Drawing.Size(68, 20)
+        Me.LaserAngleNumericUpDown.DecimalPlaces = 2
+        Me.LaserAngleNumericUpDown.Minimum = New Decimal(New Integer() {90, 0, 0, -2147483648})
+        Me.LaserAngleNumericUpDown.Maximum = New Decimal(New Integer() {90, 0, 0, 0})
+        '
+        'AllschriftWinkelCorelNumericUpDown
+        '
+        Me.AllschriftWinkelCorelNumericUpDown.Location = New System.Drawing.Point(122, 180)
+        Me.AllschriftWinkelCorelNumericUpDown.Name = "AllschriftWinkelCorelNumericUpDown"
+        Me.AllschriftWinkelCorelNumericUpDown.Size = New System.Drawing.Size(68, 20)
+        Me.AllschriftWinkelCorelNumericUpDown.DecimalPlaces = 2
+        Me.AllschriftWinkelCorelNumericUpDown.Minimum = New Decimal(New Integer() {90, 0, 0, -2147483648})
+        Me.AllschriftWinkelCorelNumericUpDown.Maximum = New Decimal(New Integer() {90, 0, 0, 0})
+        '
+        'ContextMenuStripLaser
+        '
+        Me.ContextMenuStripLaser.Name = "ContextMenuStripLaser"
+        Me.ContextMenuStripLaser.Size = New System.Drawing.Size(221, 158)
+        '
+        'SetAllSpeedToolStripMenuItem
+        '
+        Me.ContextMenuStripLaser.Items.Add(Me.SetAllSpeedToolStripMenuItem)
+        Me.SetAllSpeedToolStripMenuItem.Name = "SetAllSpeedToolStripMenuItem"
+        Me.SetAllSpeedToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.SetAllSpeedToolStripMenuItem.Text = "Speeds into set 1"
+        '
+        'SetAllSpeedToolStripMenuItem1
+        '
+        Me.ContextMenuStripLaser.Items.Add(Me.SetAllSpeedToolStripMenuItem1)
+        Me.SetAllSpeedToolStripMenuItem1.Name = "SetAllSpeedToolStripMenuItem1"
+        Me.SetAllSpeedToolStripMenuItem1.Size = New System.Drawing.Size(220, 22)
+        Me.SetAllSpeedToolStripMenuItem1.Text = "Speeds into set 2"
+        '
+        'SetAllSpeedToolStripMenuItem2
+        '
+        Me.ContextMenuStripLaser.Items.Add(Me.SetAllSpeedToolStripMenuItem2)
+        Me.SetAllSpeedToolStripMenuItem2.Name = "SetAllSpeedToolStripMenuItem2"
+        Me.SetAllSpeedToolStripMenuItem2.Size = New System.Drawing.Size(220, 22)
+        Me.SetAllSpeedToolStripMenuItem2.Text = "Speeds into set 3"
+        '
+        'SetAllSpeedToolStripMenuItem3
+        '
+        Me.ContextMenuStripLaser.Items.Add(Me.SetAllSpeedToolStripMenuItem3)
+        Me.SetAllSpeedToolStripMenuItem3.Name = "SetAllSpeedToolStripMenuItem3"
+        Me.SetAllSpeedToolStripMenuItem3.Size = New System.Drawing.Size(220, 22)
+        Me.SetAllSpeedToolStripMenuItem3.Text = "Speed and power into set 4"
+        '
+        'setAllSpeedToolStripMenuItem4
+        '
+        Me.ContextMenuStripLaser.Items.Add(Me.setAllSpeedToolStripMenuItem4)
+        Me.setAllSpeedToolStripMenuItem4.Name = "setAllSpeedToolStripMenuItem4"
+        Me.setAllSpeedToolStripMenuItem4.Size = New System.Drawing.Size(220, 22)
+        Me.setAllSpeedToolStripMenuItem4.Text = "Carve speed and power"
+        '
+        'GetSubPathSearchSpeedToolStripMenuItem
+        '
+        Me.ContextMenuStripLaser.Items.Add(Me.GetSubPathSearchSpeedToolStripMenuItem)
+        Me.GetSubPathSearchSpeedToolStripMenuItem.Name = "GetSubPathSearchSpeedToolStripMenuItem"
+        Me.GetSubPathSearchSpeedToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.GetSubPathSearchSpeedToolStripMenuItem.Text = "Angle from a line"
+        '
+        'GetTextAngleToolStripMenuItem
+        '
+        Me.ContextMenuStripLaser.Items.Add(Me.GetTextAngleToolStripMenuItem)
+        Me.GetTextAngleToolStripMenuItem.Name = "GetTextAngleToolStripMenuItem"
+        Me.GetTextAngleToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.GetTextAngleToolStripMenuItem.Text = "Text angle from a line"
+        '
+        'SelectUnderTheShapeToolStripMenuItem
+        '
+        Me.ContextMenuStrip6.Items.Add(Me.SelectUnderTheShapeToolStripMenuItem)
+        Me.SelectUnderTheShapeToolStripMenuItem.Name = "SelectUnderTheShapeToolStripMenuItem"
+        Me.SelectUnderTheShapeToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.SelectUnderTheShapeToolStripMenuItem.Text = "Select under the shape"
+        '
+        'CheckForUpdatesToolStripMenuItem
+        '
+        Me.ContextMenuStrip1.Items.Add(Me.CheckForUpdatesToolStripMenuItem)
+        Me.CheckForUpdatesToolStripMenuItem.Name = "CheckForUpdatesToolStripMenuItem"
+        Me.CheckForUpdatesToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.CheckForUpdatesToolStripMenuItem.Text = "Check for updates"
+        '
+        'VersionToolStripMenuItem
+        '
+        Me.ContextMenuStrip1.Items.Add(Me.VersionToolStripMenuItem)
+        Me.VersionToolStripMenuItem.Name = "VersionToolStripMenuItem"
+        Me.VersionToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.VersionToolStripMenuItem.Text = "1.0.0.0"
+        Me.pnlTools.Controls.Add(Me.grbLaser)
+        CType(Me.LaserspeedTextBox10, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.LaserspeedTextBox11, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DecimalLineDistanceTextBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.GraviergeschwindigkeitNumericUpDown, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.SchnittgeschwindigkeitNumericUpDown, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ZeilenabstandNumericUpDown2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.LaserspeedTextBox102, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.LaserspeedTextBox112, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DecimalLineDistanceTextBox11, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.LaserspeedTextBox0111, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.LaserpowerNumericUpDown6, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.LaserspeedTextBox2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.LaserpowerNumericUpDown7, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.LaserAngleNumericUpDown, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.AllschriftWinkelCorelNumericUpDown, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.grbLaser.ResumeLayout(False)
+        Me.grbLaser.PerformLayout()
+
         '
         'pnlTools
         '

@@ -248,6 +248,39 @@ Partial Public Class frmMain
     Friend WithEvents CheckBox39 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox38 As System.Windows.Forms.CheckBox
     Friend WithEvents pnlTools As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents grbLaser As System.Windows.Forms.GroupBox
+    Friend WithEvents btnLaserSpeed As System.Windows.Forms.Button
+    Friend WithEvents cBoxChangeRemoveDifference As System.Windows.Forms.ComboBox
+    Friend WithEvents ContextMenuStripLaser As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents SetAllSpeedToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SetAllSpeedToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SetAllSpeedToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SetAllSpeedToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents setAllSpeedToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GetSubPathSearchSpeedToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GetTextAngleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VersionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LaserspeedTextBox10 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents LaserspeedTextBox11 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents DecimalLineDistanceTextBox1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents GraviergeschwindigkeitNumericUpDown As System.Windows.Forms.NumericUpDown
+    Friend WithEvents SchnittgeschwindigkeitNumericUpDown As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ZeilenabstandNumericUpDown2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents LaserspeedTextBox102 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents LaserspeedTextBox112 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents DecimalLineDistanceTextBox11 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents LaserspeedTextBox0111 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents LaserpowerNumericUpDown6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents LaserspeedTextBox2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents LaserpowerNumericUpDown7 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents LaserAngleNumericUpDown As System.Windows.Forms.NumericUpDown
+    Friend WithEvents AllschriftWinkelCorelNumericUpDown As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblLaser1 As System.Windows.Forms.Label
+    Friend WithEvents lblLaser2 As System.Windows.Forms.Label
+    Friend WithEvents lblLaser3 As System.Windows.Forms.Label
+    Friend WithEvents lblLaser4 As System.Windows.Forms.Label
+    Friend WithEvents lblLaser5 As System.Windows.Forms.Label
+    Friend WithEvents lblLaser6 As System.Windows.Forms.Label
     Friend WithEvents grbMenus As System.Windows.Forms.GroupBox
     Friend WithEvents grbModule As System.Windows.Forms.GroupBox
     Friend WithEvents cmbShape As System.Windows.Forms.ComboBox
@@ -507,6 +540,7 @@ Partial Public Class frmMain
         settingsXml.Load(settingsPath)
         e_Form = settingsXml : dosya_xml = settingsPath
         frmProgress = progressForm : prgBar = progressIndicator
+        om = settingsXml : oo = settingsPath
     End Sub
 
     ''' <summary>Each tool button opens its menu below it.</summary>

@@ -69,6 +69,29 @@ Namespace CorelDRAW
                 Return Sh.Doc.FromMM(Sh.Paths.Sum(Function(p) p.Length()))
             End Get
         End Property
+
+        ''' <summary>The segment nearest the point within the hot area (Nothing when none); segmentOffset is 0..1 along it.</summary>
+        Public Function FindSegmentAtPoint(x As Double, y As Double, ByRef segmentOffset As Double, Optional hotArea As Double = -1) As Segment
+            Dim px = Sh.Doc.ToMM(x), py = Sh.Doc.ToMM(y), best As Segment = Nothing
+            Dim bestD = If(hotArea < 0, Shape.DefaultHotArea, Sh.Doc.ToMM(hotArea))
+            For Each p In Sh.Paths
+                For i = 0 To p.SegCount - 1
+                    Dim pts = p.SegPoints(i), acc As Double = 0, total = p.SegLength(i)
+                    pts.Insert(0, New Clipper2Lib.PointD(p.Nodes(i).X, p.Nodes(i).Y))
+                    For k = 1 To pts.Count - 1
+                        Dim a = pts(k - 1), dx = pts(k).x - a.x, dy = pts(k).y - a.y, l = Math.Sqrt(dx * dx + dy * dy)
+                        Dim t = If(l = 0, 0, Math.Max(0, Math.Min(1, ((px - a.x) * dx + (py - a.y) * dy) / (l * l))))
+                        Dim d = Math.Sqrt((a.x + t * dx - px) ^ 2 + (a.y + t * dy - py) ^ 2)
+                        If d <= bestD Then
+                            bestD = d : best = New Segment(Sh, p, i)
+                            segmentOffset = If(total = 0, 0, (acc + t * l) / total)
+                        End If
+                        acc += l
+                    Next
+                Next
+            Next
+            Return best
+        End Function
     End Class
 
     Public Class SubPaths
