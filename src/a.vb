@@ -97,4 +97,10 @@ Module a
     Public _Def As Func(Of String, String) = AddressOf s2s
     Public _ToString As Func(Of String, String) = AddressOf ag
     Public _KpNum As Action(Of Control, KeyPressEventArgs) = AddressOf Rakam
+    ''' <summary>The working unit under the name the laser settings write with.</summary>
+    Public ReadOnly Property DefaultUnit As CorelDRAW.cdrUnit
+        Get
+            Return ab
+        End Get
+    End Property
 End Module
