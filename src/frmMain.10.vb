@@ -353,11 +353,4 @@ Err_GetSubPathSearchSpeedToolStripMenuItem_Click:
     Private Function apais(ByVal s As String) As String
         Return ag(s)
     End Function
-
-    ' TEMP until frmMain.6.vb joins
-    Private ReadOnly Property ov As ProgressBar
-        Get
-            Return progressIndicator
-        End Get
-    End Property
 End Class

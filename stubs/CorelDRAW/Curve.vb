@@ -75,6 +75,8 @@ Namespace CorelDRAW
             Dim px = Sh.Doc.ToMM(x), py = Sh.Doc.ToMM(y), hot = If(hotArea < 0, Shape.DefaultHotArea, Sh.Doc.ToMM(hotArea))
             If Geo.DistanceTo(Sh.Paths, px, py) <= hot Then Return cdrPositionOfPointOverShape.cdrOnMarginOfShape
             Return If(Geo.Inside(Sh.Paths, px, py), cdrPositionOfPointOverShape.cdrInsideShape, cdrPositionOfPointOverShape.cdrOutsideShape)
+        End Function
+
         ''' <summary>The segment nearest the point within the hot area (Nothing when none); segmentOffset is 0..1 along it.</summary>
         Public Function FindSegmentAtPoint(x As Double, y As Double, ByRef segmentOffset As Double, Optional hotArea As Double = -1) As Segment
             Dim px = Sh.Doc.ToMM(x), py = Sh.Doc.ToMM(y), best As Segment = Nothing

@@ -41,8 +41,9 @@ Public Module Ui
         host = made
     End Sub
 
-    ''' <summary>The main window as the start makes it, shown once and kept for every test.</summary>
+    ''' <summary>The main window as the start makes it, shown once and kept for every test; no messages yet.</summary>
     Public Function Window() As frmMain
+        Messages.Clear()
         [Do](Sub()
                  If main Is Nothing OrElse main.IsDisposed Then
                      main = New frmMain()
