@@ -46,6 +46,7 @@ Partial Public Class frmMain
                      ' crossing on the path first so that it leads the sort.
                      str(count) = Math.Round(crossPoints.Item(1).Offset, 3) & "," & shapeModule.StaticID & "," & shapeModule.SizeWidth
                      count += 1
+                     Exit For
                   End If
                Next
                ov.Value = i : i += 1
@@ -67,6 +68,7 @@ Partial Public Class frmMain
                      ReDim Preserve str(count)
                      str(count) = Math.Round(crossPoints.Item(1).Offset, 3) & "," & shapeModule.StaticID & "," & shapeModule.SizeWidth
                      count += 1
+                     Exit For
                   End If
                Next
                ov.Value = i : i += 1
@@ -192,7 +194,7 @@ Partial Public Class frmMain
       shapeoooo.CreateSelection()
    End Sub
 
-   Private Sub btVerticalSize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub btVerticalSize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EqualSpacingAlongTheCurveToolStripMenuItem.Click
       If app.ActiveShape Is Nothing Then
          MsgBox(locale.Strings(26), MsgBoxStyle.Exclamation) : GoTo errEx
       End If
@@ -225,7 +227,7 @@ errEx:
       Stopped()
    End Sub
 
-   Private Sub btHorisontalSize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub btHorisontalSize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EqualSpacingAlongASingleSegmentToolStripMenuItem.Click
       Dim X As Long
       Dim shapeReferens As CorelDRAW.Shape, shapeNode As CorelDRAW.Shape
       Dim dblX As Double, dblY As Double
@@ -268,7 +270,7 @@ errEx:
       Stopped()
    End Sub
 
-   Private Sub btHorisontalSizeSegment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub btHorisontalSizeSegment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EqualSpacingAlongEachSegmentsToolStripMenuItem.Click
       Dim shapeNodeSelect As CorelDRAW.Shape
       On Error GoTo errEx
       '[btHorisontalSizeSegment]
@@ -305,7 +307,7 @@ errEx:
 errEx:
       Stopped()
    End Sub
-   Private Sub ShowSetting(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub ShowSetting(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem10.Click
 
       Me.WindowState = FormWindowState.Minimized
       My.Forms.frmNet.ShowDialog()
@@ -314,4 +316,11 @@ errEx:
       Me.WindowState = FormWindowState.Normal
 
    End Sub
+
+   ' TEMP until frmMain.6.vb joins
+   Private ReadOnly Property ov As ProgressBar
+      Get
+         Return progressIndicator
+      End Get
+   End Property
 End Class

@@ -3002,6 +3002,30 @@ Partial Class frmMain
         Me.grbGenObj.ResumeLayout(False)
         Me.grbGenObj.PerformLayout()
 
+        Me.EqualSpacingAlongTheCurveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.EqualSpacingAlongASingleSegmentToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.EqualSpacingAlongEachSegmentsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        '
+        'EqualSpacingAlongTheCurveToolStripMenuItem
+        '
+        Me.ContextMenuStrip5.Items.Add(Me.EqualSpacingAlongTheCurveToolStripMenuItem)
+        Me.EqualSpacingAlongTheCurveToolStripMenuItem.Name = "EqualSpacingAlongTheCurveToolStripMenuItem"
+        Me.EqualSpacingAlongTheCurveToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.EqualSpacingAlongTheCurveToolStripMenuItem.Text = "Equal spacing along the curve"
+        '
+        'EqualSpacingAlongASingleSegmentToolStripMenuItem
+        '
+        Me.ContextMenuStrip5.Items.Add(Me.EqualSpacingAlongASingleSegmentToolStripMenuItem)
+        Me.EqualSpacingAlongASingleSegmentToolStripMenuItem.Name = "EqualSpacingAlongASingleSegmentToolStripMenuItem"
+        Me.EqualSpacingAlongASingleSegmentToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.EqualSpacingAlongASingleSegmentToolStripMenuItem.Text = "Equal spacing along a single segment"
+        '
+        'EqualSpacingAlongEachSegmentsToolStripMenuItem
+        '
+        Me.ContextMenuStrip5.Items.Add(Me.EqualSpacingAlongEachSegmentsToolStripMenuItem)
+        Me.EqualSpacingAlongEachSegmentsToolStripMenuItem.Name = "EqualSpacingAlongEachSegmentsToolStripMenuItem"
+        Me.EqualSpacingAlongEachSegmentsToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.EqualSpacingAlongEachSegmentsToolStripMenuItem.Text = "Equal spacing along each segment"
         '
         'pnlTools
         '

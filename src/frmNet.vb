@@ -256,9 +256,10 @@ Final:
         tempStyle = xmlDoc.DocumentElement.Item("Bac_color").InnerText
         Me.BackColor = System.Drawing.Color.FromName(tempStyle)
 
-        ' The file holds millimetres. ToUnits converts them into the document's current unit,
+        ' The file holds millimetres. ToUnits converts them into ldk, set as the document unit,
         ' rounded to the three decimals the boxes show; 25.4 in an inch document gives 1.000. A
         ' value above a box's Maximum (100 for this one, 1000 for the others) throws.
+        objApp.ActiveDocument.Unit = ldk
         Me.NumericUpDown1.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(ReadKFR(xmlDoc.DocumentElement.Item("RadRast").InnerText)), cdrUnit.cdrMillimeter), 3))
         Me.NumericUpDown2.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(ReadKFR(xmlDoc.DocumentElement.Item("PodhVal").InnerText)), cdrUnit.cdrMillimeter), 3))
         Me.NumericUpDown9.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(ReadKFR(xmlDoc.DocumentElement.Item("тираж").InnerText).ToString), cdrUnit.cdrMillimeter), 3))
@@ -645,7 +646,7 @@ Final:
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         On Error GoTo Final
         objApp.Optimization = True
-        objApp.ActiveDocument.Undo(0)
+        objApp.ActiveDocument.Undo()
 Final:
         objApp.Optimization = False
         If objApp.Documents.Count < 1 Then
@@ -681,6 +682,7 @@ Final:
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         Try
             xmlDoc.Load(xmlfile)
+            objApp.ActiveDocument.Unit = ldk
             Me.NumericUpDown1.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(ReadKFR(xmlDoc.DocumentElement.Item("RadRast").InnerText)), cdrUnit.cdrMillimeter), 3))
             Me.NumericUpDown2.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(ReadKFR(xmlDoc.DocumentElement.Item("PodhVal").InnerText)), cdrUnit.cdrMillimeter), 3))
             Me.NumericUpDown9.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(ReadKFR(xmlDoc.DocumentElement.Item("тираж").InnerText)), cdrUnit.cdrMillimeter), 3))
@@ -690,4 +692,15 @@ Final:
         End Try
 
     End Sub
+
+    ''' <summary>The working unit's text, set in frmNet_Load.</summary>
+    Private lbl_1 As String
+
+    Private Function ReadKFR(ByVal s As String) As String
+        Return af(s)
+    End Function
+
+    Private Function WriteKFR(ByVal s As String) As String
+        Return ag(s)
+    End Function
 End Class

@@ -80,6 +80,32 @@ Namespace CorelDRAW
                 Return Doc.Selection.LastOrDefault()
             End Get
         End Property
+
+        Public Function CreateRGBColor(red As Integer, green As Integer, blue As Integer) As Color
+            Dim c As New Color()
+            c.RGBAssign(red, green, blue)
+            Return c
+        End Function
+
+        ''' <summary>The arrowhead styles, by number.</summary>
+        Public ReadOnly Property ArrowHeads As New ArrowHeads
+    End Class
+
+    Public Class ArrowHeads
+        Default Public ReadOnly Property Item(index As Integer) As ArrowHead
+            Get
+                Return New ArrowHead(index)
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>An arrowhead style; Index 0 is none.</summary>
+    Public Class ArrowHead
+        Public ReadOnly Property Index As Integer
+
+        Friend Sub New(index As Integer)
+            Me.Index = index
+        End Sub
     End Class
 
     Public Class Window

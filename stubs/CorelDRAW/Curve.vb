@@ -69,6 +69,53 @@ Namespace CorelDRAW
                 Return Sh.Doc.FromMM(Sh.Paths.Sum(Function(p) p.Length()))
             End Get
         End Property
+
+        ''' <summary>A curve of its own (on a shape that is in no layer) holding the paths.</summary>
+        Friend Shared Function Detached(d As Document, paths As List(Of PPath)) As Curve
+            Return New Curve(New Shape(d, cdrShapeType.cdrCurveShape) With {.Paths = paths})
+        End Function
+
+        ''' <summary>The selected nodes (the drawing file's node selection).</summary>
+        Public ReadOnly Property Selection As NodeRange
+            Get
+                Dim r As New NodeRange()
+                r.Items.AddRange(Nodes.Where(Function(n) n.P.Nodes(n.I).Selected))
+                Return r
+            End Get
+        End Property
+
+        Public Function GetCopy() As Curve
+            Return Detached(Sh.Doc, Geo.ClonePaths(Sh.Paths))
+        End Function
+
+        Public Sub CopyAssign(source As Curve)
+            Sh.Paths = Geo.ClonePaths(source.Sh.Paths)
+        End Sub
+
+        ''' <summary>The segment passing nearest the point within the hot area (Nothing if none); offset = 0..1 of its length.</summary>
+        Public Function FindSegmentAtPoint(x As Double, y As Double, ByRef segmentOffset As Double, Optional hotArea As Double = -1) As Segment
+            Dim px = Sh.Doc.ToMM(x), py = Sh.Doc.ToMM(y), hot = If(hotArea < 0, Shape.DefaultHotArea, Sh.Doc.ToMM(hotArea))
+            Dim best As Segment = Nothing, bestD = Double.MaxValue
+            For Each p In Sh.Paths
+                For i = 0 To p.SegCount - 1
+                    Dim pts As New List(Of Clipper2Lib.PointD) From {New Clipper2Lib.PointD(p.Nodes(i).X, p.Nodes(i).Y)}
+                    pts.AddRange(p.SegPoints(i))
+                    Dim acc As Double, at As Double, d = Double.MaxValue
+                    acc = 0
+                    For k = 1 To pts.Count - 1
+                        Dim a = pts(k - 1), b = pts(k), l = Geo.Dist(a, b)
+                        Dim t = If(l = 0, 0, Math.Max(0, Math.Min(1, ((px - a.x) * (b.x - a.x) + (py - a.y) * (b.y - a.y)) / (l * l))))
+                        Dim dk = Math.Sqrt((a.x + t * (b.x - a.x) - px) ^ 2 + (a.y + t * (b.y - a.y) - py) ^ 2)
+                        If dk < d Then d = dk : at = acc + t * l
+                        acc += l
+                    Next
+                    If d <= hot AndAlso d < bestD Then
+                        bestD = d : best = New Segment(Sh, p, i) : segmentOffset = If(acc = 0, 0, at / acc)
+                    End If
+                Next
+            Next
+            Return best
+        End Function
     End Class
 
     Public Class SubPaths
@@ -105,7 +152,15 @@ Namespace CorelDRAW
                 Return P.Closed
             End Get
             Set(value As Boolean)
-                If value AndAlso Not P.Closed Then P.Nodes(0).IsCurve = False
+                Dim last = P.Nodes.LastOrDefault()
+                If value AndAlso Not P.Closed AndAlso P.Nodes.Count > 2 AndAlso last.X = P.Nodes(0).X AndAlso last.Y = P.Nodes(0).Y Then
+                    ' the ends meet: they are joined into the start node, which takes the last segment
+                    P.Nodes(0).IsCurve = last.IsCurve : P.Nodes(0).C1X = last.C1X : P.Nodes(0).C1Y = last.C1Y
+                    P.Nodes(0).C2X = last.C2X : P.Nodes(0).C2Y = last.C2Y
+                    P.Nodes.RemoveAt(P.Nodes.Count - 1)
+                ElseIf value AndAlso Not P.Closed Then
+                    P.Nodes(0).IsCurve = False
+                End If
                 P.Closed = value
             End Set
         End Property
@@ -161,6 +216,57 @@ Namespace CorelDRAW
             Return New CrossPoints(Geo.Crossings(P.Flatten(), target.P.Flatten()).Select(
                 Function(c) New CrossPoint(d.FromMM(c(0)), d.FromMM(c(1)),
                                            If(offsetType = cdrSegmentOffsetType.cdrAbsoluteSegmentOffset, d.FromMM(c(2)), If(len = 0, 0, c(2) / len)))))
+        End Function
+
+        Public Function GetCopy() As Curve
+            Return Curve.Detached(Sh.Doc, New List(Of PPath) From {P.Clone()})
+        End Function
+
+        ''' <summary>Runs the subpath the other way; a closed one keeps its start node.</summary>
+        Public Sub ReverseDirection()
+            Dim c = P.Nodes.Count, n = P.Nodes, m As New List(Of PNode)
+            For j = 0 To c - 1
+                Dim k = If(P.Closed, (c - j) Mod c, c - 1 - j), s = If(P.Closed, (c - j + 1) Mod c, c - j)
+                Dim q = n(k).Clone()
+                q.IsCurve = j > 0 OrElse P.Closed
+                If q.IsCurve Then q.IsCurve = n(s).IsCurve : q.C1X = n(s).C2X : q.C1Y = n(s).C2Y : q.C2X = n(s).C1X : q.C2Y = n(s).C1Y
+                m.Add(q)
+            Next
+            P.Nodes = m
+        End Sub
+
+        ''' <summary>Splits the segment at the offset with a new node there (a curve segment keeps its shape); returns the node.</summary>
+        Public Function AddNodeAt(offset As Double, Optional offsetType As cdrSegmentOffsetType = cdrSegmentOffsetType.cdrRelativeSegmentOffset) As Node
+            Dim d = OffsetMM(offset, offsetType), acc As Double
+            For i = 0 To P.SegCount - 1
+                Dim l = P.SegLength(i)
+                If acc + l >= d OrElse i = P.SegCount - 1 Then
+                    Dim a = P.Nodes(i), b = P.Nodes((i + 1) Mod P.Nodes.Count), f = If(l = 0, 0, Math.Min(1, Math.Max(0, (d - acc) / l)))
+                    Dim m As PNode
+                    If Not b.IsCurve Then
+                        m = New PNode(a.X + f * (b.X - a.X), a.Y + f * (b.Y - a.Y))
+                    Else
+                        ' the Bezier parameter at that length along the flattened pieces, then de Casteljau
+                        Dim pts = P.SegPoints(i), prev As New Clipper2Lib.PointD(a.X, a.Y), run As Double, t = 1.0
+                        For k = 0 To pts.Count - 1
+                            Dim pl = Geo.Dist(prev, pts(k))
+                            If run + pl >= f * l Then t = (k + If(pl = 0, 0, (f * l - run) / pl)) / pts.Count : Exit For
+                            run += pl : prev = pts(k)
+                        Next
+                        Dim q0x = a.X + t * (b.C1X - a.X), q0y = a.Y + t * (b.C1Y - a.Y)
+                        Dim q1x = b.C1X + t * (b.C2X - b.C1X), q1y = b.C1Y + t * (b.C2Y - b.C1Y)
+                        Dim q2x = b.C2X + t * (b.X - b.C2X), q2y = b.C2Y + t * (b.Y - b.C2Y)
+                        Dim r0x = q0x + t * (q1x - q0x), r0y = q0y + t * (q1y - q0y), r1x = q1x + t * (q2x - q1x), r1y = q1y + t * (q2y - q1y)
+                        m = New PNode(r0x + t * (r1x - r0x), r0y + t * (r1y - r0y)) With {.IsCurve = True, .Kind = cdrNodeType.cdrSmoothNode,
+                            .C1X = q0x, .C1Y = q0y, .C2X = r0x, .C2Y = r0y}
+                        b.C1X = r1x : b.C1Y = r1y : b.C2X = q2x : b.C2Y = q2y
+                    End If
+                    P.Nodes.Insert(i + 1, m)
+                    Return New Node(Sh, P, i + 1)
+                End If
+                acc += l
+            Next
+            Return Nothing
         End Function
     End Class
 
@@ -220,10 +326,13 @@ Namespace CorelDRAW
             End Get
         End Property
 
-        Public ReadOnly Property Type As cdrNodeType
+        Public Property Type As cdrNodeType
             Get
                 Return P.Nodes(I).Kind
             End Get
+            Set(value As cdrNodeType)
+                P.Nodes(I).Kind = value
+            End Set
         End Property
 
         ''' <summary>1-based index over all subpaths of the curve.</summary>
@@ -253,6 +362,25 @@ Namespace CorelDRAW
                 Return If(P.Closed, New Node(Sh, P, P.Nodes.Count - 1), Nothing)
             End Get
         End Property
+
+        ''' <summary>
+        ''' Breaks the subpath at the node: a closed one opens there (starting and ending at the node), an open one becomes
+        ''' two subpaths; at the end of an open one nothing changes.
+        ''' </summary>
+        Public Sub BreakApart()
+            Dim n = P.Nodes, head = n(I).Clone()
+            head.IsCurve = False
+            If P.Closed Then
+                P.Nodes = New List(Of PNode) From {head}
+                P.Nodes.AddRange(n.Skip(I + 1)) : P.Nodes.AddRange(n.Take(I)) : P.Nodes.Add(n(I))
+                P.Closed = False
+            ElseIf I > 0 AndAlso I < n.Count - 1 Then
+                Dim rest As New PPath
+                rest.Nodes.Add(head) : rest.Nodes.AddRange(n.Skip(I + 1))
+                n.RemoveRange(I + 1, n.Count - I - 1)
+                Sh.Paths.Insert(Sh.Paths.IndexOf(P) + 1, rest)
+            End If
+        End Sub
     End Class
 
     Public Class Segments
@@ -304,6 +432,13 @@ Namespace CorelDRAW
                 Return New Node(Sh, P, (I + 1) Mod P.Nodes.Count)
             End Get
         End Property
+
+        ''' <summary>The segment alone as an open curve of two nodes.</summary>
+        Public Function GetCopy() As Curve
+            Dim a = P.Nodes(I).Clone(), b = P.Nodes((I + 1) Mod P.Nodes.Count).Clone()
+            a.IsCurve = False : a.Selected = False : b.Selected = False
+            Return Curve.Detached(Sh.Doc, New List(Of PPath) From {New PPath With {.Nodes = New List(Of PNode) From {a, b}}})
+        End Function
     End Class
 
     Public Class CrossPoints

@@ -163,6 +163,11 @@ Namespace CorelDRAW
             Next
             Return Doc.SelectionShape()
         End Function
+
+        Public Function FindShapes(Optional name As String = Nothing, Optional type As cdrShapeType = cdrShapeType.cdrNoShape,
+                                   Optional recursive As Boolean = True, Optional query As String = Nothing) As ShapeRange
+            Return Shapes.FindShapes(name, type, recursive, query)
+        End Function
     End Class
 
     Public Class Layers
@@ -226,6 +231,36 @@ Namespace CorelDRAW
             p.Nodes.Add(New PNode(Doc.ToMM(startX), Doc.ToMM(startY)))
             p.Nodes.Add(New PNode(Doc.ToMM(endX), Doc.ToMM(endY)))
             Return Add(cdrShapeType.cdrCurveShape, p)
+        End Function
+
+        ''' <summary>The first shape of the layer (nested ones too when recursive) with the name, type and static id asked.</summary>
+        Public Function FindShape(Optional name As String = Nothing, Optional type As cdrShapeType = cdrShapeType.cdrNoShape,
+                                  Optional staticID As Integer = 0, Optional recursive As Boolean = True, Optional query As String = Nothing) As Shape
+            Return Shapes.FindShapes(name, type, recursive, query).FirstOrDefault(Function(s) staticID = 0 OrElse s.StaticID = staticID)
+        End Function
+
+        ''' <summary>A curve shape with a copy of the curve's subpaths.</summary>
+        Public Function CreateCurve(source As Curve) As Shape
+            Dim paths = Geo.ClonePaths(source.Sh.Paths)
+            Dim s = Add(cdrShapeType.cdrCurveShape, paths(0))
+            s.Paths.AddRange(paths.Skip(1))
+            Return s
+        End Function
+
+        ''' <summary>
+        ''' A one-line text, black, no outline. Its box is size points high from the baseline bottom and 0.6 of that wide per
+        ''' character; left is its left edge, centre or right edge as the alignment says.
+        ''' </summary>
+        Public Function CreateArtisticText(left As Double, bottom As Double, text As String, Optional languageID As Integer = 0,
+                                           Optional charSet As Integer = 0, Optional font As String = "", Optional size As Single = 24,
+                                           Optional bold As cdrTriState = cdrTriState.cdrUndefined, Optional italic As cdrTriState = cdrTriState.cdrUndefined,
+                                           Optional underline As Integer = 0, Optional alignment As cdrAlignment = cdrAlignment.cdrLeftAlignment) As Shape
+            Dim h = size * Geo.MmPer(cdrUnit.cdrPoint), w = h * 0.6 * Math.Max(1, text.Length)
+            Dim x = Doc.ToMM(left) - If(alignment = cdrAlignment.cdrCenterAlignment, w / 2, If(alignment = cdrAlignment.cdrRightAlignment, w, 0))
+            Dim s = Add(cdrShapeType.cdrTextShape, Geo.RectPath(x, Doc.ToMM(bottom), w, h))
+            s.TextContent = text
+            s.FillType = cdrFillType.cdrUniformFill : s.OutlineOn = False
+            Return s
         End Function
     End Class
 

@@ -76,6 +76,7 @@ Namespace CorelDRAW
             If s.Angle <> 0 Then e.SetAttributeValue("rotation", Fmt(s.Angle))
             If s.HasRc Then e.SetAttributeValue("rcx", Fmt(s.RcX)) : e.SetAttributeValue("rcy", Fmt(s.RcY))
             If s.Doc.Selection.Contains(s) Then e.SetAttributeValue("selected", "1")
+            If s.Locked Then e.SetAttributeValue("locked", "1")
             If s.Kind = cdrShapeType.cdrGroupShape Then
                 e.Name = "group"
                 e.Add(s.Children.Select(Function(c) Write(c)))
@@ -84,6 +85,8 @@ Namespace CorelDRAW
             e.SetAttributeValue("fill", If(s.FillType = cdrFillType.cdrUniformFill, RgbText(s.FillRGB), "none"))
             If s.FillType = cdrFillType.cdrFountainFill Then e.SetAttributeValue("fountain", RgbText(s.FStart) & ";" & RgbText(s.FEnd))
             e.SetAttributeValue("outline", If(s.OutlineOn, RgbText(s.OutlineRGB) & ";" & Fmt(s.OutlineWidth), "none"))
+            If s.StartArrowNo <> 0 OrElse s.EndArrowNo <> 0 Then e.SetAttributeValue("arrows", s.StartArrowNo & ";" & s.EndArrowNo)
+            If s.Transp <> 0 Then e.SetAttributeValue("transparency", s.Transp)
             Select Case s.Kind
                 Case cdrShapeType.cdrCurveShape
                     e.Name = "curve"
@@ -93,6 +96,7 @@ Namespace CorelDRAW
                             Dim ne As New XElement("node", New XAttribute("x", Fmt(n.X)), New XAttribute("y", Fmt(n.Y)),
                                                    New XAttribute("type", {"cusp", "smooth", "symmetric", "cusp"}(n.Kind)),
                                                    New XAttribute("seg", If(n.IsCurve, "curve", "line")))
+                            If n.Selected Then ne.Add(New XAttribute("selected", "1"))
                             If n.IsCurve Then
                                 ne.Add(New XAttribute("c1x", Fmt(n.C1X)), New XAttribute("c1y", Fmt(n.C1Y)),
                                        New XAttribute("c2x", Fmt(n.C2X)), New XAttribute("c2y", Fmt(n.C2Y)))
@@ -144,7 +148,8 @@ Namespace CorelDRAW
                             p.Nodes.Add(New PNode(Num(n, "x"), Num(n, "y")) With {
                                 .IsCurve = CStr(n.Attribute("seg")) = "curve",
                                 .Kind = If(t = "smooth", cdrNodeType.cdrSmoothNode, If(t = "symmetric", cdrNodeType.cdrSymmetricalNode, cdrNodeType.cdrCuspNode)),
-                                .C1X = Num(n, "c1x"), .C1Y = Num(n, "c1y"), .C2X = Num(n, "c2x"), .C2Y = Num(n, "c2y")})
+                                .C1X = Num(n, "c1x"), .C1Y = Num(n, "c1y"), .C2X = Num(n, "c2x"), .C2Y = Num(n, "c2y"),
+                                .Selected = CStr(n.Attribute("selected")) = "1"})
                         Next
                         s.Paths.Add(p)
                     Next
@@ -172,6 +177,10 @@ Namespace CorelDRAW
             If s.OutlineOn Then s.OutlineRGB = Rgb(outline.Split(";"c)(0)) : s.OutlineWidth = Double.Parse(outline.Split(";"c)(1), Inv)
             If e.Attribute("rcx") IsNot Nothing Then s.HasRc = True : s.RcX = Num(e, "rcx") : s.RcY = Num(e, "rcy")
             If CStr(e.Attribute("selected")) = "1" Then d.Selection.Add(s)
+            s.Locked = CStr(e.Attribute("locked")) = "1"
+            Dim arrows = CStr(e.Attribute("arrows"))
+            If arrows IsNot Nothing Then s.StartArrowNo = CInt(arrows.Split(";"c)(0)) : s.EndArrowNo = CInt(arrows.Split(";"c)(1))
+            s.Transp = CInt(Num(e, "transparency"))
             Return s
         End Function
     End Module

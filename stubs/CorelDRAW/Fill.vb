@@ -192,6 +192,64 @@ Namespace CorelDRAW
         Public Sub SetNoOutline()
             Type = cdrOutlineType.cdrNoOutline
         End Sub
+
+        Public Property StartArrow As ArrowHead
+            Get
+                Return New ArrowHead(If(Leaves.Count = 0, 0, Leaves(0).StartArrowNo))
+            End Get
+            Set(value As ArrowHead)
+                For Each s In Leaves : s.StartArrowNo = value.Index : Next
+            End Set
+        End Property
+
+        Public Property EndArrow As ArrowHead
+            Get
+                Return New ArrowHead(If(Leaves.Count = 0, 0, Leaves(0).EndArrowNo))
+            End Get
+            Set(value As ArrowHead)
+                For Each s In Leaves : s.EndArrowNo = value.Index : Next
+            End Set
+        End Property
+
+        ''' <summary>Sets the properties given; the others stay.</summary>
+        Public Sub SetProperties(Optional width As Double = -1, Optional style As Object = Nothing, Optional color As Color = Nothing,
+                                 Optional startArrow As ArrowHead = Nothing, Optional endArrow As ArrowHead = Nothing)
+            If width >= 0 Then Me.Width = width
+            If color IsNot Nothing Then Me.Color = color
+            If startArrow IsNot Nothing Then Me.StartArrow = startArrow
+            If endArrow IsNot Nothing Then Me.EndArrow = endArrow
+        End Sub
+    End Class
+
+    ''' <summary>The transparency of a shape (of every leaf; read from the first): 0 is none, 100 fully transparent.</summary>
+    Public Class Transparency
+        Private ReadOnly Leaves As List(Of Shape)
+
+        Friend Sub New(leaves As List(Of Shape))
+            Me.Leaves = leaves
+        End Sub
+
+        Public Sub ApplyUniformTransparency(value As Integer)
+            For Each s In Leaves : s.Transp = value : Next
+        End Sub
+
+        Public Property AppliedTo As cdrTransparencyAppliedTo
+            Get
+                Return If(Leaves.Count = 0, cdrTransparencyAppliedTo.cdrApplyToFill, Leaves(0).TranspTo)
+            End Get
+            Set(value As cdrTransparencyAppliedTo)
+                For Each s In Leaves : s.TranspTo = value : Next
+            End Set
+        End Property
+
+        Public Property MergeMode As cdrMergeMode
+            Get
+                Return If(Leaves.Count = 0, cdrMergeMode.cdrMergeNormal, Leaves(0).TranspMode)
+            End Get
+            Set(value As cdrMergeMode)
+                For Each s In Leaves : s.TranspMode = value : Next
+            End Set
+        End Property
     End Class
 
 End Namespace

@@ -9,6 +9,7 @@ Namespace CorelDRAW
         Public IsCurve As Boolean
         Public C1X, C1Y, C2X, C2Y As Double
         Public Kind As cdrNodeType = cdrNodeType.cdrCuspNode
+        Public Selected As Boolean
 
         Public Sub New(x As Double, y As Double)
             Me.X = x : Me.Y = y

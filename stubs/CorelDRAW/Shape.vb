@@ -639,6 +639,31 @@ Namespace CorelDRAW
             If Not leaveTarget Then target.Delete()
             Return res
         End Function
+
+        Public Sub SetRotationCenter(x As Double, y As Double)
+            HasRc = True : RcX = U(x) : RcY = U(y)
+        End Sub
+
+        ''' <summary>A locked shape keeps its place in the drawing; the flag is kept in the drawing file.</summary>
+        Public Property Locked As Boolean
+
+        Friend Transp As Integer, TranspTo As cdrTransparencyAppliedTo, TranspMode As cdrMergeMode
+        Friend StartArrowNo As Integer, EndArrowNo As Integer
+
+        Public ReadOnly Property Transparency As Transparency
+            Get
+                Return New Transparency(Leaves())
+            End Get
+        End Property
+
+        ''' <summary>Moves the shape so its box lines up with the target's box (left, right, centre; top, bottom, middle).</summary>
+        Public Sub AlignToShape(type As cdrAlignType, target As Shape, Optional textAlignOrigin As cdrTextAlignOrigin = cdrTextAlignOrigin.cdrTextAlignBoundingBox)
+            Dim b = Bounds(), t = target.Bounds()
+            Dim h = CInt(type) And 3, v = CInt(type) And 12
+            Dim dx = If(h = 3, (t(0) + t(2) - b(0) - b(2)) / 2, If(h = 1, t(0) - b(0), If(h = 2, t(2) - b(2), 0)))
+            Dim dy = If(v = 12, (t(1) + t(3) - b(1) - b(3)) / 2, If(v = 4, t(3) - b(3), If(v = 8, t(1) - b(1), 0)))
+            MoveMM(dx, dy)
+        End Sub
     End Class
 
     ''' <summary>A contour or blend: the shapes it made.</summary>

@@ -132,6 +132,10 @@ Namespace CorelDRAW
             Return found
         End Function
 
+        Public Sub Unlock()
+            For Each s In Items : s.Locked = False : Next
+        End Sub
+
     End Class
 
 End Namespace
