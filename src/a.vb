@@ -80,6 +80,15 @@ Module a
             ab = value
         End Set
     End Property
+    ''' <summary>The working unit under the name the strip-unrolling window sets and reads.</summary>
+    Public Property ldk As CorelDRAW.cdrUnit
+        Get
+            Return ab
+        End Get
+        Set(ByVal value As CorelDRAW.cdrUnit)
+            ab = value
+        End Set
+    End Property
     Public Property mUnitCustom As CorelDRAW.cdrUnit
         Get
             Return ab

@@ -41,10 +41,16 @@ Public Module Ui
         host = made
     End Sub
 
-    ''' <summary>The main window as the start makes it, shown once and kept for every test; no messages yet.</summary>
+    ''' <summary>
+    ''' The main window as the start makes it, shown once and kept for every test; no messages yet,
+    ''' rulers and units in millimetres.
+    ''' </summary>
     Public Function Window() As frmMain
         Messages.Clear()
         [Do](Sub()
+                 a.z.ActiveDocument.Rulers.HUnits = CorelDRAW.cdrUnit.cdrMillimeter
+                 a.z.ActiveDocument.Unit = CorelDRAW.cdrUnit.cdrMillimeter
+                 a.ab = CorelDRAW.cdrUnit.cdrMillimeter
                  If main Is Nothing OrElse main.IsDisposed Then
                      main = New frmMain()
                      main.Show()
