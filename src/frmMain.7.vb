@@ -7,7 +7,7 @@ Imports System.Management
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
     Dim ot, pc As Boolean
-    Private Sub btnGenerar_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnGenerar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGenerar.Click
         Dim i As Integer
         ' Any COM error jumps to L1, and the checks below use it too. The temporary combined path
         ' is therefore deleted and Stopped runs on every exit.
@@ -345,7 +345,7 @@ L1:
         If shp2.Count > 0 Then shp2.Delete()
         Stopped()
     End Sub
-    Private Sub btnCancelar_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnCancelar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancelar.Click
         ' If Undo raises an error, only the refresh steps run.
         On Error GoTo NoUndo
         a.z.Optimization = True

@@ -3002,6 +3002,184 @@ Partial Class frmMain
         Me.grbGenObj.ResumeLayout(False)
         Me.grbGenObj.PerformLayout()
 
+        Me.grbContour = New System.Windows.Forms.GroupBox
+        Me.lblOffset = New System.Windows.Forms.Label
+        Me.TextBox1 = New System.Windows.Forms.NumericUpDown
+        Me.lblSpacing = New System.Windows.Forms.Label
+        Me.TextBox2 = New System.Windows.Forms.NumericUpDown
+        Me.lblRingGap = New System.Windows.Forms.Label
+        Me.TextBox3 = New System.Windows.Forms.NumericUpDown
+        Me.lblRings = New System.Windows.Forms.Label
+        Me.SpinButton1 = New System.Windows.Forms.NumericUpDown
+        Me.combobox = New System.Windows.Forms.ComboBox
+        Me.modFinal = New System.Windows.Forms.CheckBox
+        Me.modOut = New System.Windows.Forms.CheckBox
+        Me.modClosed = New System.Windows.Forms.CheckBox
+        Me.modSelPoint = New System.Windows.Forms.CheckBox
+        Me.modRoute = New System.Windows.Forms.CheckBox
+        Me.btnGenerar = New System.Windows.Forms.Button
+        Me.btnCancelar = New System.Windows.Forms.Button
+        CType(Me.TextBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.TextBox2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.TextBox3, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.SpinButton1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.grbContour.SuspendLayout()
+        '
+        'grbContour
+        '
+        Me.grbContour.Controls.Add(Me.lblOffset)
+        Me.grbContour.Controls.Add(Me.TextBox1)
+        Me.grbContour.Controls.Add(Me.lblSpacing)
+        Me.grbContour.Controls.Add(Me.TextBox2)
+        Me.grbContour.Controls.Add(Me.lblRingGap)
+        Me.grbContour.Controls.Add(Me.TextBox3)
+        Me.grbContour.Controls.Add(Me.lblRings)
+        Me.grbContour.Controls.Add(Me.SpinButton1)
+        Me.grbContour.Controls.Add(Me.combobox)
+        Me.grbContour.Controls.Add(Me.modFinal)
+        Me.grbContour.Controls.Add(Me.modOut)
+        Me.grbContour.Controls.Add(Me.modClosed)
+        Me.grbContour.Controls.Add(Me.modSelPoint)
+        Me.grbContour.Controls.Add(Me.modRoute)
+        Me.grbContour.Controls.Add(Me.btnGenerar)
+        Me.grbContour.Controls.Add(Me.btnCancelar)
+        Me.grbContour.Name = "grbContour"
+        Me.grbContour.Size = New System.Drawing.Size(270, 180)
+        Me.grbContour.TabStop = False
+        Me.grbContour.Text = "LEDs along an outline"
+        '
+        'lblOffset
+        '
+        Me.lblOffset.Location = New System.Drawing.Point(6, 22)
+        Me.lblOffset.Name = "lblOffset"
+        Me.lblOffset.Size = New System.Drawing.Size(60, 13)
+        Me.lblOffset.Text = "Offset"
+        '
+        'TextBox1
+        '
+        Me.TextBox1.Location = New System.Drawing.Point(70, 19)
+        Me.TextBox1.Name = "TextBox1"
+        Me.TextBox1.Size = New System.Drawing.Size(60, 20)
+        Me.TextBox1.DecimalPlaces = 2
+        Me.TextBox1.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        Me.TextBox1.Minimum = New Decimal(New Integer() {1000, 0, 0, -2147483648})
+        '
+        'lblSpacing
+        '
+        Me.lblSpacing.Location = New System.Drawing.Point(136, 22)
+        Me.lblSpacing.Name = "lblSpacing"
+        Me.lblSpacing.Size = New System.Drawing.Size(60, 13)
+        Me.lblSpacing.Text = "Spacing"
+        '
+        'TextBox2
+        '
+        Me.TextBox2.Location = New System.Drawing.Point(200, 19)
+        Me.TextBox2.Name = "TextBox2"
+        Me.TextBox2.Size = New System.Drawing.Size(60, 20)
+        Me.TextBox2.DecimalPlaces = 2
+        Me.TextBox2.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        '
+        'lblRingGap
+        '
+        Me.lblRingGap.Location = New System.Drawing.Point(6, 48)
+        Me.lblRingGap.Name = "lblRingGap"
+        Me.lblRingGap.Size = New System.Drawing.Size(60, 13)
+        Me.lblRingGap.Text = "Ring gap"
+        '
+        'TextBox3
+        '
+        Me.TextBox3.Location = New System.Drawing.Point(70, 45)
+        Me.TextBox3.Name = "TextBox3"
+        Me.TextBox3.Size = New System.Drawing.Size(60, 20)
+        Me.TextBox3.DecimalPlaces = 2
+        Me.TextBox3.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        '
+        'lblRings
+        '
+        Me.lblRings.Location = New System.Drawing.Point(136, 48)
+        Me.lblRings.Name = "lblRings"
+        Me.lblRings.Size = New System.Drawing.Size(60, 13)
+        Me.lblRings.Text = "Rings"
+        '
+        'SpinButton1
+        '
+        Me.SpinButton1.Location = New System.Drawing.Point(200, 45)
+        Me.SpinButton1.Name = "SpinButton1"
+        Me.SpinButton1.Size = New System.Drawing.Size(60, 20)
+        Me.SpinButton1.Maximum = New Decimal(New Integer() {100, 0, 0, 0})
+        Me.SpinButton1.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        '
+        'combobox
+        '
+        Me.combobox.Location = New System.Drawing.Point(6, 71)
+        Me.combobox.Name = "combobox"
+        Me.combobox.Size = New System.Drawing.Size(125, 21)
+        Me.combobox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.combobox.Items.AddRange(New Object() {"Mitered", "Round", "Bevel", "Mitered bevel"})
+        '
+        'modFinal
+        '
+        Me.modFinal.Location = New System.Drawing.Point(135, 73)
+        Me.modFinal.Name = "modFinal"
+        Me.modFinal.Size = New System.Drawing.Size(130, 17)
+        Me.modFinal.Text = "Pick the LED"
+        Me.modFinal.UseVisualStyleBackColor = True
+        '
+        'modOut
+        '
+        Me.modOut.Location = New System.Drawing.Point(6, 96)
+        Me.modOut.Name = "modOut"
+        Me.modOut.Size = New System.Drawing.Size(125, 17)
+        Me.modOut.Text = "Colour from shape"
+        Me.modOut.UseVisualStyleBackColor = True
+        '
+        'modClosed
+        '
+        Me.modClosed.Location = New System.Drawing.Point(135, 96)
+        Me.modClosed.Name = "modClosed"
+        Me.modClosed.Size = New System.Drawing.Size(130, 17)
+        Me.modClosed.Text = "On the outline"
+        Me.modClosed.UseVisualStyleBackColor = True
+        '
+        'modSelPoint
+        '
+        Me.modSelPoint.Location = New System.Drawing.Point(6, 117)
+        Me.modSelPoint.Name = "modSelPoint"
+        Me.modSelPoint.Size = New System.Drawing.Size(125, 17)
+        Me.modSelPoint.Text = "Split at corners"
+        Me.modSelPoint.UseVisualStyleBackColor = True
+        '
+        'modRoute
+        '
+        Me.modRoute.Location = New System.Drawing.Point(135, 117)
+        Me.modRoute.Name = "modRoute"
+        Me.modRoute.Size = New System.Drawing.Size(130, 17)
+        Me.modRoute.Text = "Keep ring guides"
+        Me.modRoute.UseVisualStyleBackColor = True
+        '
+        'btnGenerar
+        '
+        Me.btnGenerar.Location = New System.Drawing.Point(6, 142)
+        Me.btnGenerar.Name = "btnGenerar"
+        Me.btnGenerar.Size = New System.Drawing.Size(125, 25)
+        Me.btnGenerar.Text = "Lay LEDs"
+        Me.btnGenerar.UseVisualStyleBackColor = True
+        '
+        'btnCancelar
+        '
+        Me.btnCancelar.Location = New System.Drawing.Point(135, 142)
+        Me.btnCancelar.Name = "btnCancelar"
+        Me.btnCancelar.Size = New System.Drawing.Size(125, 25)
+        Me.btnCancelar.Text = "Undo"
+        Me.btnCancelar.UseVisualStyleBackColor = True
+        Me.pnlTools.Controls.Add(Me.grbContour)
+        CType(Me.TextBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox3, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.SpinButton1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.grbContour.ResumeLayout(False)
+        Me.grbContour.PerformLayout()
+
         '
         'pnlTools
         '

@@ -119,7 +119,7 @@ Partial Public Class frmMain
     Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
     Friend WithEvents ComboBox4 As System.Windows.Forms.ComboBox
     Friend WithEvents Label25 As System.Windows.Forms.Label
-    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox3 As System.Windows.Forms.NumericUpDown
     Friend WithEvents Label22 As System.Windows.Forms.Label
     Friend WithEvents PictureBox6 As System.Windows.Forms.PictureBox
     Friend WithEvents ComboBox6 As System.Windows.Forms.ComboBox
@@ -144,7 +144,7 @@ Partial Public Class frmMain
     Friend WithEvents Label21 As System.Windows.Forms.Label
     Friend WithEvents Label26 As System.Windows.Forms.Label
     Friend WithEvents NumericUpDown15 As System.Windows.Forms.NumericUpDown
-    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox1 As System.Windows.Forms.NumericUpDown
     Friend WithEvents Label27 As System.Windows.Forms.Label
     Friend WithEvents Label28 As System.Windows.Forms.Label
     Friend WithEvents CheckForUpdatesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -248,6 +248,21 @@ Partial Public Class frmMain
     Friend WithEvents CheckBox39 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox38 As System.Windows.Forms.CheckBox
     Friend WithEvents pnlTools As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents grbContour As System.Windows.Forms.GroupBox
+    Friend WithEvents lblOffset As System.Windows.Forms.Label
+    Friend WithEvents TextBox2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblSpacing As System.Windows.Forms.Label
+    Friend WithEvents lblRingGap As System.Windows.Forms.Label
+    Friend WithEvents SpinButton1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblRings As System.Windows.Forms.Label
+    Friend WithEvents combobox As System.Windows.Forms.ComboBox
+    Friend WithEvents modFinal As System.Windows.Forms.CheckBox
+    Friend WithEvents modOut As System.Windows.Forms.CheckBox
+    Friend WithEvents modClosed As System.Windows.Forms.CheckBox
+    Friend WithEvents modSelPoint As System.Windows.Forms.CheckBox
+    Friend WithEvents modRoute As System.Windows.Forms.CheckBox
+    Friend WithEvents btnGenerar As System.Windows.Forms.Button
+    Friend WithEvents btnCancelar As System.Windows.Forms.Button
     Friend WithEvents grbMenus As System.Windows.Forms.GroupBox
     Friend WithEvents grbModule As System.Windows.Forms.GroupBox
     Friend WithEvents cmbShape As System.Windows.Forms.ComboBox

@@ -69,6 +69,20 @@ Namespace CorelDRAW
                 Return Sh.Doc.FromMM(Sh.Paths.Sum(Function(p) p.Length()))
             End Get
         End Property
+
+        ''' <summary>The selected nodes (node selected="1" in the drawing file), in node order.</summary>
+        Public ReadOnly Property Selection As NodeRange
+            Get
+                Dim r As New NodeRange()
+                r.Items.AddRange(Nodes.Where(Function(n) n.P.Nodes(n.I).Selected))
+                Return r
+            End Get
+        End Property
+
+        ''' <summary>A curve on its own (a copy, not in the drawing) holding the paths.</summary>
+        Friend Shared Function Detached(d As Document, paths As List(Of PPath)) As Curve
+            Return New Curve(New Shape(d, cdrShapeType.cdrCurveShape) With {.Paths = paths})
+        End Function
     End Class
 
     Public Class SubPaths
@@ -162,6 +176,11 @@ Namespace CorelDRAW
                 Function(c) New CrossPoint(d.FromMM(c(0)), d.FromMM(c(1)),
                                            If(offsetType = cdrSegmentOffsetType.cdrAbsoluteSegmentOffset, d.FromMM(c(2)), If(len = 0, 0, c(2) / len)))))
         End Function
+
+        ''' <summary>A copy of the subpath as a curve of its own.</summary>
+        Public Function GetCopy() As Curve
+            Return Curve.Detached(Sh.Doc, New List(Of PPath) From {P.Clone()})
+        End Function
     End Class
 
     Public Class Nodes
@@ -196,6 +215,55 @@ Namespace CorelDRAW
                 Return Items.LastOrDefault()
             End Get
         End Property
+
+        ''' <summary>
+        ''' Breaks the curve at each node of the range: a closed subpath opens there, an open one splits there;
+        ''' the pieces stay subpaths of the same curve, in place of the subpath they came from.
+        ''' </summary>
+        Public Sub BreakApart()
+            For Each grp In Items.GroupBy(Function(n) n.P).ToList()
+                Dim p = grp.Key, sh = grp.First().Sh, c = p.Nodes.Count
+                Dim cuts = grp.Select(Function(n) n.I).Distinct().OrderBy(Function(i) i).ToList()
+                Dim pieces As New List(Of PPath)
+                If Not p.Closed Then
+                    cuts = cuts.Where(Function(i) i > 0 AndAlso i < c - 1).ToList()
+                    If cuts.Count = 0 Then Continue For
+                    cuts.Insert(0, 0) : cuts.Add(c - 1)
+                    For k = 0 To cuts.Count - 2 : pieces.Add(Piece(p, cuts(k), cuts(k + 1))) : Next
+                Else
+                    For k = 0 To cuts.Count - 1
+                        pieces.Add(Piece(p, cuts(k), If(k + 1 < cuts.Count, cuts(k + 1), cuts(0) + c)))
+                    Next
+                End If
+                Dim at = sh.Paths.IndexOf(p)
+                sh.Paths.RemoveAt(at) : sh.Paths.InsertRange(at, pieces)
+            Next
+        End Sub
+
+        ''' <summary>The open path of nodes a to b of p (indices wrap).</summary>
+        Private Shared Function Piece(p As PPath, a As Integer, b As Integer) As PPath
+            Dim q As New PPath
+            For j = a To b : q.Nodes.Add(p.Nodes(j Mod p.Nodes.Count).Clone()) : Next
+            q.Nodes(0).IsCurve = False
+            Return q
+        End Function
+
+        ''' <summary>
+        ''' Nodes of the range where the path turns by less than amount (0 to 100) x 1.8 degrees, in against out
+        ''' direction, become smooth nodes (100: every node); the ends of open subpaths and sharper corners stay
+        ''' as they are. The segments are not refitted.
+        ''' </summary>
+        Public Sub Smoothen(amount As Integer)
+            For Each n In Items
+                Dim q = n.P, c = q.Nodes.Count
+                If c < 3 OrElse (Not q.Closed AndAlso (n.I = 0 OrElse n.I = c - 1)) Then Continue For
+                Dim a = q.Nodes((n.I + c - 1) Mod c), m = q.Nodes(n.I), b = q.Nodes((n.I + 1) Mod c)
+                Dim inA = Math.Atan2(m.Y - If(m.IsCurve, m.C2Y, a.Y), m.X - If(m.IsCurve, m.C2X, a.X))
+                Dim outA = Math.Atan2(If(b.IsCurve, b.C1Y, b.Y) - m.Y, If(b.IsCurve, b.C1X, b.X) - m.X)
+                Dim turn = Math.Abs(outA - inA) * 180 / Math.PI
+                If Math.Min(turn, 360 - turn) < amount * 1.8 Then m.Kind = cdrNodeType.cdrSmoothNode
+            Next
+        End Sub
     End Class
 
     ''' <summary>A node: a view on node I of a subpath.</summary>
@@ -253,6 +321,19 @@ Namespace CorelDRAW
                 Return If(P.Closed, New Node(Sh, P, P.Nodes.Count - 1), Nothing)
             End Get
         End Property
+
+        ''' <summary>
+        ''' Joins this end node to the target end node with a line segment: the ends of one subpath close it;
+        ''' two subpaths become one (turned so this node ends the first and the target starts the second).
+        ''' </summary>
+        Public Sub ConnectWith(target As Node)
+            If target.P Is P Then P.Closed = True : Return
+            If I = 0 AndAlso P.Nodes.Count > 1 Then P.Reverse()
+            If target.I <> 0 Then target.P.Reverse()
+            target.P.Nodes(0).IsCurve = False
+            P.Nodes.AddRange(target.P.Nodes)
+            Sh.Paths.Remove(target.P)
+        End Sub
     End Class
 
     Public Class Segments
@@ -304,6 +385,14 @@ Namespace CorelDRAW
                 Return New Node(Sh, P, (I + 1) Mod P.Nodes.Count)
             End Get
         End Property
+
+        ''' <summary>A copy of the segment as an open curve of two nodes.</summary>
+        Public Function GetCopy() As Curve
+            Dim q As New PPath
+            q.Nodes.Add(P.Nodes(I).Clone()) : q.Nodes.Add(P.Nodes((I + 1) Mod P.Nodes.Count).Clone())
+            q.Nodes(0).IsCurve = False
+            Return Curve.Detached(Sh.Doc, New List(Of PPath) From {q})
+        End Function
     End Class
 
     Public Class CrossPoints

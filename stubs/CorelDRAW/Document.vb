@@ -227,6 +227,14 @@ Namespace CorelDRAW
             p.Nodes.Add(New PNode(Doc.ToMM(endX), Doc.ToMM(endY)))
             Return Add(cdrShapeType.cdrCurveShape, p)
         End Function
+
+        ''' <summary>A curve shape holding copies of the curve's subpaths.</summary>
+        Public Function CreateCurve(source As Curve) As Shape
+            Dim p = Geo.ClonePaths(source.Sh.Paths)
+            Dim s = Add(cdrShapeType.cdrCurveShape, p(0))
+            s.Paths.AddRange(p.Skip(1))
+            Return s
+        End Function
     End Class
 
 End Namespace

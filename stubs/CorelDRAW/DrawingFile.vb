@@ -97,6 +97,7 @@ Namespace CorelDRAW
                                 ne.Add(New XAttribute("c1x", Fmt(n.C1X)), New XAttribute("c1y", Fmt(n.C1Y)),
                                        New XAttribute("c2x", Fmt(n.C2X)), New XAttribute("c2y", Fmt(n.C2Y)))
                             End If
+                            If n.Selected Then ne.Add(New XAttribute("selected", "1"))
                             sp.Add(ne)
                         Next
                         e.Add(sp)
@@ -144,7 +145,8 @@ Namespace CorelDRAW
                             p.Nodes.Add(New PNode(Num(n, "x"), Num(n, "y")) With {
                                 .IsCurve = CStr(n.Attribute("seg")) = "curve",
                                 .Kind = If(t = "smooth", cdrNodeType.cdrSmoothNode, If(t = "symmetric", cdrNodeType.cdrSymmetricalNode, cdrNodeType.cdrCuspNode)),
-                                .C1X = Num(n, "c1x"), .C1Y = Num(n, "c1y"), .C2X = Num(n, "c2x"), .C2Y = Num(n, "c2y")})
+                                .C1X = Num(n, "c1x"), .C1Y = Num(n, "c1y"), .C2X = Num(n, "c2x"), .C2Y = Num(n, "c2y"),
+                                .Selected = CStr(n.Attribute("selected")) = "1"})
                         Next
                         s.Paths.Add(p)
                     Next

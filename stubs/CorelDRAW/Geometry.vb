@@ -9,6 +9,7 @@ Namespace CorelDRAW
         Public IsCurve As Boolean
         Public C1X, C1Y, C2X, C2Y As Double
         Public Kind As cdrNodeType = cdrNodeType.cdrCuspNode
+        Public Selected As Boolean
 
         Public Sub New(x As Double, y As Double)
             Me.X = x : Me.Y = y
@@ -74,6 +75,16 @@ Namespace CorelDRAW
         Public Function Length() As Double
             Return Geo.PolyLength(Flatten())
         End Function
+
+        ''' <summary>Turns the direction of the path: nodes in reverse order, each segment's control points swapped.</summary>
+        Public Sub Reverse()
+            Dim old = Nodes.Select(Function(n) n.Clone()).ToList(), c = old.Count
+            For k = 0 To c - 1
+                Dim n = old(c - 1 - k).Clone(), s = old((c - k) Mod c)
+                n.IsCurve = s.IsCurve : n.C1X = s.C2X : n.C1Y = s.C2Y : n.C2X = s.C1X : n.C2Y = s.C1Y
+                Nodes(k) = n
+            Next
+        End Sub
     End Class
 
     ''' <summary>An affine map x' = A x + C y + E, y' = B x + D y + F.</summary>

@@ -187,10 +187,13 @@ Namespace CorelDRAW
 
         '--- selection -------------------------------------------------------------------------
 
-        Public ReadOnly Property Selected As Boolean
+        Public Property Selected As Boolean
             Get
                 Return Doc.Selection.Contains(Me)
             End Get
+            Set(value As Boolean)
+                If value Then AddToSelection() Else RemoveFromSelection()
+            End Set
         End Property
 
         Public Sub CreateSelection()

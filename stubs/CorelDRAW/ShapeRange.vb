@@ -55,7 +55,8 @@ Namespace CorelDRAW
             If Items.Count = 0 Then Return
             Dim d = Items(0).Doc
             d.Selection.Clear()
-            d.Selection.AddRange(Items)
+            ' A shape deleted since it joined the range is no longer in the drawing, so it is not selected.
+            d.Selection.AddRange(Items.Where(Function(s) s.Container IsNot Nothing AndAlso s.Container.Contains(s)))
         End Sub
 
         Public Sub AddToSelection()
