@@ -309,6 +309,55 @@ Namespace CorelDRAW
                 Return Items.LastOrDefault()
             End Get
         End Property
+
+        ''' <summary>
+        ''' Breaks the curve at each node of the range: a closed subpath opens there, an open one splits there;
+        ''' the pieces stay subpaths of the same curve, in place of the subpath they came from.
+        ''' </summary>
+        Public Sub BreakApart()
+            For Each grp In Items.GroupBy(Function(n) n.P).ToList()
+                Dim p = grp.Key, sh = grp.First().Sh, c = p.Nodes.Count
+                Dim cuts = grp.Select(Function(n) n.I).Distinct().OrderBy(Function(i) i).ToList()
+                Dim pieces As New List(Of PPath)
+                If Not p.Closed Then
+                    cuts = cuts.Where(Function(i) i > 0 AndAlso i < c - 1).ToList()
+                    If cuts.Count = 0 Then Continue For
+                    cuts.Insert(0, 0) : cuts.Add(c - 1)
+                    For k = 0 To cuts.Count - 2 : pieces.Add(Piece(p, cuts(k), cuts(k + 1))) : Next
+                Else
+                    For k = 0 To cuts.Count - 1
+                        pieces.Add(Piece(p, cuts(k), If(k + 1 < cuts.Count, cuts(k + 1), cuts(0) + c)))
+                    Next
+                End If
+                Dim at = sh.Paths.IndexOf(p)
+                sh.Paths.RemoveAt(at) : sh.Paths.InsertRange(at, pieces)
+            Next
+        End Sub
+
+        ''' <summary>The open path of nodes a to b of p (indices wrap).</summary>
+        Private Shared Function Piece(p As PPath, a As Integer, b As Integer) As PPath
+            Dim q As New PPath
+            For j = a To b : q.Nodes.Add(p.Nodes(j Mod p.Nodes.Count).Clone()) : Next
+            q.Nodes(0).IsCurve = False
+            Return q
+        End Function
+
+        ''' <summary>
+        ''' Nodes of the range where the path turns by less than amount (0 to 100) x 1.8 degrees, in against out
+        ''' direction, become smooth nodes (100: every node); the ends of open subpaths and sharper corners stay
+        ''' as they are. The segments are not refitted.
+        ''' </summary>
+        Public Sub Smoothen(amount As Integer)
+            For Each n In Items
+                Dim q = n.P, c = q.Nodes.Count
+                If c < 3 OrElse (Not q.Closed AndAlso (n.I = 0 OrElse n.I = c - 1)) Then Continue For
+                Dim a = q.Nodes((n.I + c - 1) Mod c), m = q.Nodes(n.I), b = q.Nodes((n.I + 1) Mod c)
+                Dim inA = Math.Atan2(m.Y - If(m.IsCurve, m.C2Y, a.Y), m.X - If(m.IsCurve, m.C2X, a.X))
+                Dim outA = Math.Atan2(If(b.IsCurve, b.C1Y, b.Y) - m.Y, If(b.IsCurve, b.C1X, b.X) - m.X)
+                Dim turn = Math.Abs(outA - inA) * 180 / Math.PI
+                If Math.Min(turn, 360 - turn) < amount * 1.8 Then m.Kind = cdrNodeType.cdrSmoothNode
+            Next
+        End Sub
     End Class
 
     ''' <summary>A node: a view on node I of a subpath.</summary>
@@ -387,6 +436,19 @@ Namespace CorelDRAW
                 n.RemoveRange(I + 1, n.Count - I - 1)
                 Sh.Paths.Insert(Sh.Paths.IndexOf(P) + 1, rest)
             End If
+        End Sub
+
+        ''' <summary>
+        ''' Joins this end node to the target end node with a line segment: the ends of one subpath close it;
+        ''' two subpaths become one (turned so this node ends the first and the target starts the second).
+        ''' </summary>
+        Public Sub ConnectWith(target As Node)
+            If target.P Is P Then P.Closed = True : Return
+            If I = 0 AndAlso P.Nodes.Count > 1 Then P.Reverse()
+            If target.I <> 0 Then target.P.Reverse()
+            target.P.Nodes(0).IsCurve = False
+            P.Nodes.AddRange(target.P.Nodes)
+            Sh.Paths.Remove(target.P)
         End Sub
     End Class
 

@@ -7,7 +7,11 @@ Imports System.Threading
 ''' answered from a timer and their texts kept in Messages.
 ''' </summary>
 Public Module Ui
-    Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "ledtoo6-tests-" & Process.GetCurrentProcess().Id)
+    ''' <summary>
+    ''' tests/run sets the drawing and the settings folders before the runner starts: module a may
+    ''' make its Application as soon as a test that names it is compiled.
+    ''' </summary>
+    Public ReadOnly Folder As String = Path.GetDirectoryName(Environment.GetEnvironmentVariable("CORELDRAW_DRAWING"))
     Public ReadOnly Messages As New List(Of String)
     Public Answer As DialogResult = DialogResult.OK
     Private host As Control
@@ -21,10 +25,6 @@ Public Module Ui
             File.Copy(f, target, True)
         Next
         Directory.CreateDirectory(Path.Combine(Folder, "LEDTool", "temp"))
-        For Each name As String In {"APPDATA", "appdata", "USERPROFILE", "UserProfile"}
-            Environment.SetEnvironmentVariable(name, Folder)
-        Next
-        Environment.SetEnvironmentVariable("CORELDRAW_DRAWING", Path.Combine(Folder, "drawing.xml"))
         ' The thread touches no field of this module: it would wait for this constructor.
         Dim ready As New ManualResetEvent(False), made As Control = Nothing
         Dim t As New Thread(Sub()
