@@ -70,4 +70,11 @@ Module a
     Public Function ag(ByVal value As String) As String
         Return value.Replace(Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, ".")
     End Function
+
+    ''' <summary>The working unit under the name the blend fill reads.</summary>
+    Public ReadOnly Property mainValue As CorelDRAW.cdrUnit
+        Get
+            Return ab
+        End Get
+    End Property
 End Module

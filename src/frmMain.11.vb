@@ -10,7 +10,7 @@ Partial Public Class frmMain
     ''' the outline, and passes each piece with the chosen module shape to run8. Every exit goes
     ''' through Sprung1, so Stopped always runs.
     ''' </summary>
-    Private Sub MakeTranstion(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MakeTranstion(ByVal sender As Object, ByVal e As System.EventArgs) Handles BlendFillToolStripMenuItem.Click
         Dim fPoint As Long
         '-----check selection
         If corelApp.ActiveShape Is Nothing Then
@@ -147,10 +147,11 @@ Partial Public Class frmMain
                                 theShape.Delete()
                             Else
                                 ' The piece's midpoint is tested against the closed duplicate,
-                                ' because the main shape may have been opened above.
-                                theShape.Curve.SubPaths(1).GetPointPositionAt(oX, oY, 0.5, CorelDRAW.cdrSegmentOffsetType.cdrAbsoluteSegmentOffset)
-                                If mName.IsOnShape(oX, oY, -1) = CorelDRAW.cdrPositionOfPointOverShape.cdrInsideShape Or mName.IsOnShape(oX, oY, -1) = CorelDRAW.cdrPositionOfPointOverShape.cdrOutsideShape Then
+                                ' because the main shape may have been opened above; a piece outside it is dropped.
+                                theShape.Curve.SubPaths(1).GetPointPositionAt(oX, oY, 0.5, CorelDRAW.cdrSegmentOffsetType.cdrRelativeSegmentOffset)
+                                If mName.IsOnShape(oX, oY, -1) = CorelDRAW.cdrPositionOfPointOverShape.cdrOutsideShape Then
                                     theShape.Delete()
+                                    theShape = Nothing
                                 End If
                                 If Not (theShape Is Nothing) Then
                                     selB.Add(theShape)
@@ -192,7 +193,7 @@ Partial Public Class frmMain
                 Dim TwoClick As Boolean = False
                 TwoClick = corelApp.ActiveDocument.GetUserClick(leftX, leftY, fPoint, 10, False, CorelDRAW.cdrCursorShape.cdrCursorPick)
                 Dim mShape As CorelDRAW.Shape = corelApp.ActivePage.SelectShapesAtPoint(leftX, leftY, False)
-                If mShape Is Nothing Then
+                If mShape.Shapes.Count = 0 Then
                     MsgBox(strings.messText(34), MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.SystemModal)
                     GoTo Sprung1
                 Else
@@ -281,7 +282,7 @@ Err1:
 Sprung1:
         Stopped()
     End Sub
-    Private Sub btnStopen_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnStopen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnStopen.Click
         ' Undo runs with Optimization on. Err1 is reached on success too, so Optimization is
         ' always switched off and the windows redrawn.
         On Error GoTo Err1
@@ -293,16 +294,16 @@ Err1:
         corelApp.Application.Refresh()
         corelApp.Windows.Refresh()
     End Sub
-    Private Sub ButtonIni(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ButtonIni(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnIni.Click
         Try
             ' No resolver, so external DTDs and entities are not fetched when loading.
             doc.XmlResolver = Nothing
             doc.Load(config)
-            ' Config values are in millimetres. They are converted to document units and rounded
-            ' to 3 decimals. A missing element, unparsable text or an out-of-range value ends up
-            ' in the catch and shows its message.
+            ' The spacing is in millimetres. It is converted to document units and rounded to 3
+            ' decimals; the step count is a plain number. A missing element, unparsable text or an
+            ' out-of-range value ends up in the catch and shows its message.
             toNumRange.Value = Math.Round(corelApp.ActiveDocument.ToUnits(CDbl(FixNumber(doc.DocumentElement(strings.messText(85)).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3)
-            toNumStep.Value = Math.Round(corelApp.ActiveDocument.ToUnits(CDbl(FixNumber(doc.DocumentElement(strings.messText(82)).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            toNumStep.Value = CDbl(FixNumber(doc.DocumentElement(strings.messText(82)).InnerText))
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
@@ -332,4 +333,24 @@ Err1:
         Next
         Lange = L(3)
     End Function
+
+    ''' <summary>The names the blend fill uses for the module template and for laying modules along a path.</summary>
+    Private Sub Multi()
+        pi()
+    End Sub
+
+    Private Sub run8(ByVal path As CorelDRAW.Shape, ByVal spacing As Double, ByVal width As Double, ByVal element As CorelDRAW.Shape)
+        InstatiantiateObjectsAlongPath(path, spacing, width, element)
+    End Sub
+
+    Private Function FixNumber(ByVal stored As String) As String
+        Return af(stored)
+    End Function
+
+    ''' <summary>The hidden-string table the blend fill reads: each number gives its own key.</summary>
+    Private NotInheritable Class strings
+        Shared Function messText(ByVal N As Integer) As String
+            Return "messText" & N
+        End Function
+    End Class
 End Class

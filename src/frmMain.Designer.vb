@@ -3002,6 +3002,161 @@ Partial Class frmMain
         Me.grbGenObj.ResumeLayout(False)
         Me.grbGenObj.PerformLayout()
 
+        Me.grbBlend = New System.Windows.Forms.GroupBox
+        Me.lblBlendStep = New System.Windows.Forms.Label
+        Me.toNumStep = New System.Windows.Forms.NumericUpDown
+        Me.lblBlendRange = New System.Windows.Forms.Label
+        Me.toNumRange = New System.Windows.Forms.NumericUpDown
+        Me.chk_Medien = New System.Windows.Forms.CheckBox
+        Me.chk_Langer = New System.Windows.Forms.CheckBox
+        Me.chk_Farbe = New System.Windows.Forms.CheckBox
+        Me.chk_split = New System.Windows.Forms.CheckBox
+        Me.chk_del = New System.Windows.Forms.CheckBox
+        Me.rbMulti = New System.Windows.Forms.RadioButton
+        Me.rbSel = New System.Windows.Forms.RadioButton
+        Me.btnStopen = New System.Windows.Forms.Button
+        Me.btnIni = New System.Windows.Forms.Button
+        Me.BlendFillToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        CType(Me.toNumStep, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.toNumRange, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.grbBlend.SuspendLayout()
+        '
+        'grbBlend
+        '
+        Me.grbBlend.Controls.Add(Me.lblBlendStep)
+        Me.grbBlend.Controls.Add(Me.toNumStep)
+        Me.grbBlend.Controls.Add(Me.lblBlendRange)
+        Me.grbBlend.Controls.Add(Me.toNumRange)
+        Me.grbBlend.Controls.Add(Me.chk_Medien)
+        Me.grbBlend.Controls.Add(Me.chk_Langer)
+        Me.grbBlend.Controls.Add(Me.chk_Farbe)
+        Me.grbBlend.Controls.Add(Me.chk_split)
+        Me.grbBlend.Controls.Add(Me.chk_del)
+        Me.grbBlend.Controls.Add(Me.rbMulti)
+        Me.grbBlend.Controls.Add(Me.rbSel)
+        Me.grbBlend.Controls.Add(Me.btnStopen)
+        Me.grbBlend.Controls.Add(Me.btnIni)
+        Me.grbBlend.Name = "grbBlend"
+        Me.grbBlend.Size = New System.Drawing.Size(270, 170)
+        Me.grbBlend.TabStop = False
+        Me.grbBlend.Text = "Blend fill"
+        '
+        'lblBlendStep
+        '
+        Me.lblBlendStep.Location = New System.Drawing.Point(6, 22)
+        Me.lblBlendStep.Name = "lblBlendStep"
+        Me.lblBlendStep.Size = New System.Drawing.Size(60, 13)
+        Me.lblBlendStep.Text = "Steps"
+        '
+        'toNumStep
+        '
+        Me.toNumStep.Location = New System.Drawing.Point(70, 19)
+        Me.toNumStep.Name = "toNumStep"
+        Me.toNumStep.Size = New System.Drawing.Size(60, 20)
+        Me.toNumStep.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.toNumStep.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        Me.toNumStep.Value = New Decimal(New Integer() {4, 0, 0, 0})
+        '
+        'lblBlendRange
+        '
+        Me.lblBlendRange.Location = New System.Drawing.Point(136, 22)
+        Me.lblBlendRange.Name = "lblBlendRange"
+        Me.lblBlendRange.Size = New System.Drawing.Size(60, 13)
+        Me.lblBlendRange.Text = "Spacing"
+        '
+        'toNumRange
+        '
+        Me.toNumRange.Location = New System.Drawing.Point(200, 19)
+        Me.toNumRange.Name = "toNumRange"
+        Me.toNumRange.Size = New System.Drawing.Size(60, 20)
+        Me.toNumRange.DecimalPlaces = 3
+        Me.toNumRange.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        Me.toNumRange.Value = New Decimal(New Integer() {2, 0, 0, 0})
+        '
+        'chk_Medien
+        '
+        Me.chk_Medien.Location = New System.Drawing.Point(6, 45)
+        Me.chk_Medien.Name = "chk_Medien"
+        Me.chk_Medien.Size = New System.Drawing.Size(160, 17)
+        Me.chk_Medien.Text = "Towards start-end line"
+        Me.chk_Medien.UseVisualStyleBackColor = True
+        '
+        'chk_Langer
+        '
+        Me.chk_Langer.Location = New System.Drawing.Point(170, 45)
+        Me.chk_Langer.Name = "chk_Langer"
+        Me.chk_Langer.Size = New System.Drawing.Size(95, 17)
+        Me.chk_Langer.Text = "Lines only"
+        Me.chk_Langer.UseVisualStyleBackColor = True
+        '
+        'chk_Farbe
+        '
+        Me.chk_Farbe.Location = New System.Drawing.Point(6, 66)
+        Me.chk_Farbe.Name = "chk_Farbe"
+        Me.chk_Farbe.Size = New System.Drawing.Size(160, 17)
+        Me.chk_Farbe.Text = "Colour from piece"
+        Me.chk_Farbe.UseVisualStyleBackColor = True
+        '
+        'chk_split
+        '
+        Me.chk_split.Location = New System.Drawing.Point(170, 66)
+        Me.chk_split.Name = "chk_split"
+        Me.chk_split.Size = New System.Drawing.Size(95, 17)
+        Me.chk_split.Text = "Split at cusps"
+        Me.chk_split.UseVisualStyleBackColor = True
+        '
+        'chk_del
+        '
+        Me.chk_del.Location = New System.Drawing.Point(6, 87)
+        Me.chk_del.Name = "chk_del"
+        Me.chk_del.Size = New System.Drawing.Size(160, 17)
+        Me.chk_del.Text = "Keep cut pieces"
+        Me.chk_del.UseVisualStyleBackColor = True
+        '
+        'rbMulti
+        '
+        Me.rbMulti.Location = New System.Drawing.Point(6, 110)
+        Me.rbMulti.Name = "rbMulti"
+        Me.rbMulti.Size = New System.Drawing.Size(120, 17)
+        Me.rbMulti.Text = "Module template"
+        Me.rbMulti.Checked = True
+        Me.rbMulti.UseVisualStyleBackColor = True
+        '
+        'rbSel
+        '
+        Me.rbSel.Location = New System.Drawing.Point(136, 110)
+        Me.rbSel.Name = "rbSel"
+        Me.rbSel.Size = New System.Drawing.Size(120, 17)
+        Me.rbSel.Text = "Clicked shape"
+        Me.rbSel.UseVisualStyleBackColor = True
+        '
+        'btnStopen
+        '
+        Me.btnStopen.Location = New System.Drawing.Point(6, 135)
+        Me.btnStopen.Name = "btnStopen"
+        Me.btnStopen.Size = New System.Drawing.Size(125, 25)
+        Me.btnStopen.Text = "Undo"
+        Me.btnStopen.UseVisualStyleBackColor = True
+        '
+        'btnIni
+        '
+        Me.btnIni.Location = New System.Drawing.Point(135, 135)
+        Me.btnIni.Name = "btnIni"
+        Me.btnIni.Size = New System.Drawing.Size(125, 25)
+        Me.btnIni.Text = "Load settings"
+        Me.btnIni.UseVisualStyleBackColor = True
+        '
+        'BlendFillToolStripMenuItem
+        '
+        Me.ContextMenuStrip7.Items.Add(Me.BlendFillToolStripMenuItem)
+        Me.BlendFillToolStripMenuItem.Name = "BlendFillToolStripMenuItem"
+        Me.BlendFillToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.BlendFillToolStripMenuItem.Text = "Blend fill"
+        Me.pnlTools.Controls.Add(Me.grbBlend)
+        CType(Me.toNumStep, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.toNumRange, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.grbBlend.ResumeLayout(False)
+        Me.grbBlend.PerformLayout()
         '
         'pnlTools
         '

@@ -248,6 +248,20 @@ Partial Public Class frmMain
     Friend WithEvents CheckBox39 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox38 As System.Windows.Forms.CheckBox
     Friend WithEvents pnlTools As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents grbBlend As System.Windows.Forms.GroupBox
+    Friend WithEvents lblBlendStep As System.Windows.Forms.Label
+    Friend WithEvents toNumStep As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblBlendRange As System.Windows.Forms.Label
+    Friend WithEvents toNumRange As System.Windows.Forms.NumericUpDown
+    Friend WithEvents chk_Medien As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_Langer As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_Farbe As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_split As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_del As System.Windows.Forms.CheckBox
+    Friend WithEvents rbMulti As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSel As System.Windows.Forms.RadioButton
+    Friend WithEvents btnStopen As System.Windows.Forms.Button
+    Friend WithEvents btnIni As System.Windows.Forms.Button
     Friend WithEvents grbMenus As System.Windows.Forms.GroupBox
     Friend WithEvents grbModule As System.Windows.Forms.GroupBox
     Friend WithEvents cmbShape As System.Windows.Forms.ComboBox
@@ -507,6 +521,7 @@ Partial Public Class frmMain
         settingsXml.Load(settingsPath)
         e_Form = settingsXml : dosya_xml = settingsPath
         frmProgress = progressForm : prgBar = progressIndicator
+        doc = settingsXml : config = settingsPath
     End Sub
 
     ''' <summary>Each tool button opens its menu below it.</summary>

@@ -162,6 +162,48 @@ Namespace CorelDRAW
                 Function(c) New CrossPoint(d.FromMM(c(0)), d.FromMM(c(1)),
                                            If(offsetType = cdrSegmentOffsetType.cdrAbsoluteSegmentOffset, d.FromMM(c(2)), If(len = 0, 0, c(2) / len)))))
         End Function
+
+        ''' <summary>Adds a node at the offset (a curve segment is split there into two with the same shape) and returns it.</summary>
+        Public Function AddNodeAt(offset As Double, Optional offsetType As cdrSegmentOffsetType = cdrSegmentOffsetType.cdrRelativeSegmentOffset) As Node
+            Dim d = OffsetMM(offset, offsetType), acc As Double
+            For i = 0 To P.SegCount - 1
+                Dim l = P.SegLength(i)
+                If acc + l < d AndAlso i < P.SegCount - 1 Then acc += l : Continue For
+                Dim a = P.Nodes(i), b = P.Nodes((i + 1) Mod P.Nodes.Count)
+                Dim t = If(l = 0, 0, Math.Max(0, Math.Min(1, (d - acc) / l)))
+                Dim n As PNode
+                If Not b.IsCurve Then
+                    n = New PNode(a.X + t * (b.X - a.X), a.Y + t * (b.Y - a.Y))
+                Else
+                    ' the parameter from the length along the flattened pieces, then de Casteljau there
+                    Dim pts = P.SegPoints(i), q As New Clipper2Lib.PointD(a.X, a.Y), run As Double, k As Integer
+                    For k = 0 To pts.Count - 1
+                        Dim pl = Geo.Dist(q, pts(k))
+                        If run + pl >= t * l Then Exit For
+                        run += pl : q = pts(k)
+                    Next
+                    Dim pk = Math.Min(k, pts.Count - 1), seg = Geo.Dist(q, pts(pk))
+                    t = (pk + If(seg = 0, 0, (t * l - run) / seg)) / pts.Count
+                    Dim l01x = a.X + t * (b.C1X - a.X), l01y = a.Y + t * (b.C1Y - a.Y)
+                    Dim l12x = b.C1X + t * (b.C2X - b.C1X), l12y = b.C1Y + t * (b.C2Y - b.C1Y)
+                    Dim l23x = b.C2X + t * (b.X - b.C2X), l23y = b.C2Y + t * (b.Y - b.C2Y)
+                    Dim r0x = l01x + t * (l12x - l01x), r0y = l01y + t * (l12y - l01y)
+                    Dim r1x = l12x + t * (l23x - l12x), r1y = l12y + t * (l23y - l12y)
+                    n = New PNode(r0x + t * (r1x - r0x), r0y + t * (r1y - r0y)) With {.IsCurve = True, .C1X = l01x, .C1Y = l01y, .C2X = r0x, .C2Y = r0y}
+                    b.C1X = r1x : b.C1Y = r1y : b.C2X = l23x : b.C2Y = l23y
+                End If
+                P.Nodes.Insert(i + 1, n)
+                Return New Node(Sh, P, i + 1)
+            Next
+            Return Nothing
+        End Function
+
+        ''' <summary>A copy of the subpath as a curve of its own (placed with Layer.CreateCurve).</summary>
+        Public Function GetCopy() As Curve
+            Dim s As New Shape(Sh.Doc, cdrShapeType.cdrCurveShape)
+            s.Paths.Add(P.Clone())
+            Return New Curve(s)
+        End Function
     End Class
 
     Public Class Nodes
@@ -196,6 +238,33 @@ Namespace CorelDRAW
                 Return Items.LastOrDefault()
             End Get
         End Property
+
+        ''' <summary>
+        ''' Breaks each node's subpath at the node: a closed subpath opens there, an open one splits in two
+        ''' there (the node ends the first part and starts the second); the parts stay in the same curve.
+        ''' </summary>
+        Public Sub BreakApart()
+            For Each g In Items.GroupBy(Function(n) n.P).ToList()
+                Dim p = g.Key, sh = g.First().Sh
+                Dim idx = g.Select(Function(n) n.I).Distinct().OrderByDescending(Function(i) i).ToList()
+                If p.Closed Then
+                    Dim k = idx(0), cnt = p.Nodes.Count, last = p.Nodes(k).Clone()
+                    p.Nodes = p.Nodes.Skip(k).Concat(p.Nodes.Take(k)).ToList()
+                    p.Nodes.Add(last)
+                    p.Closed = False
+                    idx = idx.Skip(1).Select(Function(j) j + cnt - k).ToList()
+                End If
+                For Each j In idx
+                    If j <= 0 OrElse j >= p.Nodes.Count - 1 Then Continue For
+                    Dim q As New PPath
+                    q.Nodes.Add(p.Nodes(j).Clone())
+                    q.Nodes(0).IsCurve = False
+                    q.Nodes.AddRange(p.Nodes.Skip(j + 1))
+                    p.Nodes.RemoveRange(j + 1, p.Nodes.Count - j - 1)
+                    sh.Paths.Insert(sh.Paths.IndexOf(p) + 1, q)
+                Next
+            Next
+        End Sub
     End Class
 
     ''' <summary>A node: a view on node I of a subpath.</summary>

@@ -227,6 +227,13 @@ Namespace CorelDRAW
             p.Nodes.Add(New PNode(Doc.ToMM(endX), Doc.ToMM(endY)))
             Return Add(cdrShapeType.cdrCurveShape, p)
         End Function
+
+        ''' <summary>A curve shape with copies of the given curve's subpaths.</summary>
+        Public Function CreateCurve(source As Curve) As Shape
+            Dim s = Add(cdrShapeType.cdrCurveShape, source.Sh.Paths(0).Clone())
+            s.Paths.AddRange(source.Sh.Paths.Skip(1).Select(Function(q) q.Clone()))
+            Return s
+        End Function
     End Class
 
 End Namespace

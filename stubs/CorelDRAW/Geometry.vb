@@ -234,15 +234,25 @@ Namespace CorelDRAW
             Return res.OrderBy(Function(q) q(2)).ToList()
         End Function
 
-        ''' <summary>Polyline resampled to n points evenly spaced by length.</summary>
-        Public Function Resample(pts As List(Of PointD), n As Integer) As List(Of PointD)
+        ''' <summary>Polyline resampled at the given fractions (0..1) of its length.</summary>
+        Public Function Resample(pts As List(Of PointD), fractions As List(Of Double)) As List(Of PointD)
             Dim res As New List(Of PointD), total = PolyLength(pts)
-            For k = 0 To n - 1
+            For Each f In fractions
                 Dim x, y, a As Double
-                PointAt(pts, total * k / (n - 1), x, y, a)
+                PointAt(pts, total * f, x, y, a)
                 res.Add(New PointD(x, y))
             Next
             Return res
+        End Function
+
+        ''' <summary>The fractions (0..1, rounded to 1e-9) of the polyline's length at which its points lie, 0 and 1 included.</summary>
+        Public Function Fractions(pts As List(Of PointD)) As List(Of Double)
+            Dim res As New List(Of Double) From {0, 1}, total = PolyLength(pts), acc As Double
+            For i = 1 To pts.Count - 1
+                acc += Dist(pts(i - 1), pts(i))
+                If total > 0 Then res.Add(Math.Round(acc / total, 9))
+            Next
+            Return res.Distinct().ToList()
         End Function
 
         ''' <summary>Clipper paths of the closed (or the open) subpaths, flattened.</summary>

@@ -562,7 +562,8 @@ Namespace CorelDRAW
 
         ''' <summary>
         ''' The steps intermediate shapes from this shape to target, evenly spaced: node positions interpolated when both have
-        ''' the same node structure, else the flattened subpaths resampled to the same count and interpolated.
+        ''' the same node structure, else the flattened subpaths resampled at the length fractions of both one's and the other's points
+        ''' (so each keeps its corners) and interpolated.
         ''' </summary>
         Public Function CreateBlend(target As Shape, Optional steps As Integer = 20,
                                     Optional colorBlendType As cdrFountainFillBlendType = cdrFountainFillBlendType.cdrDirectFountainFillBlend,
@@ -593,8 +594,9 @@ Namespace CorelDRAW
                     For i = 0 To Math.Max(a.Count, b.Count) - 1
                         Dim pa = a(Math.Min(i, a.Count - 1)), pb = b(Math.Min(i, b.Count - 1))
                         Dim fa = pa.Flatten(), fb = pb.Flatten()
-                        Dim cnt = Math.Max(Math.Max(fa.Count, fb.Count), 2)
-                        Dim ra = Geo.Resample(fa, cnt), rb = Geo.Resample(fb, cnt)
+                        Dim fr = Geo.Fractions(fa).Union(Geo.Fractions(fb)).OrderBy(Function(v) v).ToList()
+                        Dim cnt = fr.Count
+                        Dim ra = Geo.Resample(fa, fr), rb = Geo.Resample(fb, fr)
                         Dim q As New PPath With {.Closed = pa.Closed AndAlso pb.Closed}
                         For j = 0 To cnt - If(q.Closed, 2, 1)
                             q.Nodes.Add(New PNode(ra(j).x + t * (rb(j).x - ra(j).x), ra(j).y + t * (rb(j).y - ra(j).y)))
@@ -638,6 +640,12 @@ Namespace CorelDRAW
             If Not leaveSource Then Delete()
             If Not leaveTarget Then target.Delete()
             Return res
+        End Function
+
+        ''' <summary>BreakApart, returning the pieces (this shape first) as a range.</summary>
+        Public Function BreakApartEx() As ShapeRange
+            BreakApart()
+            Return New ShapeRange(Doc.Selection)
         End Function
     End Class
 

@@ -132,6 +132,16 @@ Namespace CorelDRAW
             Return found
         End Function
 
+        ''' <summary>Ungroups every group of the range; the range's shapes, with each group's children in its place, become the selection and are returned.</summary>
+        Public Function UngroupEx() As ShapeRange
+            Dim res As New ShapeRange
+            For Each s In Items
+                If s.Type = cdrShapeType.cdrGroupShape Then res.Items.AddRange(s.Shapes.Items) : s.Ungroup() Else res.Add(s)
+            Next
+            res.CreateSelection()
+            Return res
+        End Function
+
     End Class
 
 End Namespace
