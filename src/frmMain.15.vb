@@ -3,7 +3,7 @@ Imports CorelDRAW
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button19.Click
         Try
             If moApp.ActiveShape Is Nothing Then
                 MsgBox(SR.SR_D0226_Err_NoActiveShape, MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.SystemModal)
@@ -122,7 +122,7 @@ ContinueLoop0:
         Stopped()
     End Sub
 
-    Private Sub Button20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button20.Click
         If moApp.ActiveShape Is Nothing Then
             MsgBox(SR.SR_D0226_Err_NoActiveShape, MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.SystemModal)
         Else
@@ -141,4 +141,27 @@ ContinueLoop0:
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
+
+    ''' <summary>The query for group shapes, and the component, command and helper-shape name of the boundary CustomCommand.</summary>
+    Private Const ConstQuery_GroupShape As String = "@type='group'"
+    Private Const ConstCommand_ShapeName As String = "LV6_Tools"
+    Private Const ConstCommand_PolygonHandler As String = "ConvertToSinglePolygon"
+    Private Const ConstCommandType_Fill As String = "_FILL_OBJECT"
+
+    ''' <summary>The hidden resource strings the group tools show: each member is its own key.</summary>
+    Private NotInheritable Class SR
+        Public Const SR_D0226_Err_NoActiveShape As String = "SR_D0226_Err_NoActiveShape"
+        Public Const SR_D0230_Prog_Clean As String = "SR_D0230_Prog_Clean"
+        Public Const SR_D0333_Err_SelectedShapeisGroupShape As String = "SR_D0333_Err_SelectedShapeisGroupShape"
+        Public Const SR_D0334_Msg_Clean As String = "SR_D0334_Msg_Clean"
+        Public Const SR_D0335_Err_NoSelected As String = "SR_D0335_Err_NoSelected"
+        Public Const SR_D0336_Msg_DeleteFillerShapes As String = "SR_D0336_Msg_DeleteFillerShapes"
+    End Class
+
+    ' TEMP until frmMain.6.vb joins
+    Private ReadOnly Property ov As ProgressBar
+        Get
+            Return progressIndicator
+        End Get
+    End Property
 End Class

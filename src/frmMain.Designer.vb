@@ -3157,6 +3157,38 @@ Partial Class frmMain
         CType(Me.toNumRange, System.ComponentModel.ISupportInitialize).EndInit()
         Me.grbBlend.ResumeLayout(False)
         Me.grbBlend.PerformLayout()
+        Me.grbGroups = New System.Windows.Forms.GroupBox
+        Me.Button19 = New System.Windows.Forms.Button
+        Me.Button20 = New System.Windows.Forms.Button
+        Me.grbGroups.SuspendLayout()
+        '
+        'grbGroups
+        '
+        Me.grbGroups.Controls.Add(Me.Button19)
+        Me.grbGroups.Controls.Add(Me.Button20)
+        Me.grbGroups.Name = "grbGroups"
+        Me.grbGroups.Size = New System.Drawing.Size(270, 55)
+        Me.grbGroups.TabStop = False
+        Me.grbGroups.Text = "Groups"
+        '
+        'Button19
+        '
+        Me.Button19.Location = New System.Drawing.Point(6, 19)
+        Me.Button19.Name = "Button19"
+        Me.Button19.Size = New System.Drawing.Size(125, 25)
+        Me.Button19.Text = "Delete overlapping"
+        Me.Button19.UseVisualStyleBackColor = True
+        '
+        'Button20
+        '
+        Me.Button20.Location = New System.Drawing.Point(135, 19)
+        Me.Button20.Name = "Button20"
+        Me.Button20.Size = New System.Drawing.Size(125, 25)
+        Me.Button20.Text = "Keep only groups"
+        Me.Button20.UseVisualStyleBackColor = True
+        Me.pnlTools.Controls.Add(Me.grbGroups)
+        Me.grbGroups.ResumeLayout(False)
+        Me.grbGroups.PerformLayout()
         '
         'pnlTools
         '

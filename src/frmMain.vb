@@ -248,6 +248,7 @@ Partial Public Class frmMain
     Friend WithEvents CheckBox39 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox38 As System.Windows.Forms.CheckBox
     Friend WithEvents pnlTools As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents grbGroups As System.Windows.Forms.GroupBox
     Friend WithEvents grbBlend As System.Windows.Forms.GroupBox
     Friend WithEvents lblBlendStep As System.Windows.Forms.Label
     Friend WithEvents toNumStep As System.Windows.Forms.NumericUpDown

@@ -647,6 +647,12 @@ Namespace CorelDRAW
             BreakApart()
             Return New ShapeRange(Doc.Selection)
         End Function
+
+        ''' <summary>The position of the given reference point of the bounding box.</summary>
+        Public Sub GetPositionEx(referencePoint As cdrReferencePoint, ByRef x As Double, ByRef y As Double)
+            Dim p = RefPoint(referencePoint)
+            x = F(p(0)) : y = F(p(1))
+        End Sub
     End Class
 
     ''' <summary>A contour or blend: the shapes it made.</summary>
