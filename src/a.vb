@@ -112,4 +112,10 @@ Module a
             Return ab
         End Get
     End Property
+    ''' <summary>The working unit under the name the blend fill reads.</summary>
+    Public ReadOnly Property mainValue As CorelDRAW.cdrUnit
+        Get
+            Return ab
+        End Get
+    End Property
 End Module

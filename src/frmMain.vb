@@ -311,6 +311,21 @@ Partial Public Class frmMain
     Friend WithEvents modRoute As System.Windows.Forms.CheckBox
     Friend WithEvents btnGenerar As System.Windows.Forms.Button
     Friend WithEvents btnCancelar As System.Windows.Forms.Button
+    Friend WithEvents grbGroups As System.Windows.Forms.GroupBox
+    Friend WithEvents grbBlend As System.Windows.Forms.GroupBox
+    Friend WithEvents lblBlendStep As System.Windows.Forms.Label
+    Friend WithEvents toNumStep As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblBlendRange As System.Windows.Forms.Label
+    Friend WithEvents toNumRange As System.Windows.Forms.NumericUpDown
+    Friend WithEvents chk_Medien As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_Langer As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_Farbe As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_split As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_del As System.Windows.Forms.CheckBox
+    Friend WithEvents rbMulti As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSel As System.Windows.Forms.RadioButton
+    Friend WithEvents btnStopen As System.Windows.Forms.Button
+    Friend WithEvents btnIni As System.Windows.Forms.Button
     Friend WithEvents grbMenus As System.Windows.Forms.GroupBox
     Friend WithEvents grbModule As System.Windows.Forms.GroupBox
     Friend WithEvents cmbShape As System.Windows.Forms.ComboBox
@@ -642,6 +657,7 @@ Partial Public Class frmMain
         XMLDOC = settingsXml : XMLFULLPATH = settingsPath
         ov = progressIndicator
         om = settingsXml : oo = settingsPath
+        doc = settingsXml : config = settingsPath
     End Sub
 
     ''' <summary>Each tool button opens its menu below it.</summary>

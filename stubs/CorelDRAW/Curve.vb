@@ -311,26 +311,29 @@ Namespace CorelDRAW
         End Property
 
         ''' <summary>
-        ''' Breaks the curve at each node of the range: a closed subpath opens there, an open one splits there;
-        ''' the pieces stay subpaths of the same curve, in place of the subpath they came from.
+        ''' Breaks each node's subpath at the node: a closed subpath opens there, an open one splits in two
+        ''' there (the node ends the first part and starts the second); the parts stay in the same curve.
         ''' </summary>
         Public Sub BreakApart()
-            For Each grp In Items.GroupBy(Function(n) n.P).ToList()
-                Dim p = grp.Key, sh = grp.First().Sh, c = p.Nodes.Count
-                Dim cuts = grp.Select(Function(n) n.I).Distinct().OrderBy(Function(i) i).ToList()
-                Dim pieces As New List(Of PPath)
-                If Not p.Closed Then
-                    cuts = cuts.Where(Function(i) i > 0 AndAlso i < c - 1).ToList()
-                    If cuts.Count = 0 Then Continue For
-                    cuts.Insert(0, 0) : cuts.Add(c - 1)
-                    For k = 0 To cuts.Count - 2 : pieces.Add(Piece(p, cuts(k), cuts(k + 1))) : Next
-                Else
-                    For k = 0 To cuts.Count - 1
-                        pieces.Add(Piece(p, cuts(k), If(k + 1 < cuts.Count, cuts(k + 1), cuts(0) + c)))
-                    Next
+            For Each g In Items.GroupBy(Function(n) n.P).ToList()
+                Dim p = g.Key, sh = g.First().Sh
+                Dim idx = g.Select(Function(n) n.I).Distinct().OrderByDescending(Function(i) i).ToList()
+                If p.Closed Then
+                    Dim k = idx(0), cnt = p.Nodes.Count, last = p.Nodes(k).Clone()
+                    p.Nodes = p.Nodes.Skip(k).Concat(p.Nodes.Take(k)).ToList()
+                    p.Nodes.Add(last)
+                    p.Closed = False
+                    idx = idx.Skip(1).Select(Function(j) j + cnt - k).ToList()
                 End If
-                Dim at = sh.Paths.IndexOf(p)
-                sh.Paths.RemoveAt(at) : sh.Paths.InsertRange(at, pieces)
+                For Each j In idx
+                    If j <= 0 OrElse j >= p.Nodes.Count - 1 Then Continue For
+                    Dim q As New PPath
+                    q.Nodes.Add(p.Nodes(j).Clone())
+                    q.Nodes(0).IsCurve = False
+                    q.Nodes.AddRange(p.Nodes.Skip(j + 1))
+                    p.Nodes.RemoveRange(j + 1, p.Nodes.Count - j - 1)
+                    sh.Paths.Insert(sh.Paths.IndexOf(p) + 1, q)
+                Next
             Next
         End Sub
 
