@@ -70,4 +70,14 @@ Module a
     Public Function ag(ByVal value As String) As String
         Return value.Replace(Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, ".")
     End Function
+
+    ''' <summary>The working unit under the name the shape-panel settings read.</summary>
+    Public Property unitName As CorelDRAW.cdrUnit
+        Get
+            Return ab
+        End Get
+        Set(ByVal value As CorelDRAW.cdrUnit)
+            ab = value
+        End Set
+    End Property
 End Module

@@ -13,9 +13,9 @@ Partial Public Class frmMain
     ''' <summary>
     ''' wi scales both window widths used in changeForm.
     ''' </summary>
-    Dim wi As Int16
+    Dim wi As Int16 = 1
 #Region "mergebitmap"
-Private Sub mbBitmap(ByVal sender As System.Object, ByVal e As System.EventArgs)
+Private Sub mbBitmap(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SameNameToolStripMenuItem.Click
     Dim vnx As Long
     If exd.ActiveShape Is Nothing Then
         MsgBox(pt(755), MsgBoxStyle.Exclamation, Nothing)
@@ -68,7 +68,7 @@ Exit_zh:
 End Sub
 #End Region
 #Region "mergebitmaporig"
-Private Sub mboBitmap(ByVal sender As System.Object, ByVal e As System.EventArgs)
+Private Sub mboBitmap(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SameSizeToolStripMenuItem.Click
     If exd.ActiveShape Is Nothing Then
         MsgBox(pt(755), MsgBoxStyle.Exclamation, Nothing)
     Else
@@ -181,7 +181,7 @@ Private Sub chShape4(ByVal sender As System.Object, ByVal e As System.EventArgs)
 End Sub
 #End Region
 #Region "cancMainGB"
-Private Sub cancMainGB(ByVal sender As System.Object, ByVal e As System.EventArgs)
+Private Sub cancMainGB(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUserS.Click
     ' Only the units panel is shown, and only the user button is highlighted.
     gbShape1.Visible = False
     gbMainUnits.Visible = True
@@ -189,7 +189,7 @@ Private Sub cancMainGB(ByVal sender As System.Object, ByVal e As System.EventArg
     gbLED.Visible = False
     gbBitmap.Visible = False
     gbOther.Visible = False
-    btnUserS.BackColor = Color.White
+    btnUserS.BackColor = System.Drawing.Color.White
     btnCarrS.BackColor = SystemColors.Control
     btnCarrS.UseVisualStyleBackColor = True
     btnLOKS.BackColor = SystemColors.Control
@@ -216,7 +216,7 @@ End Sub
 #End Region
 
 #Region "changeForm"
-Private Sub changeForm(ByVal sender As System.Object, ByVal e As System.EventArgs)
+Private Sub changeForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnexp.Click
     ' The window switches only between the two widths scaled by wi. For example, with wi = 2 it
     ' goes from 808 to 378 and back. Any other width leaves it unchanged.
     If Me.Width = 404 * wi Then
@@ -229,7 +229,7 @@ Private Sub changeForm(ByVal sender As System.Object, ByVal e As System.EventArg
 End Sub
 #End Region
 #Region "chlShtr"
-Private Sub chlShtr(ByVal sender As System.Object, ByVal e As System.EventArgs)
+Private Sub chlShtr(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chlSh.CheckedChanged
     If chlSh.Checked = True Then
         udShape(1).Enabled = True
         ' Ticking the box clears the menu check. Unticking it does not set the check again.
@@ -245,7 +245,7 @@ End Sub
 #End Region
 
 #Region "LaunchPrintDistributions"
-Private Sub LaunchPrintDistributions(ByVal sender As System.Object, ByVal e As System.EventArgs)
+Private Sub LaunchPrintDistributions(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPDMain.Click
     btnPrintSet.Show()
     Dim x2 As Long
     Dim x1 As Long = Me.Left
@@ -262,7 +262,7 @@ End Sub
 #End Region
 
 #Region "SNAPPLACE"
-    Private Sub SpliceID(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SpliceID(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSpliceID.Click
         On Error GoTo Exit_zh
         If exd.ActiveShape Is Nothing Then
             MsgBox(pt(770), MsgBoxStyle.Exclamation, Nothing)
@@ -310,7 +310,7 @@ End Sub
                     DupS.SetPosition(SX, SY)
                     DupS.Rotate(AngOrigS)
 
-                    DupS.Name = Replace(DupS.Name, emNameO, emNameD)
+                    DupS.Name = Replace(DupS.Name, emNameD, emNameO)
                     Cnt = Cnt + 1
                     prog.Value = Cnt
                 Next
@@ -326,7 +326,7 @@ Exit_zh:
 #End Region
 
 #Region "checkUpdates"
-    Private Sub checkUpdates(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub checkUpdates(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ActivationToolStripMenuItem.Click
         If checkForSuc() = False Then
             ' If either named process is running and the user clicks OK, the form closes and the
             ' dialog is skipped.
@@ -350,12 +350,12 @@ Exit_zh:
         Else
             MsgBox(pt(808), MsgBoxStyle.Information)
         End If
-        My.Forms.Form1 = Nothing
+        My.Forms.frmYes = Nothing
     End Sub
 #End Region
 
 #Region "spacing1"
-    Private Sub spacing1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub spacing1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MakeHorizontalSpacingEqualToolStripMenuItem.Click
         On Error GoTo Exit_zh
         If exd.ActiveShape Is Nothing Then
             MsgBox(pt(730), MsgBoxStyle.Exclamation, Nothing)
@@ -370,7 +370,7 @@ Exit_zh:
 #End Region
 
 #Region "spacing2"
-    Private Sub spacing2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub spacing2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MakeVerticalSpacingEqualToolStripMenuItem.Click
         On Error GoTo Exit_zh
         If exd.ActiveShape Is Nothing Then
             MsgBox(pt(730), MsgBoxStyle.Exclamation, Nothing)
@@ -383,7 +383,7 @@ Exit_zh:
 #End Region
 
 #Region "bitmapM color"
-    Private Sub LaunchMergeBitmap(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LaunchMergeBitmap(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBitM.Click
         btnBitmUnits.Show()
         Dim x2 As Long
         Dim x1 As Long = Me.Left
@@ -397,4 +397,32 @@ Exit_zh:
     End Sub
 #End Region
 
+    ''' <summary>The file's hidden strings: a stable key made from the number.</summary>
+    Private Function pt(ByVal N As Integer) As String
+        Return "pt" & N
+    End Function
+
+    ''' <summary>The stored-number writer (a.ag).</summary>
+    Private Function unitConv(ByVal value As String) As String
+        Return ag(value)
+    End Function
+
+    ''' <summary>The registration check (a.yj).</summary>
+    Private Function checkForSuc() As Boolean
+        Return yj()
+    End Function
+
+    ''' <summary>Makes every layer of the page visible and editable.</summary>
+    Private Sub SetLayerVis()
+        For i As Integer = 1 To exd.ActivePage.Layers.Count
+            exd.ActivePage.Layers(i).Visible = True
+            exd.ActivePage.Layers(i).Editable = True
+        Next
+    End Sub
+
+End Class
+
+' TEMP until frmMatrBit.vb joins
+Public Class frmMatrBit
+    Inherits System.Windows.Forms.Form
 End Class

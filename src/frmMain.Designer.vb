@@ -3002,6 +3002,493 @@ Partial Class frmMain
         Me.grbGenObj.ResumeLayout(False)
         Me.grbGenObj.PerformLayout()
 
+        Me.grbShapes = New System.Windows.Forms.GroupBox
+        Me.btnUserS = New System.Windows.Forms.Button
+        Me.btnCarrS = New System.Windows.Forms.Button
+        Me.btnLOKS = New System.Windows.Forms.Button
+        Me.btnLEDS = New System.Windows.Forms.Button
+        Me.btnBitmS = New System.Windows.Forms.Button
+        Me.btnexp = New System.Windows.Forms.Button
+        Me.gbMainUnits = New System.Windows.Forms.GroupBox
+        Me.btnPDMain = New System.Windows.Forms.Button
+        Me.btnBitM = New System.Windows.Forms.Button
+        Me.btnSpliceID = New System.Windows.Forms.Button
+        Me.gbShape1 = New System.Windows.Forms.GroupBox
+        Me.nud1(0) = New System.Windows.Forms.NumericUpDown
+        Me.nud1(1) = New System.Windows.Forms.NumericUpDown
+        Me.nud1(2) = New System.Windows.Forms.NumericUpDown
+        Me.nud1(3) = New System.Windows.Forms.NumericUpDown
+        Me.nud1(4) = New System.Windows.Forms.NumericUpDown
+        Me.nud1(5) = New System.Windows.Forms.NumericUpDown
+        Me.nud1(6) = New System.Windows.Forms.NumericUpDown
+        Me.nud1(7) = New System.Windows.Forms.NumericUpDown
+        Me.nud1(8) = New System.Windows.Forms.NumericUpDown
+        Me.nud1(9) = New System.Windows.Forms.NumericUpDown
+        Me.nud1(10) = New System.Windows.Forms.NumericUpDown
+        Me.nud1(11) = New System.Windows.Forms.NumericUpDown
+        Me.nud1(12) = New System.Windows.Forms.NumericUpDown
+        Me.nud1(13) = New System.Windows.Forms.NumericUpDown
+        Me.udUnit(0) = New System.Windows.Forms.NumericUpDown
+        Me.udUnit(1) = New System.Windows.Forms.NumericUpDown
+        Me.udUnit(2) = New System.Windows.Forms.NumericUpDown
+        Me.udUnit(3) = New System.Windows.Forms.NumericUpDown
+        Me.udShape(0) = New System.Windows.Forms.NumericUpDown
+        Me.udShape(1) = New System.Windows.Forms.NumericUpDown
+        Me.udSimp = New System.Windows.Forms.NumericUpDown
+        Me.chlSh = New System.Windows.Forms.CheckBox
+        Me.mR2 = New System.Windows.Forms.CheckBox
+        Me.gbLOK = New System.Windows.Forms.GroupBox
+        Me.gbLED = New System.Windows.Forms.GroupBox
+        Me.gbBitmap = New System.Windows.Forms.GroupBox
+        Me.gbOther = New System.Windows.Forms.GroupBox
+        Me.ShpD120520ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ActivationToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.SameNameToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.SameSizeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.MakeHorizontalSpacingEqualToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.MakeVerticalSpacingEqualToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        CType(Me.nud1(0), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nud1(1), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nud1(2), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nud1(3), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nud1(4), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nud1(5), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nud1(6), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nud1(7), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nud1(8), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nud1(9), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nud1(10), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nud1(11), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nud1(12), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nud1(13), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.udUnit(0), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.udUnit(1), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.udUnit(2), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.udUnit(3), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.udShape(0), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.udShape(1), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.udSimp, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.grbShapes.SuspendLayout()
+        Me.gbMainUnits.SuspendLayout()
+        Me.gbShape1.SuspendLayout()
+        Me.gbLOK.SuspendLayout()
+        Me.gbLED.SuspendLayout()
+        Me.gbBitmap.SuspendLayout()
+        Me.gbOther.SuspendLayout()
+        '
+        'grbShapes
+        '
+        Me.grbShapes.Controls.Add(Me.btnUserS)
+        Me.grbShapes.Controls.Add(Me.btnCarrS)
+        Me.grbShapes.Controls.Add(Me.btnLOKS)
+        Me.grbShapes.Controls.Add(Me.btnLEDS)
+        Me.grbShapes.Controls.Add(Me.btnBitmS)
+        Me.grbShapes.Controls.Add(Me.btnexp)
+        Me.grbShapes.Controls.Add(Me.gbMainUnits)
+        Me.grbShapes.Controls.Add(Me.gbShape1)
+        Me.grbShapes.Controls.Add(Me.gbLOK)
+        Me.grbShapes.Controls.Add(Me.gbLED)
+        Me.grbShapes.Controls.Add(Me.gbBitmap)
+        Me.grbShapes.Controls.Add(Me.gbOther)
+        Me.grbShapes.Name = "grbShapes"
+        Me.grbShapes.Size = New System.Drawing.Size(270, 322)
+        Me.grbShapes.TabStop = False
+        Me.grbShapes.Text = "Shape panel"
+        '
+        'btnUserS
+        '
+        Me.btnUserS.Location = New System.Drawing.Point(6, 16)
+        Me.btnUserS.Name = "btnUserS"
+        Me.btnUserS.Size = New System.Drawing.Size(40, 23)
+        Me.btnUserS.Text = "User"
+        Me.btnUserS.UseVisualStyleBackColor = True
+        '
+        'btnCarrS
+        '
+        Me.btnCarrS.Location = New System.Drawing.Point(49, 16)
+        Me.btnCarrS.Name = "btnCarrS"
+        Me.btnCarrS.Size = New System.Drawing.Size(40, 23)
+        Me.btnCarrS.Text = "Carr"
+        Me.btnCarrS.UseVisualStyleBackColor = True
+        '
+        'btnLOKS
+        '
+        Me.btnLOKS.Location = New System.Drawing.Point(92, 16)
+        Me.btnLOKS.Name = "btnLOKS"
+        Me.btnLOKS.Size = New System.Drawing.Size(40, 23)
+        Me.btnLOKS.Text = "LOK"
+        Me.btnLOKS.UseVisualStyleBackColor = True
+        '
+        'btnLEDS
+        '
+        Me.btnLEDS.Location = New System.Drawing.Point(135, 16)
+        Me.btnLEDS.Name = "btnLEDS"
+        Me.btnLEDS.Size = New System.Drawing.Size(40, 23)
+        Me.btnLEDS.Text = "LED"
+        Me.btnLEDS.UseVisualStyleBackColor = True
+        '
+        'btnBitmS
+        '
+        Me.btnBitmS.Location = New System.Drawing.Point(178, 16)
+        Me.btnBitmS.Name = "btnBitmS"
+        Me.btnBitmS.Size = New System.Drawing.Size(40, 23)
+        Me.btnBitmS.Text = "Bitm"
+        Me.btnBitmS.UseVisualStyleBackColor = True
+        '
+        'btnexp
+        '
+        Me.btnexp.Location = New System.Drawing.Point(221, 16)
+        Me.btnexp.Name = "btnexp"
+        Me.btnexp.Size = New System.Drawing.Size(40, 23)
+        Me.btnexp.Text = "<>"
+        Me.btnexp.UseVisualStyleBackColor = True
+        '
+        'gbMainUnits
+        '
+        Me.gbMainUnits.Controls.Add(Me.btnPDMain)
+        Me.gbMainUnits.Controls.Add(Me.btnBitM)
+        Me.gbMainUnits.Controls.Add(Me.btnSpliceID)
+        Me.gbMainUnits.Location = New System.Drawing.Point(6, 42)
+        Me.gbMainUnits.Name = "gbMainUnits"
+        Me.gbMainUnits.Size = New System.Drawing.Size(258, 48)
+        Me.gbMainUnits.TabStop = False
+        Me.gbMainUnits.Text = "Units"
+        '
+        'btnPDMain
+        '
+        Me.btnPDMain.Location = New System.Drawing.Point(6, 16)
+        Me.btnPDMain.Name = "btnPDMain"
+        Me.btnPDMain.Size = New System.Drawing.Size(80, 23)
+        Me.btnPDMain.Text = "Spacing"
+        Me.btnPDMain.UseVisualStyleBackColor = True
+        '
+        'btnBitM
+        '
+        Me.btnBitM.Location = New System.Drawing.Point(88, 16)
+        Me.btnBitM.Name = "btnBitM"
+        Me.btnBitM.Size = New System.Drawing.Size(80, 23)
+        Me.btnBitM.Text = "Select"
+        Me.btnBitM.UseVisualStyleBackColor = True
+        '
+        'btnSpliceID
+        '
+        Me.btnSpliceID.Location = New System.Drawing.Point(170, 16)
+        Me.btnSpliceID.Name = "btnSpliceID"
+        Me.btnSpliceID.Size = New System.Drawing.Size(82, 23)
+        Me.btnSpliceID.Text = "Replace"
+        Me.btnSpliceID.UseVisualStyleBackColor = True
+        '
+        'gbShape1
+        '
+        Me.gbShape1.Controls.Add(Me.nud1(0))
+        Me.gbShape1.Controls.Add(Me.nud1(1))
+        Me.gbShape1.Controls.Add(Me.nud1(2))
+        Me.gbShape1.Controls.Add(Me.nud1(3))
+        Me.gbShape1.Controls.Add(Me.nud1(4))
+        Me.gbShape1.Controls.Add(Me.nud1(5))
+        Me.gbShape1.Controls.Add(Me.nud1(6))
+        Me.gbShape1.Controls.Add(Me.nud1(7))
+        Me.gbShape1.Controls.Add(Me.nud1(8))
+        Me.gbShape1.Controls.Add(Me.nud1(9))
+        Me.gbShape1.Controls.Add(Me.nud1(10))
+        Me.gbShape1.Controls.Add(Me.nud1(11))
+        Me.gbShape1.Controls.Add(Me.nud1(12))
+        Me.gbShape1.Controls.Add(Me.nud1(13))
+        Me.gbShape1.Controls.Add(Me.udUnit(0))
+        Me.gbShape1.Controls.Add(Me.udUnit(1))
+        Me.gbShape1.Controls.Add(Me.udUnit(2))
+        Me.gbShape1.Controls.Add(Me.udUnit(3))
+        Me.gbShape1.Controls.Add(Me.udShape(0))
+        Me.gbShape1.Controls.Add(Me.udShape(1))
+        Me.gbShape1.Controls.Add(Me.udSimp)
+        Me.gbShape1.Controls.Add(Me.chlSh)
+        Me.gbShape1.Controls.Add(Me.mR2)
+        Me.gbShape1.Location = New System.Drawing.Point(6, 92)
+        Me.gbShape1.Name = "gbShape1"
+        Me.gbShape1.Size = New System.Drawing.Size(258, 190)
+        Me.gbShape1.TabStop = False
+        Me.gbShape1.Text = "Shape"
+        '
+        'nud1(0)
+        '
+        Me.nud1(0).Location = New System.Drawing.Point(6, 16)
+        Me.nud1(0).DecimalPlaces = 2
+        Me.nud1(0).Name = "nud10"
+        Me.nud1(0).Size = New System.Drawing.Size(58, 20)
+        '
+        'nud1(1)
+        '
+        Me.nud1(1).Location = New System.Drawing.Point(68, 16)
+        Me.nud1(1).DecimalPlaces = 2
+        Me.nud1(1).Name = "nud11"
+        Me.nud1(1).Size = New System.Drawing.Size(58, 20)
+        '
+        'nud1(2)
+        '
+        Me.nud1(2).Location = New System.Drawing.Point(130, 16)
+        Me.nud1(2).DecimalPlaces = 2
+        Me.nud1(2).Name = "nud12"
+        Me.nud1(2).Size = New System.Drawing.Size(58, 20)
+        '
+        'nud1(3)
+        '
+        Me.nud1(3).Location = New System.Drawing.Point(192, 16)
+        Me.nud1(3).DecimalPlaces = 2
+        Me.nud1(3).Name = "nud13"
+        Me.nud1(3).Size = New System.Drawing.Size(58, 20)
+        '
+        'nud1(4)
+        '
+        Me.nud1(4).Location = New System.Drawing.Point(6, 40)
+        Me.nud1(4).DecimalPlaces = 2
+        Me.nud1(4).Name = "nud14"
+        Me.nud1(4).Size = New System.Drawing.Size(58, 20)
+        '
+        'nud1(5)
+        '
+        Me.nud1(5).Location = New System.Drawing.Point(68, 40)
+        Me.nud1(5).DecimalPlaces = 2
+        Me.nud1(5).Name = "nud15"
+        Me.nud1(5).Size = New System.Drawing.Size(58, 20)
+        '
+        'nud1(6)
+        '
+        Me.nud1(6).Location = New System.Drawing.Point(130, 40)
+        Me.nud1(6).DecimalPlaces = 2
+        Me.nud1(6).Name = "nud16"
+        Me.nud1(6).Size = New System.Drawing.Size(58, 20)
+        '
+        'nud1(7)
+        '
+        Me.nud1(7).Location = New System.Drawing.Point(192, 40)
+        Me.nud1(7).DecimalPlaces = 2
+        Me.nud1(7).Name = "nud17"
+        Me.nud1(7).Size = New System.Drawing.Size(58, 20)
+        '
+        'nud1(8)
+        '
+        Me.nud1(8).Location = New System.Drawing.Point(6, 64)
+        Me.nud1(8).DecimalPlaces = 2
+        Me.nud1(8).Name = "nud18"
+        Me.nud1(8).Size = New System.Drawing.Size(58, 20)
+        '
+        'nud1(9)
+        '
+        Me.nud1(9).Location = New System.Drawing.Point(68, 64)
+        Me.nud1(9).DecimalPlaces = 2
+        Me.nud1(9).Name = "nud19"
+        Me.nud1(9).Size = New System.Drawing.Size(58, 20)
+        '
+        'nud1(10)
+        '
+        Me.nud1(10).Location = New System.Drawing.Point(130, 64)
+        Me.nud1(10).DecimalPlaces = 2
+        Me.nud1(10).Name = "nud110"
+        Me.nud1(10).Size = New System.Drawing.Size(58, 20)
+        '
+        'nud1(11)
+        '
+        Me.nud1(11).Location = New System.Drawing.Point(192, 64)
+        Me.nud1(11).DecimalPlaces = 2
+        Me.nud1(11).Name = "nud111"
+        Me.nud1(11).Size = New System.Drawing.Size(58, 20)
+        '
+        'nud1(12)
+        '
+        Me.nud1(12).Location = New System.Drawing.Point(6, 88)
+        Me.nud1(12).DecimalPlaces = 2
+        Me.nud1(12).Name = "nud112"
+        Me.nud1(12).Size = New System.Drawing.Size(58, 20)
+        '
+        'nud1(13)
+        '
+        Me.nud1(13).Location = New System.Drawing.Point(68, 88)
+        Me.nud1(13).DecimalPlaces = 2
+        Me.nud1(13).Name = "nud113"
+        Me.nud1(13).Size = New System.Drawing.Size(58, 20)
+        '
+        'udUnit(0)
+        '
+        Me.udUnit(0).Location = New System.Drawing.Point(6, 112)
+        Me.udUnit(0).Name = "udUnit0"
+        Me.udUnit(0).Size = New System.Drawing.Size(58, 20)
+        '
+        'udUnit(1)
+        '
+        Me.udUnit(1).Location = New System.Drawing.Point(68, 112)
+        Me.udUnit(1).Name = "udUnit1"
+        Me.udUnit(1).Size = New System.Drawing.Size(58, 20)
+        '
+        'udUnit(2)
+        '
+        Me.udUnit(2).Location = New System.Drawing.Point(130, 112)
+        Me.udUnit(2).Name = "udUnit2"
+        Me.udUnit(2).Size = New System.Drawing.Size(58, 20)
+        '
+        'udUnit(3)
+        '
+        Me.udUnit(3).Location = New System.Drawing.Point(192, 112)
+        Me.udUnit(3).Name = "udUnit3"
+        Me.udUnit(3).Size = New System.Drawing.Size(58, 20)
+        '
+        'udShape(0)
+        '
+        Me.udShape(0).Location = New System.Drawing.Point(6, 136)
+        Me.udShape(0).Name = "udShape0"
+        Me.udShape(0).Size = New System.Drawing.Size(58, 20)
+        '
+        'udShape(1)
+        '
+        Me.udShape(1).Location = New System.Drawing.Point(68, 136)
+        Me.udShape(1).Name = "udShape1"
+        Me.udShape(1).Size = New System.Drawing.Size(58, 20)
+        '
+        'udSimp
+        '
+        Me.udSimp.Location = New System.Drawing.Point(130, 136)
+        Me.udSimp.Name = "udSimp"
+        Me.udSimp.Size = New System.Drawing.Size(58, 20)
+        '
+        'chlSh
+        '
+        Me.chlSh.Location = New System.Drawing.Point(192, 136)
+        Me.chlSh.Name = "chlSh"
+        Me.chlSh.Size = New System.Drawing.Size(60, 20)
+        Me.chlSh.Text = "Shape"
+        Me.chlSh.UseVisualStyleBackColor = True
+        '
+        'mR2
+        '
+        Me.mR2.Location = New System.Drawing.Point(6, 160)
+        Me.mR2.Name = "mR2"
+        Me.mR2.Size = New System.Drawing.Size(60, 20)
+        Me.mR2.Text = "R2"
+        Me.mR2.UseVisualStyleBackColor = True
+        '
+        'gbLOK
+        '
+        Me.gbLOK.Location = New System.Drawing.Point(6, 286)
+        Me.gbLOK.Name = "gbLOK"
+        Me.gbLOK.Size = New System.Drawing.Size(60, 30)
+        Me.gbLOK.TabStop = False
+        Me.gbLOK.Text = "LOK"
+        '
+        'gbLED
+        '
+        Me.gbLED.Location = New System.Drawing.Point(70, 286)
+        Me.gbLED.Name = "gbLED"
+        Me.gbLED.Size = New System.Drawing.Size(60, 30)
+        Me.gbLED.TabStop = False
+        Me.gbLED.Text = "LED"
+        '
+        'gbBitmap
+        '
+        Me.gbBitmap.Location = New System.Drawing.Point(134, 286)
+        Me.gbBitmap.Name = "gbBitmap"
+        Me.gbBitmap.Size = New System.Drawing.Size(60, 30)
+        Me.gbBitmap.TabStop = False
+        Me.gbBitmap.Text = "Bitmap"
+        '
+        'gbOther
+        '
+        Me.gbOther.Location = New System.Drawing.Point(198, 286)
+        Me.gbOther.Name = "gbOther"
+        Me.gbOther.Size = New System.Drawing.Size(60, 30)
+        Me.gbOther.TabStop = False
+        Me.gbOther.Text = "Other"
+        '
+        'ShpD120520ToolStripMenuItem
+        '
+        Me.ShpD120520ToolStripMenuItem.Checked = True
+        Me.ShpD120520ToolStripMenuItem.CheckOnClick = True
+        Me.ShpD120520ToolStripMenuItem.Name = "ShpD120520ToolStripMenuItem"
+        Me.ShpD120520ToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.ShpD120520ToolStripMenuItem.Text = "Shp D120520"
+        Me.ContextMenuStrip1.Items.Add(Me.ShpD120520ToolStripMenuItem)
+        '
+        'ActivationToolStripMenuItem
+        '
+        Me.ActivationToolStripMenuItem.Name = "ActivationToolStripMenuItem"
+        Me.ActivationToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.ActivationToolStripMenuItem.Text = "Activation"
+        Me.ContextMenuStrip1.Items.Add(Me.ActivationToolStripMenuItem)
+        '
+        'SameNameToolStripMenuItem
+        '
+        Me.SameNameToolStripMenuItem.Name = "SameNameToolStripMenuItem"
+        Me.SameNameToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.SameNameToolStripMenuItem.Text = "Same name"
+        Me.ContextMenuStrip2.Items.Add(Me.SameNameToolStripMenuItem)
+        '
+        'SameSizeToolStripMenuItem
+        '
+        Me.SameSizeToolStripMenuItem.Name = "SameSizeToolStripMenuItem"
+        Me.SameSizeToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.SameSizeToolStripMenuItem.Text = "Same size"
+        Me.ContextMenuStrip2.Items.Add(Me.SameSizeToolStripMenuItem)
+        '
+        'MakeHorizontalSpacingEqualToolStripMenuItem
+        '
+        Me.MakeHorizontalSpacingEqualToolStripMenuItem.Name = "MakeHorizontalSpacingEqualToolStripMenuItem"
+        Me.MakeHorizontalSpacingEqualToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.MakeHorizontalSpacingEqualToolStripMenuItem.Text = "Make horizontal spacing equal"
+        Me.ContextMenuStrip4.Items.Add(Me.MakeHorizontalSpacingEqualToolStripMenuItem)
+        '
+        'MakeVerticalSpacingEqualToolStripMenuItem
+        '
+        Me.MakeVerticalSpacingEqualToolStripMenuItem.Name = "MakeVerticalSpacingEqualToolStripMenuItem"
+        Me.MakeVerticalSpacingEqualToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.MakeVerticalSpacingEqualToolStripMenuItem.Text = "Make vertical spacing equal"
+        Me.ContextMenuStrip4.Items.Add(Me.MakeVerticalSpacingEqualToolStripMenuItem)
+        Me.btnPrintSet = Me.ContextMenuStrip4
+        Me.btnBitmUnits = Me.ContextMenuStrip2
+        AddHandler Me.nud1(1).ValueChanged, AddressOf Me.chShape1
+        AddHandler Me.udUnit(3).ValueChanged, AddressOf Me.chShape1
+        AddHandler Me.nud1(3).ValueChanged, AddressOf Me.chShape2
+        AddHandler Me.nud1(5).ValueChanged, AddressOf Me.chShape2
+        AddHandler Me.nud1(0).ValueChanged, AddressOf Me.chShape2
+        AddHandler Me.nud1(7).ValueChanged, AddressOf Me.chShape3
+        AddHandler Me.nud1(9).ValueChanged, AddressOf Me.chShape3
+        AddHandler Me.nud1(2).ValueChanged, AddressOf Me.chShape3
+        AddHandler Me.nud1(11).ValueChanged, AddressOf Me.chShape4
+        AddHandler Me.nud1(13).ValueChanged, AddressOf Me.chShape4
+        AddHandler Me.nud1(4).ValueChanged, AddressOf Me.chShape4
+        Me.pnlTools.Controls.Add(Me.grbShapes)
+        CType(Me.nud1(0), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nud1(1), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nud1(2), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nud1(3), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nud1(4), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nud1(5), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nud1(6), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nud1(7), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nud1(8), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nud1(9), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nud1(10), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nud1(11), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nud1(12), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nud1(13), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.udUnit(0), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.udUnit(1), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.udUnit(2), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.udUnit(3), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.udShape(0), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.udShape(1), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.udSimp, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.gbOther.ResumeLayout(False)
+        Me.gbOther.PerformLayout()
+        Me.gbBitmap.ResumeLayout(False)
+        Me.gbBitmap.PerformLayout()
+        Me.gbLED.ResumeLayout(False)
+        Me.gbLED.PerformLayout()
+        Me.gbLOK.ResumeLayout(False)
+        Me.gbLOK.PerformLayout()
+        Me.gbShape1.ResumeLayout(False)
+        Me.gbShape1.PerformLayout()
+        Me.gbMainUnits.ResumeLayout(False)
+        Me.gbMainUnits.PerformLayout()
+        Me.grbShapes.ResumeLayout(False)
+        Me.grbShapes.PerformLayout()
         '
         'pnlTools
         '

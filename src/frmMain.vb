@@ -248,6 +248,31 @@ Partial Public Class frmMain
     Friend WithEvents CheckBox39 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox38 As System.Windows.Forms.CheckBox
     Friend WithEvents pnlTools As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents grbShapes As System.Windows.Forms.GroupBox
+    Friend WithEvents btnUserS As System.Windows.Forms.Button
+    Friend WithEvents btnCarrS As System.Windows.Forms.Button
+    Friend WithEvents btnLOKS As System.Windows.Forms.Button
+    Friend WithEvents btnLEDS As System.Windows.Forms.Button
+    Friend WithEvents btnBitmS As System.Windows.Forms.Button
+    Friend WithEvents btnexp As System.Windows.Forms.Button
+    Friend WithEvents gbMainUnits As System.Windows.Forms.GroupBox
+    Friend WithEvents btnPDMain As System.Windows.Forms.Button
+    Friend WithEvents btnBitM As System.Windows.Forms.Button
+    Friend WithEvents btnSpliceID As System.Windows.Forms.Button
+    Friend WithEvents gbShape1 As System.Windows.Forms.GroupBox
+    Friend nud1(13) As System.Windows.Forms.NumericUpDown
+    Friend udUnit(3) As System.Windows.Forms.NumericUpDown
+    Friend udShape(1) As System.Windows.Forms.NumericUpDown
+    Friend WithEvents udSimp As System.Windows.Forms.NumericUpDown
+    Friend WithEvents chlSh As System.Windows.Forms.CheckBox
+    Friend WithEvents mR2 As System.Windows.Forms.CheckBox
+    Friend WithEvents gbLOK As System.Windows.Forms.GroupBox
+    Friend WithEvents gbLED As System.Windows.Forms.GroupBox
+    Friend WithEvents gbBitmap As System.Windows.Forms.GroupBox
+    Friend WithEvents gbOther As System.Windows.Forms.GroupBox
+    Friend WithEvents ShpD120520ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend btnPrintSet As System.Windows.Forms.ContextMenuStrip
+    Friend btnBitmUnits As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents grbMenus As System.Windows.Forms.GroupBox
     Friend WithEvents grbModule As System.Windows.Forms.GroupBox
     Friend WithEvents cmbShape As System.Windows.Forms.ComboBox
@@ -507,6 +532,7 @@ Partial Public Class frmMain
         settingsXml.Load(settingsPath)
         e_Form = settingsXml : dosya_xml = settingsPath
         frmProgress = progressForm : prgBar = progressIndicator
+        bb = settingsXml : bc = settingsPath : prog = progressIndicator
     End Sub
 
     ''' <summary>Each tool button opens its menu below it.</summary>

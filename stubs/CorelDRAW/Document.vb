@@ -227,6 +227,9 @@ Namespace CorelDRAW
             p.Nodes.Add(New PNode(Doc.ToMM(endX), Doc.ToMM(endY)))
             Return Add(cdrShapeType.cdrCurveShape, p)
         End Function
+
+        Public Property Visible As Boolean = True
+        Public Property Editable As Boolean = True
     End Class
 
 End Namespace

@@ -132,6 +132,35 @@ Namespace CorelDRAW
             Return found
         End Function
 
+        ''' <summary>The first shape FindShapes gives that has the static id (0: any).</summary>
+        Public Function FindShape(Optional name As String = Nothing, Optional type As cdrShapeType = cdrShapeType.cdrNoShape, Optional staticID As Integer = 0,
+                                  Optional recursive As Boolean = True, Optional query As String = Nothing) As Shape
+            Return FindShapes(name, type, recursive, query).Items.FirstOrDefault(Function(s) staticID = 0 OrElse s.Id = staticID)
+        End Function
+
+        ''' <summary>
+        ''' Moves the shapes so the edge or centre the type names is evenly spaced between the shapes that have it
+        ''' first and last (left to right, bottom to top); the page extent is not modelled.
+        ''' </summary>
+        Public Sub Distribute(type As cdrDistributeType, Optional pageExtent As Boolean = False)
+            Dim horizontal = type <= cdrDistributeType.cdrDistributeHCenter
+            Dim lo = If(horizontal, 0, 1), hi = If(horizontal, 2, 3)
+            Dim key As Func(Of Shape, Double) = Function(s)
+                                                    Dim b = s.Bounds()
+                                                    Select Case type
+                                                        Case cdrDistributeType.cdrDistributeLeft, cdrDistributeType.cdrDistributeBottom : Return b(lo)
+                                                        Case cdrDistributeType.cdrDistributeRight, cdrDistributeType.cdrDistributeTop : Return b(hi)
+                                                        Case Else : Return (b(lo) + b(hi)) / 2
+                                                    End Select
+                                                End Function
+            Dim sorted = Items.OrderBy(key).ToList()
+            Dim first = key(sorted(0)), stepSize = (key(sorted.Last()) - first) / (sorted.Count - 1)
+            For i = 1 To sorted.Count - 2
+                Dim d = first + i * stepSize - key(sorted(i))
+                sorted(i).Transform(Affine.Translate(If(horizontal, d, 0), If(horizontal, 0, d)))
+            Next
+        End Sub
+
     End Class
 
 End Namespace
