@@ -201,7 +201,7 @@ Private Sub cancMainGB(ByVal sender As System.Object, ByVal e As System.EventArg
 End Sub
 #End Region
 #Region "temp desc"
-Private Sub mrBitmap4(ByVal sender As System.Object, ByVal e As System.EventArgs)
+Private Sub mrBitmap4(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MatrixFillFromBitmapToolStripMenuItem.Click
     If exd.ActiveShape Is Nothing Then
         MsgBox(pt(755), MsgBoxStyle.Exclamation, Nothing)
         Exit Sub
@@ -420,9 +420,4 @@ Exit_zh:
         Next
     End Sub
 
-End Class
-
-' TEMP until frmMatrBit.vb joins
-Public Class frmMatrBit
-    Inherits System.Windows.Forms.Form
 End Class

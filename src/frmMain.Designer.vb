@@ -3489,6 +3489,14 @@ Partial Class frmMain
         Me.gbMainUnits.PerformLayout()
         Me.grbShapes.ResumeLayout(False)
         Me.grbShapes.PerformLayout()
+        Me.MatrixFillFromBitmapToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        '
+        'MatrixFillFromBitmapToolStripMenuItem
+        '
+        Me.MatrixFillFromBitmapToolStripMenuItem.Name = "MatrixFillFromBitmapToolStripMenuItem"
+        Me.MatrixFillFromBitmapToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.MatrixFillFromBitmapToolStripMenuItem.Text = "Matrix fill from bitmap"
+        Me.ContextMenuStrip3.Items.Add(Me.MatrixFillFromBitmapToolStripMenuItem)
         '
         'pnlTools
         '

@@ -1,5 +1,6 @@
 Imports CorelDRAW
 Imports System.Drawing.Imaging
+Imports Color = System.Drawing.Color
 
 Public Class frmMatrBit
     Inherits System.Windows.Forms.Form
@@ -480,7 +481,7 @@ ResetTools:
         PictureBox9.Image = dummy
         PictureBox1.Image = dummy
 
-        PictureBox1.Dispose()
+        PictureBox1.Visible = False
 
         PictureBox1.Invalidate()
         PictureBox9.Invalidate()
@@ -575,9 +576,9 @@ ResetTools:
         Dim ClickSh As Shape
         Dim ClickX, ClickY As Double
         Try
-            ' The element is picked and measured in millimetres. Bwpj and Bhpj stay in millimetres
-            ' for darkness scaling, while BwBnt and BhBnt are converted into the ruler unit used
-            ' by the grid.
+            ' The element is picked and measured in millimetres. Bwpj and Bhpj stay in millimetres,
+            ' while BwBnt and BhBnt are converted into the ruler unit used by the grid and the
+            ' darkness scaling.
             CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
             bOk = False
             bOk = CorelApp.ActiveDocument.GetUserClick(ClickX, ClickY, ShiftSt, 10, False, cdrCursorShape.cdrCursorPickOvertarget)
@@ -676,7 +677,7 @@ ResetTools:
         Dim Cr As Double = Ds * 180 / XM
         LeftOffsDiv = (XM - Ds) / 2
         rBitmapOffsetX = CInt((RasterWidth - Cr) / 2)
-        MeshOffsetY = Cr / (LftOffs - 1)
+        MeshOffsetY = If(LftOffs > 1, Cr / (LftOffs - 1), 0)
         If rBitmapOffsetX < 0 Then rBitmapOffsetX = 0
         ' Sixty degrees in radians; its tangent is about 1.732.
         Dop = 1.0471975511965976
@@ -768,10 +769,10 @@ ResetTools:
                     If CheckBox3.Checked Then
                         If PixColor.R < 254 Then
                             ' Size follows darkness of the red channel only. PrP stays 0, so KR =
-                            ' Bwpj * (255 - R) / 255: R 0 gives the full width, R 128 about half.
+                            ' BwBnt * (255 - R) / 255: R 0 gives the full width, R 128 about half.
                             ' Results below MinSize are raised to it, and the fill is forced to
                             ' black.
-                            KR = Bwpj * (255 - PixColor.R) / (255 - PrP)
+                            KR = BwBnt * (255 - PixColor.R) / (255 - PrP)
                             If KR < MinSize Then KR = MinSize
                             newsh.SetSize(KR, 0)
                             newsh.Fill.UniformColor.RGBAssign(0, 0, 0)
@@ -824,7 +825,7 @@ ResetTools:
 
                     If CheckBox3.Checked Then
                         If PixColor.R < 254 Then
-                            KR = Bwpj * (255 - PixColor.R) / (255 - PrP)
+                            KR = BwBnt * (255 - PixColor.R) / (255 - PrP)
                             If KR < MinSize Then KR = MinSize
                             newsh.SetSize(KR, 0)
                             newsh.Fill.UniformColor.RGBAssign(0, 0, 0)
@@ -1128,5 +1129,33 @@ OutMy:
         bmp.Dispose()
     End Sub
 #End Region
+
+    ''' <summary>Records the press point: panning by drag and the brush strokes start from it.</summary>
+    Private Sub PictureBox9_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Bpoint = e.Location
+        prevPoint = e.Location
+    End Sub
+
+    ''' <summary>The stored-number reader (a.af).</summary>
+    Private Function ConvertUnits(ByVal stored As String) As String
+        Return af(stored)
+    End Function
+
+    ''' <summary>The registration check (a.yj).</summary>
+    Private Function IsRegistered() As Boolean
+        Return yj()
+    End Function
+
+    ''' <summary>The key filter (a.Rakam).</summary>
+    Private Sub MyPress(ByVal box As Control, ByVal e As KeyPressEventArgs)
+        Rakam(box, e)
+    End Sub
+
+    ''' <summary>The window's hidden strings: a stable key made from the number.</summary>
+    Private NotInheritable Class R
+        Shared Function GetString(ByVal N As Integer) As String
+            Return "R" & N
+        End Function
+    End Class
 
 End Class

@@ -80,6 +80,10 @@ Namespace CorelDRAW
                 Return Doc.Selection.LastOrDefault()
             End Get
         End Property
+
+        Public Function CreateStructPaletteOptions() As StructPaletteOptions
+            Return New StructPaletteOptions
+        End Function
     End Class
 
     Public Class Window

@@ -89,6 +89,17 @@ Namespace CorelDRAW
                 Next
             Next
         End Function
+
+        ''' <summary>An export of the selection (cdrSelection) or the layer's shapes as a width x height bitmap, written by Finish.</summary>
+        Public Function ExportBitmap(fileName As String, filter As cdrFilter, Optional range As cdrExportRange = cdrExportRange.cdrCurrentPage,
+                                     Optional imageType As cdrImageType = cdrImageType.cdrRGBColorImage, Optional width As Integer = 0, Optional height As Integer = 0,
+                                     Optional resolutionX As Integer = 72, Optional resolutionY As Integer = 72,
+                                     Optional antiAliasingType As cdrAntiAliasingType = cdrAntiAliasingType.cdrNormalAntiAliasing, Optional dithered As Boolean = False,
+                                     Optional transparent As Boolean = False, Optional useColorProfile As Boolean = True, Optional maintainLayers As Boolean = False,
+                                     Optional compression As cdrCompressionType = cdrCompressionType.cdrCompressionNone,
+                                     Optional paletteOptions As StructPaletteOptions = Nothing, Optional findArea As Object = Nothing) As ExportFilter
+            Return New ExportFilter(Me, If(range = cdrExportRange.cdrSelection, Selection, ActiveLayer.Items).ToList(), fileName, width, height)
+        End Function
     End Class
 
     Public Class Rulers
