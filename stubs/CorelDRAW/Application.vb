@@ -89,6 +89,10 @@ Namespace CorelDRAW
 
         ''' <summary>The arrowhead styles, by number.</summary>
         Public ReadOnly Property ArrowHeads As New ArrowHeads
+
+        Public Function CreateStructPaletteOptions() As StructPaletteOptions
+            Return New StructPaletteOptions
+        End Function
     End Class
 
     Public Class ArrowHeads
