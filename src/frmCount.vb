@@ -14,7 +14,7 @@ Public Class frmCount
         xDoc.Load(ValuesFile)
         Dim x As String = xDoc.DocumentElement("PropertyBg").InnerText
         Me.BackColor = System.Drawing.Color.FromName(x)
-        all_in = sel_in.Shapes.FindShapes(, , , "PP Contour,*,PP Single LED")
+        all_in = sel_in.Shapes.FindShapes("PP Contour,*,PP Single LED")
 
         ' GoTo still runs the cleanup below, but it leaves the list and totals empty.
         If all_in.Shapes.Count = 0 Then
@@ -72,7 +72,7 @@ Public Class frmCount
             A3 = af(Trim(Split(LedName, ",")(5)))
             ' The wildcard pattern follows the same field order as the name, so the three values
             ' must stay in that order.
-            tmp_shp_R = theAPP.ActiveSelection.Shapes.FindShapes(, , , "PP Contour,*" & SubName & "*" & a1 & "*" & SubString & "*")
+            tmp_shp_R = theAPP.ActiveSelection.Shapes.FindShapes("PP Contour,*" & SubName & "*" & SubString & "*" & a1 & "*")
             cSum = cSum + tmp_shp_R.Shapes.Count
             ' Group weight is the per-LED weight times the count, e.g. 2.5 × 4 = 10. The running
             ' sum is what Label4 shows.
@@ -224,10 +224,13 @@ err:
                 ShpChn = Me.ListView1.Items.Item(i).SubItems(4).Text
                 ' This uses the same pattern as the report loop, but searches all_in, since the
                 ' live selection was emptied while the report was built.
-                Dim temp_Shp As CorelDRAW.ShapeRange = all_in.Shapes.FindShapes(, , , "PP Contour,*" & ShpName & "*" & ShpAng & "*" & ShpChn & "*")
+                Dim temp_Shp As CorelDRAW.ShapeRange = all_in.Shapes.FindShapes("PP Contour,*" & ShpName & "*" & ShpChn & "*" & ShpAng & "*")
                 temp_Shp.CreateSelection()
             End If
         Next
 
     End Sub
+
+    ''' <summary>The divider size shown in the column header; nothing sets it.</summary>
+    Dim hlptext As String
 End Class

@@ -6,7 +6,7 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub St(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub St(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCenterline.Click
 
         Dim lngButton As Long
 
@@ -255,7 +255,7 @@ Partial Public Class frmMain
                         End If
                     End If
 
-                    ph(shRangeInner, dblGastChordOffset, dblShapeWidth, shRangeGroup)
+                    ph(shRngCopy, dblGastChordOffset, dblShapeWidth, shRangeGroup)
                     shRngCopy.Delete()
 
                 Next sbpGet
@@ -300,10 +300,10 @@ LabelErrorB:
 
 
     End Sub
-    Private Sub St1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub St1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCntrUndo.Click
         On Error GoTo LabelError
         a.z.Optimization = True
-        a.z.ActiveDocument.Undo(0)
+        a.z.ActiveDocument.Undo()
 ' Reached after the undo and on error alike, so Optimization is always switched back off before
 ' the refresh.
 LabelError:
@@ -440,7 +440,7 @@ LabelError:
         a.z.ActiveWindow.Refresh()
     End Sub
 
-    Private Sub St2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub St2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReport.Click
 
         If a.z.ActiveShape Is Nothing Then
             MsgBox(h.bn(-1908627258), MsgBoxStyle.Exclamation)
@@ -472,7 +472,7 @@ LabelError:
         Me.WindowState = Windows.Forms.FormWindowState.Normal
 
     End Sub
-    Private Sub St3(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub St3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOperator.Click
 
         frmOperator.Show()
 
@@ -490,12 +490,12 @@ LabelError:
         frmOperator.Top = myY + dbl2 + 25
 
     End Sub
-    Private Sub St4(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub St4(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
         Call About.ShowDialog()
         About = Nothing
 
     End Sub
-    Private Sub St5(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub St5(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTechno.Click
         frmTechno.Show()
 
         Dim dbl6 As Long
@@ -510,7 +510,7 @@ LabelError:
         frmTechno.Top = myY + dbl2 + 25
 
     End Sub
-    Private Sub St6(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub St6(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTools.Click
         frmTools.Show()
 
         Dim dbl6 As Long
@@ -525,7 +525,7 @@ LabelError:
         frmTools.Top = myY + dbl2 + 25
 
     End Sub
-    Private Sub SaveWrap3(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SaveWrap3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SameColorToolStripMenuItem.Click
 
         Dim lngShift As Long
         On Error GoTo LabelError
@@ -606,4 +606,6 @@ LabelError:
 
 
     End Sub
+
+    Dim ot As Boolean ' TEMP until frmMain.7.vb joins
 End Class

@@ -3002,6 +3002,273 @@ Partial Class frmMain
         Me.grbGenObj.ResumeLayout(False)
         Me.grbGenObj.PerformLayout()
 
+        Me.grbCenterline = New System.Windows.Forms.GroupBox
+        Me.chkAutoOffset = New System.Windows.Forms.CheckBox
+        Me.lblCntrOffset = New System.Windows.Forms.Label
+        Me.txtCntrOffset = New System.Windows.Forms.NumericUpDown
+        Me.lblOutline = New System.Windows.Forms.Label
+        Me.txtOutline = New System.Windows.Forms.NumericUpDown
+        Me.lblConv = New System.Windows.Forms.Label
+        Me.numConv = New System.Windows.Forms.NumericUpDown
+        Me.chkOuterSolid = New System.Windows.Forms.CheckBox
+        Me.chkOutlineSize = New System.Windows.Forms.CheckBox
+        Me.chkOuterOff = New System.Windows.Forms.CheckBox
+        Me.chkShpDiscard = New System.Windows.Forms.CheckBox
+        Me.radFillOpt = New System.Windows.Forms.RadioButton
+        Me.radInnerOpt = New System.Windows.Forms.RadioButton
+        Me.btnCenterline = New System.Windows.Forms.Button
+        Me.btnCntrUndo = New System.Windows.Forms.Button
+        Me.btnReport = New System.Windows.Forms.Button
+        Me.SameColorToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.AboutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        CType(Me.txtCntrOffset, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtOutline, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.numConv, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.grbCenterline.SuspendLayout()
+        '
+        'grbCenterline
+        '
+        Me.grbCenterline.Controls.Add(Me.chkAutoOffset)
+        Me.grbCenterline.Controls.Add(Me.lblCntrOffset)
+        Me.grbCenterline.Controls.Add(Me.txtCntrOffset)
+        Me.grbCenterline.Controls.Add(Me.lblOutline)
+        Me.grbCenterline.Controls.Add(Me.txtOutline)
+        Me.grbCenterline.Controls.Add(Me.lblConv)
+        Me.grbCenterline.Controls.Add(Me.numConv)
+        Me.grbCenterline.Controls.Add(Me.chkOuterSolid)
+        Me.grbCenterline.Controls.Add(Me.chkOutlineSize)
+        Me.grbCenterline.Controls.Add(Me.chkOuterOff)
+        Me.grbCenterline.Controls.Add(Me.chkShpDiscard)
+        Me.grbCenterline.Controls.Add(Me.radFillOpt)
+        Me.grbCenterline.Controls.Add(Me.radInnerOpt)
+        Me.grbCenterline.Controls.Add(Me.btnCenterline)
+        Me.grbCenterline.Controls.Add(Me.btnCntrUndo)
+        Me.grbCenterline.Controls.Add(Me.btnReport)
+        Me.grbCenterline.Name = "grbCenterline"
+        Me.grbCenterline.Size = New System.Drawing.Size(270, 170)
+        Me.grbCenterline.TabStop = False
+        Me.grbCenterline.Text = "Centre line"
+        '
+        'chkAutoOffset
+        '
+        Me.chkAutoOffset.Location = New System.Drawing.Point(6, 19)
+        Me.chkAutoOffset.Name = "chkAutoOffset"
+        Me.chkAutoOffset.Size = New System.Drawing.Size(125, 17)
+        Me.chkAutoOffset.Text = "Auto offset"
+        Me.chkAutoOffset.UseVisualStyleBackColor = True
+        '
+        'lblCntrOffset
+        '
+        Me.lblCntrOffset.Location = New System.Drawing.Point(136, 21)
+        Me.lblCntrOffset.Name = "lblCntrOffset"
+        Me.lblCntrOffset.Size = New System.Drawing.Size(60, 13)
+        Me.lblCntrOffset.Text = "Offset"
+        '
+        'txtCntrOffset
+        '
+        Me.txtCntrOffset.Location = New System.Drawing.Point(200, 18)
+        Me.txtCntrOffset.Name = "txtCntrOffset"
+        Me.txtCntrOffset.Size = New System.Drawing.Size(60, 20)
+        Me.txtCntrOffset.DecimalPlaces = 2
+        Me.txtCntrOffset.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        '
+        'lblOutline
+        '
+        Me.lblOutline.Location = New System.Drawing.Point(6, 47)
+        Me.lblOutline.Name = "lblOutline"
+        Me.lblOutline.Size = New System.Drawing.Size(60, 13)
+        Me.lblOutline.Text = "Spacing"
+        '
+        'txtOutline
+        '
+        Me.txtOutline.Location = New System.Drawing.Point(70, 44)
+        Me.txtOutline.Name = "txtOutline"
+        Me.txtOutline.Size = New System.Drawing.Size(60, 20)
+        Me.txtOutline.DecimalPlaces = 2
+        Me.txtOutline.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        '
+        'lblConv
+        '
+        Me.lblConv.Location = New System.Drawing.Point(136, 47)
+        Me.lblConv.Name = "lblConv"
+        Me.lblConv.Size = New System.Drawing.Size(60, 13)
+        Me.lblConv.Text = "Smooth"
+        '
+        'numConv
+        '
+        Me.numConv.Location = New System.Drawing.Point(200, 44)
+        Me.numConv.Name = "numConv"
+        Me.numConv.Size = New System.Drawing.Size(60, 20)
+        '
+        'chkOuterSolid
+        '
+        Me.chkOuterSolid.Location = New System.Drawing.Point(6, 70)
+        Me.chkOuterSolid.Name = "chkOuterSolid"
+        Me.chkOuterSolid.Size = New System.Drawing.Size(125, 17)
+        Me.chkOuterSolid.Text = "Pick the LED"
+        Me.chkOuterSolid.UseVisualStyleBackColor = True
+        '
+        'chkOutlineSize
+        '
+        Me.chkOutlineSize.Location = New System.Drawing.Point(135, 70)
+        Me.chkOutlineSize.Name = "chkOutlineSize"
+        Me.chkOutlineSize.Size = New System.Drawing.Size(130, 17)
+        Me.chkOutlineSize.Text = "Keep its colour"
+        Me.chkOutlineSize.UseVisualStyleBackColor = True
+        '
+        'chkOuterOff
+        '
+        Me.chkOuterOff.Location = New System.Drawing.Point(6, 91)
+        Me.chkOuterOff.Name = "chkOuterOff"
+        Me.chkOuterOff.Size = New System.Drawing.Size(125, 17)
+        Me.chkOuterOff.Text = "Split at cusps"
+        Me.chkOuterOff.UseVisualStyleBackColor = True
+        '
+        'chkShpDiscard
+        '
+        Me.chkShpDiscard.Location = New System.Drawing.Point(135, 91)
+        Me.chkShpDiscard.Name = "chkShpDiscard"
+        Me.chkShpDiscard.Size = New System.Drawing.Size(130, 17)
+        Me.chkShpDiscard.Text = "Keep the line"
+        Me.chkShpDiscard.UseVisualStyleBackColor = True
+        '
+        'radFillOpt
+        '
+        Me.radFillOpt.Location = New System.Drawing.Point(6, 112)
+        Me.radFillOpt.Name = "radFillOpt"
+        Me.radFillOpt.Size = New System.Drawing.Size(125, 17)
+        Me.radFillOpt.Text = "LEDs"
+        Me.radFillOpt.Checked = True
+        Me.radFillOpt.UseVisualStyleBackColor = True
+        '
+        'radInnerOpt
+        '
+        Me.radInnerOpt.Location = New System.Drawing.Point(135, 112)
+        Me.radInnerOpt.Name = "radInnerOpt"
+        Me.radInnerOpt.Size = New System.Drawing.Size(130, 17)
+        Me.radInnerOpt.Text = "Trace only"
+        Me.radInnerOpt.UseVisualStyleBackColor = True
+        '
+        'btnCenterline
+        '
+        Me.btnCenterline.Location = New System.Drawing.Point(6, 135)
+        Me.btnCenterline.Name = "btnCenterline"
+        Me.btnCenterline.Size = New System.Drawing.Size(80, 25)
+        Me.btnCenterline.Text = "Centre line"
+        Me.btnCenterline.UseVisualStyleBackColor = True
+        '
+        'btnCntrUndo
+        '
+        Me.btnCntrUndo.Location = New System.Drawing.Point(92, 135)
+        Me.btnCntrUndo.Name = "btnCntrUndo"
+        Me.btnCntrUndo.Size = New System.Drawing.Size(80, 25)
+        Me.btnCntrUndo.Text = "Undo"
+        Me.btnCntrUndo.UseVisualStyleBackColor = True
+        '
+        'btnReport
+        '
+        Me.btnReport.Location = New System.Drawing.Point(178, 135)
+        Me.btnReport.Name = "btnReport"
+        Me.btnReport.Size = New System.Drawing.Size(82, 25)
+        Me.btnReport.Text = "Report"
+        Me.btnReport.UseVisualStyleBackColor = True
+        '
+        'SameColorToolStripMenuItem
+        '
+        Me.ContextMenuStrip2.Items.Add(Me.SameColorToolStripMenuItem)
+        Me.SameColorToolStripMenuItem.Name = "SameColorToolStripMenuItem"
+        Me.SameColorToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.SameColorToolStripMenuItem.Text = "Same colour"
+        '
+        'AboutToolStripMenuItem
+        '
+        Me.ContextMenuStrip1.Items.Add(Me.AboutToolStripMenuItem)
+        Me.AboutToolStripMenuItem.Name = "AboutToolStripMenuItem"
+        Me.AboutToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.AboutToolStripMenuItem.Text = "About"
+        Me.pnlTools.Controls.Add(Me.grbCenterline)
+        CType(Me.txtCntrOffset, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtOutline, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.numConv, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.grbCenterline.ResumeLayout(False)
+        Me.grbCenterline.PerformLayout()
+        Me.grbMain = New System.Windows.Forms.GroupBox
+        Me.grbLogoCntrl = New System.Windows.Forms.GroupBox
+        Me.btnOperator = New System.Windows.Forms.Button
+        Me.grbBottom = New System.Windows.Forms.GroupBox
+        Me.btnTechno = New System.Windows.Forms.Button
+        Me.grbTools = New System.Windows.Forms.GroupBox
+        Me.btnTools = New System.Windows.Forms.Button
+        Me.grbMain.SuspendLayout()
+        Me.grbLogoCntrl.SuspendLayout()
+        Me.grbBottom.SuspendLayout()
+        Me.grbTools.SuspendLayout()
+        '
+        'grbMain
+        '
+        Me.grbMain.Controls.Add(Me.grbLogoCntrl)
+        Me.grbMain.Controls.Add(Me.grbBottom)
+        Me.grbMain.Controls.Add(Me.grbTools)
+        Me.grbMain.Name = "grbMain"
+        Me.grbMain.Size = New System.Drawing.Size(270, 80)
+        Me.grbMain.TabStop = False
+        Me.grbMain.Text = "Windows"
+        '
+        'grbLogoCntrl
+        '
+        Me.grbLogoCntrl.Controls.Add(Me.btnOperator)
+        Me.grbLogoCntrl.Location = New System.Drawing.Point(6, 15)
+        Me.grbLogoCntrl.Name = "grbLogoCntrl"
+        Me.grbLogoCntrl.Size = New System.Drawing.Size(82, 55)
+        Me.grbLogoCntrl.TabStop = False
+        Me.grbLogoCntrl.Text = "Logo"
+        '
+        'btnOperator
+        '
+        Me.btnOperator.Location = New System.Drawing.Point(6, 19)
+        Me.btnOperator.Name = "btnOperator"
+        Me.btnOperator.Size = New System.Drawing.Size(70, 25)
+        Me.btnOperator.Text = "Operator"
+        Me.btnOperator.UseVisualStyleBackColor = True
+        '
+        'grbBottom
+        '
+        Me.grbBottom.Controls.Add(Me.btnTechno)
+        Me.grbBottom.Location = New System.Drawing.Point(94, 15)
+        Me.grbBottom.Name = "grbBottom"
+        Me.grbBottom.Size = New System.Drawing.Size(82, 55)
+        Me.grbBottom.TabStop = False
+        Me.grbBottom.Text = "Bottom"
+        '
+        'btnTechno
+        '
+        Me.btnTechno.Location = New System.Drawing.Point(6, 19)
+        Me.btnTechno.Name = "btnTechno"
+        Me.btnTechno.Size = New System.Drawing.Size(70, 25)
+        Me.btnTechno.Text = "Technology"
+        Me.btnTechno.UseVisualStyleBackColor = True
+        '
+        'grbTools
+        '
+        Me.grbTools.Controls.Add(Me.btnTools)
+        Me.grbTools.Location = New System.Drawing.Point(182, 15)
+        Me.grbTools.Name = "grbTools"
+        Me.grbTools.Size = New System.Drawing.Size(82, 55)
+        Me.grbTools.TabStop = False
+        Me.grbTools.Text = "Tools"
+        '
+        'btnTools
+        '
+        Me.btnTools.Location = New System.Drawing.Point(6, 19)
+        Me.btnTools.Name = "btnTools"
+        Me.btnTools.Size = New System.Drawing.Size(70, 25)
+        Me.btnTools.Text = "Tools"
+        Me.btnTools.UseVisualStyleBackColor = True
+        Me.pnlTools.Controls.Add(Me.grbMain)
+        Me.grbTools.ResumeLayout(False)
+        Me.grbBottom.ResumeLayout(False)
+        Me.grbLogoCntrl.ResumeLayout(False)
+        Me.grbMain.ResumeLayout(False)
         '
         'pnlTools
         '

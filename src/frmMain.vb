@@ -248,6 +248,29 @@ Partial Public Class frmMain
     Friend WithEvents CheckBox39 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox38 As System.Windows.Forms.CheckBox
     Friend WithEvents pnlTools As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents grbCenterline As System.Windows.Forms.GroupBox
+    Friend WithEvents chkAutoOffset As System.Windows.Forms.CheckBox
+    Friend WithEvents lblCntrOffset As System.Windows.Forms.Label
+    Friend WithEvents txtCntrOffset As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblOutline As System.Windows.Forms.Label
+    Friend WithEvents txtOutline As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblConv As System.Windows.Forms.Label
+    Friend WithEvents numConv As System.Windows.Forms.NumericUpDown
+    Friend WithEvents chkOuterSolid As System.Windows.Forms.CheckBox
+    Friend WithEvents chkOutlineSize As System.Windows.Forms.CheckBox
+    Friend WithEvents chkOuterOff As System.Windows.Forms.CheckBox
+    Friend WithEvents chkShpDiscard As System.Windows.Forms.CheckBox
+    Friend WithEvents radFillOpt As System.Windows.Forms.RadioButton
+    Friend WithEvents radInnerOpt As System.Windows.Forms.RadioButton
+    Friend WithEvents btnCntrUndo As System.Windows.Forms.Button
+    Friend WithEvents btnReport As System.Windows.Forms.Button
+    Friend WithEvents grbMain As System.Windows.Forms.GroupBox
+    Friend WithEvents grbLogoCntrl As System.Windows.Forms.GroupBox
+    Friend WithEvents btnOperator As System.Windows.Forms.Button
+    Friend WithEvents grbBottom As System.Windows.Forms.GroupBox
+    Friend WithEvents btnTechno As System.Windows.Forms.Button
+    Friend WithEvents grbTools As System.Windows.Forms.GroupBox
+    Friend WithEvents btnTools As System.Windows.Forms.Button
     Friend WithEvents grbMenus As System.Windows.Forms.GroupBox
     Friend WithEvents grbModule As System.Windows.Forms.GroupBox
     Friend WithEvents cmbShape As System.Windows.Forms.ComboBox

@@ -80,6 +80,12 @@ Namespace CorelDRAW
                 Return Doc.Selection.LastOrDefault()
             End Get
         End Property
+
+        Public Function CreateRGBColor(red As Integer, green As Integer, blue As Integer) As Color
+            Dim c As New Color
+            c.RGBAssign(red, green, blue)
+            Return c
+        End Function
     End Class
 
     Public Class Window

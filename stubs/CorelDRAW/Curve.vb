@@ -162,6 +162,13 @@ Namespace CorelDRAW
                 Function(c) New CrossPoint(d.FromMM(c(0)), d.FromMM(c(1)),
                                            If(offsetType = cdrSegmentOffsetType.cdrAbsoluteSegmentOffset, d.FromMM(c(2)), If(len = 0, 0, c(2) / len)))))
         End Function
+
+        ''' <summary>A curve of its own holding a copy of this subpath (on no layer; Layer.CreateCurve places it).</summary>
+        Public Function GetCopy() As Curve
+            Dim s As New Shape(Sh.Doc, cdrShapeType.cdrCurveShape)
+            s.Paths.Add(P.Clone())
+            Return New Curve(s)
+        End Function
     End Class
 
     Public Class Nodes
@@ -196,6 +203,55 @@ Namespace CorelDRAW
                 Return Items.LastOrDefault()
             End Get
         End Property
+
+        ''' <summary>
+        ''' Each node of the range becomes a smooth node: the segments at it become cubic curves whose handles follow the
+        ''' Catmull-Rom tangent (neighbour to neighbour) scaled by smoothness/100; the nodes stay in place (0: no change).
+        ''' </summary>
+        Public Sub Smoothen(smoothness As Integer)
+            Dim k = Math.Min(smoothness, 100) / 100.0
+            If k <= 0 Then Return
+            For Each grp In Items.GroupBy(Function(n) n.P)
+                Dim p = grp.Key, cnt = p.Nodes.Count
+                Dim tx(cnt - 1), ty(cnt - 1) As Double, sel(cnt - 1) As Boolean
+                For Each n In grp
+                    Dim a = p.Nodes(If(n.I > 0, n.I - 1, If(p.Closed, cnt - 1, 0))), b = p.Nodes(If(n.I < cnt - 1, n.I + 1, If(p.Closed, 0, cnt - 1)))
+                    sel(n.I) = True : tx(n.I) = (b.X - a.X) / 2 * k : ty(n.I) = (b.Y - a.Y) / 2 * k
+                Next
+                For j = If(p.Closed, 0, 1) To cnt - 1
+                    Dim i = (j - 1 + cnt) Mod cnt, a = p.Nodes(i), b = p.Nodes(j)
+                    If Not sel(i) AndAlso Not sel(j) Then Continue For
+                    If Not b.IsCurve Then b.C1X = a.X : b.C1Y = a.Y : b.C2X = b.X : b.C2Y = b.Y : b.IsCurve = True
+                    If sel(i) Then b.C1X = a.X + tx(i) / 3 : b.C1Y = a.Y + ty(i) / 3
+                    If sel(j) Then b.C2X = b.X - tx(j) / 3 : b.C2Y = b.Y - ty(j) / 3
+                Next
+                For Each n In grp : p.Nodes(n.I).Kind = cdrNodeType.cdrSmoothNode : Next
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' Breaks the subpaths at the nodes of the range: a closed subpath opens at them into pieces from one break node to
+        ''' the next, an open one is cut at them; the pieces stay subpaths of the same curve.
+        ''' </summary>
+        Public Sub BreakApart()
+            For Each grp In Items.GroupBy(Function(n) n.P)
+                Dim p = grp.Key, cnt = p.Nodes.Count, sh = grp.First().Sh
+                Dim cuts = grp.Select(Function(n) n.I).Where(Function(i) p.Closed OrElse (i > 0 AndAlso i < cnt - 1)).Distinct().OrderBy(Function(i) i).ToList()
+                If cuts.Count = 0 Then Continue For
+                If Not p.Closed Then cuts.Insert(0, 0) : cuts.Add(cnt - 1)
+                Dim pieces As New List(Of PPath)
+                For c = 0 To If(p.Closed, cuts.Count - 1, cuts.Count - 2)
+                    Dim s = cuts(c), e = If(c + 1 < cuts.Count, cuts(c + 1), cuts(0) + cnt)
+                    Dim q As New PPath
+                    For i = s To e : q.Nodes.Add(p.Nodes(i Mod cnt).Clone()) : Next
+                    q.Nodes(0).IsCurve = False
+                    pieces.Add(q)
+                Next
+                Dim at = sh.Paths.IndexOf(p)
+                sh.Paths.RemoveAt(at)
+                sh.Paths.InsertRange(at, pieces)
+            Next
+        End Sub
     End Class
 
     ''' <summary>A node: a view on node I of a subpath.</summary>

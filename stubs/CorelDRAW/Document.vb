@@ -89,6 +89,19 @@ Namespace CorelDRAW
                 Next
             Next
         End Function
+
+        ''' <summary>The drawing file's name (a new document: Graphic1).</summary>
+        Public ReadOnly Property Name As String
+            Get
+                Return If(String.IsNullOrEmpty(App.DrawingPath), "Graphic1", IO.Path.GetFileName(App.DrawingPath))
+            End Get
+        End Property
+
+        Public ReadOnly Property SelectionInfo As SelectionInformation
+            Get
+                Return New SelectionInformation(Me)
+            End Get
+        End Property
     End Class
 
     Public Class Rulers
@@ -227,6 +240,28 @@ Namespace CorelDRAW
             p.Nodes.Add(New PNode(Doc.ToMM(endX), Doc.ToMM(endY)))
             Return Add(cdrShapeType.cdrCurveShape, p)
         End Function
+
+        ''' <summary>A curve shape with copies of the curve's subpaths.</summary>
+        Public Function CreateCurve(source As Curve) As Shape
+            Dim p = Geo.ClonePaths(source.Sh.Paths)
+            Dim s = Add(cdrShapeType.cdrCurveShape, p(0))
+            s.Paths.AddRange(p.Skip(1))
+            Return s
+        End Function
+    End Class
+
+    Public Class SelectionInformation
+        Private ReadOnly Doc As Document
+
+        Friend Sub New(d As Document)
+            Doc = d
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return Doc.Selection.Count
+            End Get
+        End Property
     End Class
 
 End Namespace

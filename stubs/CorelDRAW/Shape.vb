@@ -639,6 +639,63 @@ Namespace CorelDRAW
             If Not leaveTarget Then target.Delete()
             Return res
         End Function
+
+        ''' <summary>The shape a bitmap was made from, and its fill painted into a picture (bitmap shapes only).</summary>
+        Friend Source As Shape, Image As Drawing.Bitmap
+
+        ''' <summary>
+        ''' Replaces the shape by a bitmap shape over its bounding box, the fill of its leaves painted at the resolution
+        ''' (dpi) on white (or transparent); the bitmap becomes the selection.
+        ''' </summary>
+        Public Function ConvertToBitmap(Optional bitDepth As Integer = 24, Optional grayscale As Boolean = False, Optional dithered As Boolean = False,
+                                        Optional transparentBG As Boolean = False, Optional resolution As Integer = 72,
+                                        Optional antiAliasing As cdrAntiAliasingType = cdrAntiAliasingType.cdrNormalAntiAliasing,
+                                        Optional useColorProfile As Boolean = True, Optional multiChannel As Boolean = False,
+                                        Optional alwaysOverprintBlack As Boolean = False, Optional overprintBlackLimit As Integer = 95) As Shape
+            Dim b = Bounds(), px = resolution / 25.4
+            Dim bmp As New Shape(Doc, cdrShapeType.cdrBitmapShape) With {.Container = Container, .OutlineOn = False, .Source = Me}
+            bmp.Paths.Add(Geo.RectPath(b(0), b(1), b(2) - b(0), b(3) - b(1)))
+            bmp.Image = New Drawing.Bitmap(Math.Max(1, CInt(Math.Ceiling((b(2) - b(0)) * px))), Math.Max(1, CInt(Math.Ceiling((b(3) - b(1)) * px))))
+            Using g = Drawing.Graphics.FromImage(bmp.Image)
+                If Not transparentBG Then g.Clear(Drawing.Color.White)
+                For Each l In Leaves().Where(Function(q) q.FillType <> cdrFillType.cdrNoFill)
+                    Dim c = If(l.FillType = cdrFillType.cdrUniformFill, l.FillRGB, l.FStart)
+                    Using gp As New Drawing.Drawing2D.GraphicsPath(Drawing.Drawing2D.FillMode.Alternate), br As New Drawing.SolidBrush(Drawing.Color.FromArgb(c(0), c(1), c(2)))
+                        For Each p In l.Paths.Where(Function(q) q.Closed)
+                            gp.AddPolygon(p.Flatten().Select(Function(q) New Drawing.PointF(CSng((q.x - b(0)) * px), CSng((b(3) - q.y) * px))).ToArray())
+                        Next
+                        g.FillPath(br, gp)
+                    End Using
+                Next
+            End Using
+            Container.Insert(Container.IndexOf(Me) + 1, bmp)
+            Delete()
+            Doc.Selection.Clear() : Doc.Selection.Add(bmp)
+            Return bmp
+        End Function
+
+        ''' <summary>The bitmap of a bitmap shape; Nothing for other shapes.</summary>
+        Public ReadOnly Property Bitmap As ShapeBitmap
+            Get
+                Return If(Kind = cdrShapeType.cdrBitmapShape, New ShapeBitmap(Me), Nothing)
+            End Get
+        End Property
+
+        ''' <summary>Ungroups the group and every group inside it: its leaves take its place and join the selection.</summary>
+        Public Sub UngroupAllEx()
+            If Kind = cdrShapeType.cdrSelectionShape Then
+                For Each s In Doc.Selection.ToList() : s.UngroupAllEx() : Next
+                Return
+            End If
+            If Kind <> cdrShapeType.cdrGroupShape Then Return
+            Dim i = Container.IndexOf(Me), list = Leaves()
+            Container.RemoveAt(i)
+            Container.InsertRange(i, list)
+            For Each l In list : l.Container = Container : Next
+            Doc.Selection.Remove(Me)
+            Doc.Selection.AddRange(list)
+            Children = New List(Of Shape)
+        End Sub
     End Class
 
     ''' <summary>A contour or blend: the shapes it made.</summary>
@@ -653,6 +710,46 @@ Namespace CorelDRAW
         Public Function Separate() As ShapeRange
             Return If(Made.Count = 0, Nothing, New ShapeRange(Made))
         End Function
+    End Class
+
+    ''' <summary>The bitmap of a bitmap shape.</summary>
+    Public Class ShapeBitmap
+        Private ReadOnly Sh As Shape
+
+        Friend Sub New(s As Shape)
+            Sh = s
+        End Sub
+
+        ''' <summary>A trace of the bitmap; Finish makes it (plain: the outline of what the bitmap was made from).</summary>
+        Public Function Trace(traceType As cdrTraceType, Optional smoothing As Integer = -1, Optional detailLevel As Integer = -1,
+                              Optional colorMode As cdrColorType = cdrColorType.cdrColorRGB, Optional paletteType As cdrImagePaletteType = cdrImagePaletteType.cdrPaletteOptimized,
+                              Optional colorCount As Integer = -1, Optional deleteOriginalObject As Boolean = True, Optional removeBackground As Boolean = True,
+                              Optional removeEntireBackColor As Boolean = True) As TraceSettings
+            Return New TraceSettings(Sh, deleteOriginalObject)
+        End Function
+    End Class
+
+    Public Class TraceSettings
+        Private ReadOnly Sh As Shape, DeleteOriginal As Boolean
+
+        Friend Sub New(s As Shape, deleteOriginal As Boolean)
+            Sh = s : Me.DeleteOriginal = deleteOriginal
+        End Sub
+
+        ''' <summary>
+        ''' Places the traced curve above the bitmap: the closed subpaths of the shape the bitmap was made from, filled with
+        ''' its colour, no outline; it becomes the selection (the bitmap is deleted when asked).
+        ''' </summary>
+        Public Sub Finish()
+            Dim src = If(Sh.Source, Sh).Leaves().Where(Function(l) l.FillType <> cdrFillType.cdrNoFill).ToList()
+            Dim p = Geo.ClonePaths(src.SelectMany(Function(l) l.Paths).Where(Function(q) q.Closed).ToList())
+            If p.Count = 0 Then Return
+            Dim t = Sh.NewCurveAbove(p)
+            t.CopyStyle(src(0))
+            t.OutlineOn = False
+            If DeleteOriginal Then Sh.Delete()
+            t.CreateSelection()
+        End Sub
     End Class
 
 End Namespace

@@ -132,6 +132,12 @@ Namespace CorelDRAW
             Return found
         End Function
 
+        ''' <summary>The first shape FindShapes gives that has the static id (0: any); Nothing when none.</summary>
+        Public Function FindShape(Optional name As String = Nothing, Optional type As cdrShapeType = cdrShapeType.cdrNoShape, Optional staticID As Integer = 0,
+                                  Optional recursive As Boolean = True, Optional query As String = Nothing) As Shape
+            Return FindShapes(name, type, recursive, query).Items.FirstOrDefault(Function(s) staticID = 0 OrElse s.StaticID = staticID)
+        End Function
+
     End Class
 
 End Namespace
