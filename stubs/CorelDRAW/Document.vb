@@ -100,6 +100,19 @@ Namespace CorelDRAW
                                      Optional paletteOptions As StructPaletteOptions = Nothing, Optional findArea As Object = Nothing) As ExportFilter
             Return New ExportFilter(Me, If(range = cdrExportRange.cdrSelection, Selection, ActiveLayer.Items).ToList(), fileName, width, height)
         End Function
+
+        ''' <summary>The drawing file's name (a new document: Graphic1).</summary>
+        Public ReadOnly Property Name As String
+            Get
+                Return If(String.IsNullOrEmpty(App.DrawingPath), "Graphic1", IO.Path.GetFileName(App.DrawingPath))
+            End Get
+        End Property
+
+        Public ReadOnly Property SelectionInfo As SelectionInformation
+            Get
+                Return New SelectionInformation(Me)
+            End Get
+        End Property
     End Class
 
     Public Class Rulers
@@ -276,6 +289,20 @@ Namespace CorelDRAW
 
         Public Property Visible As Boolean = True
         Public Property Editable As Boolean = True
+    End Class
+
+    Public Class SelectionInformation
+        Private ReadOnly Doc As Document
+
+        Friend Sub New(d As Document)
+            Doc = d
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return Doc.Selection.Count
+            End Get
+        End Property
     End Class
 
 End Namespace
