@@ -13,7 +13,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' wi scales both window widths used in changeForm.
     ''' </summary>
-    Dim wi As Int16 = 1
+    Dim wi As Int16 = 3
 #Region "mergebitmap"
 Private Sub mbBitmap(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SameNameToolStripMenuItem.Click
     Dim vnx As Long

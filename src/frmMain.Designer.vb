@@ -3903,7 +3903,6 @@ Partial Class frmMain
         'grbLaser
         '
         Me.grbLaser.Controls.Add(Me.btnLaserSpeed)
-        Me.grbLaser.Controls.Add(Me.cBoxChangeRemoveDifference)
         Me.grbLaser.Controls.Add(Me.lblLaser1)
         Me.grbLaser.Controls.Add(Me.LaserspeedTextBox10)
         Me.grbLaser.Controls.Add(Me.LaserspeedTextBox11)
@@ -3940,7 +3939,7 @@ Partial Class frmMain
         '
         'cBoxChangeRemoveDifference
         '
-        Me.cBoxChangeRemoveDifference.Location = New System.Drawing.Point(92, 20)
+        Me.cBoxChangeRemoveDifference.Location = New System.Drawing.Point(8, 440)
         Me.cBoxChangeRemoveDifference.Name = "cBoxChangeRemoveDifference"
         Me.cBoxChangeRemoveDifference.Size = New System.Drawing.Size(168, 21)
         '
@@ -4667,7 +4666,6 @@ Partial Class frmMain
         Me.grbShapes.Controls.Add(Me.btnLOKS)
         Me.grbShapes.Controls.Add(Me.btnLEDS)
         Me.grbShapes.Controls.Add(Me.btnBitmS)
-        Me.grbShapes.Controls.Add(Me.btnexp)
         Me.grbShapes.Controls.Add(Me.gbMainUnits)
         Me.grbShapes.Controls.Add(Me.gbShape1)
         Me.grbShapes.Controls.Add(Me.gbLOK)
@@ -4721,7 +4719,7 @@ Partial Class frmMain
         '
         'btnexp
         '
-        Me.btnexp.Location = New System.Drawing.Point(221, 16)
+        Me.btnexp.Location = New System.Drawing.Point(190, 439)
         Me.btnexp.Name = "btnexp"
         Me.btnexp.Size = New System.Drawing.Size(40, 23)
         Me.btnexp.Text = "<>"
@@ -5343,7 +5341,7 @@ Partial Class frmMain
         Me.btnTools.Size = New System.Drawing.Size(70, 25)
         Me.btnTools.Text = "Tools"
         Me.btnTools.UseVisualStyleBackColor = True
-        Me.pnlTools.Controls.Add(Me.grbMain)
+        Me.grbMain.Location = New System.Drawing.Point(3, 345)
         Me.grbTools.ResumeLayout(False)
         Me.grbBottom.ResumeLayout(False)
         Me.grbLogoCntrl.ResumeLayout(False)
@@ -5364,6 +5362,9 @@ Partial Class frmMain
         Me.ClientSize = New System.Drawing.Size(980, 700)
         Me.ContextMenuStrip = Me.ContextMenuStrip1
         Me.Controls.Add(Me.pnlTools)
+        Me.Controls.Add(Me.grbMain)
+        Me.Controls.Add(Me.cBoxChangeRemoveDifference)
+        Me.Controls.Add(Me.btnexp)
         Me.Controls.Add(Me.Button18)
         Me.Controls.Add(Me.Button8)
         Me.Controls.Add(Me.ckb_LaserOff)

@@ -707,6 +707,7 @@ Partial Public Class frmMain
         om = settingsXml : oo = settingsPath
         doc = settingsXml : config = settingsPath
         bb = settingsXml : bc = settingsPath : prog = progressIndicator
+        Me.Width = 404 * wi
     End Sub
 
     ''' <summary>Each tool button opens its menu below it.</summary>
