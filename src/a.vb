@@ -127,4 +127,13 @@ Module a
             Return ab
         End Get
     End Property
+    ''' <summary>The working unit under the name the spiral fill reads.</summary>
+    Public Property UserUnit As CorelDRAW.cdrUnit
+        Get
+            Return ab
+        End Get
+        Set(ByVal value As CorelDRAW.cdrUnit)
+            ab = value
+        End Set
+    End Property
 End Module

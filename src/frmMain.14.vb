@@ -5,7 +5,7 @@ Partial Public Class frmMain
 
     Private pf As Boolean
 
-    Private Sub ConvertEllipses_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ConvertEllipses_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConvertEllipses.Click
         On Error GoTo L0
         If CorelApp.ActiveShape Is Nothing Then
             MsgBox(GetText(-1908627258), MsgBoxStyle.Exclamation)
@@ -101,7 +101,7 @@ L0:
     ''' Shows only Button13's tool and highlights ObjetMultiples. The other tab buttons return to
     ''' the system colour.
     ''' </summary>
-    Private Sub ObjetMultiples_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ObjetMultiples_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ObjetMultiples.Click
         Me.Button8.Visible = False
         Me.Button9.Visible = False
         Me.Button10.Visible = False
@@ -125,7 +125,7 @@ L0:
     ''' <summary>
     ''' Same layout switch as ObjetMultiples_Click, but only Button7 is shown.
     ''' </summary>
-    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
         Me.Button8.Visible = False
         Me.Button9.Visible = False
         Me.Button10.Visible = False
@@ -149,7 +149,7 @@ L0:
     ''' <summary>
     ''' Same layout switch again, with only Button1 shown.
     ''' </summary>
-    Private Sub SpirographeShapeCtl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SpirographeShapeCtl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpirographeShapeCtl.Click
         Me.Button8.Visible = False
         Me.Button9.Visible = False
         Me.Button10.Visible = False
@@ -170,7 +170,7 @@ L0:
         Me.Button5.UseVisualStyleBackColor = True
     End Sub
 
-    Private Sub CreateSpiro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CreateSpiro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpiralStyleToolStripMenuItem.Click
         Dim shiftState As Long
 
         If CorelApp.ActiveShape Is Nothing Then
@@ -314,6 +314,7 @@ L0:
             ' be removed at the end.
             intersectShape = mainShape.Intersect(spiral, True, False)
             intersectRange.Add(intersectShape)
+            intersectRange.CreateSelection()
 
 
             If chkSkipSource.Checked = False Then
@@ -439,7 +440,7 @@ L1:
         Stopped()
     End Sub
 
-    Private Sub LoadSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LoadSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadSettings.Click
         Try
             om.Load(oo)
             ' Stored values are millimetres. They are converted to the document unit and rounded
@@ -454,7 +455,7 @@ L1:
 
     End Sub
 
-    Private Sub SaveSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SaveSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveSettings.Click
         ' Any failing step is skipped, so the file can be saved with only some values updated.
         On Error Resume Next
 
@@ -468,10 +469,10 @@ L1:
         om.Save(oo)
     End Sub
 
-    Private Sub Undo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Undo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Undo.Click
         On Error GoTo L0
         CorelApp.Optimization = True
-        CorelApp.ActiveDocument.Undo(0)
+        CorelApp.ActiveDocument.Undo()
 
 L0:
         ' Optimization is switched off and the view refreshed even when the undo fails, so the
@@ -487,4 +488,29 @@ L0:
 
     End Sub
 
+    ''' <summary>The names the spiral fill gives the hidden-string table, the stored-number reader and writer, the module
+    ''' template, laying modules along a path and the farthest corner distance.</summary>
+    Private Function GetText(ByVal N As Integer) As String
+        Return h.bn(N)
+    End Function
+
+    Private Function FromStoredNumber(ByVal s As String) As String
+        Return af(s)
+    End Function
+
+    Private Function ToStoredNumber(ByVal s As String) As String
+        Return ag(s)
+    End Function
+
+    Private Sub SetObjectSpiroShape()
+        pi()
+    End Sub
+
+    Private Sub PlaceLedOnSpiroShape(ByVal path As CorelDRAW.Shape, ByVal spacing As Double, ByVal width As Double, ByVal element As CorelDRAW.Shape)
+        InstatiantiateObjectsAlongPath(path, spacing, width, element)
+    End Sub
+
+    Private Function DistanceClickOutlineShape(ByVal x As Double, ByVal y As Double, ByVal boxX As Double, ByVal boxY As Double, ByVal boxW As Double, ByVal boxH As Double) As Double
+        Return Lange(x, y, boxX, boxY, boxW, boxH)
+    End Function
 End Class

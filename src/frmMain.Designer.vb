@@ -5081,6 +5081,300 @@ Partial Class frmMain
         Me.MatrixFillFromBitmapToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
         Me.MatrixFillFromBitmapToolStripMenuItem.Text = "Matrix fill from bitmap"
         Me.ContextMenuStrip3.Items.Add(Me.MatrixFillFromBitmapToolStripMenuItem)
+        Me.grbSpiral = New System.Windows.Forms.GroupBox
+        Me.lblSpiralLed = New System.Windows.Forms.Label
+        Me.nudLedSize = New System.Windows.Forms.NumericUpDown
+        Me.lblSpiralGap = New System.Windows.Forms.Label
+        Me.nudSpacing = New System.Windows.Forms.NumericUpDown
+        Me.chkUseRotationCenter = New System.Windows.Forms.CheckBox
+        Me.chkIntersectObject = New System.Windows.Forms.CheckBox
+        Me.chkCopyFill = New System.Windows.Forms.CheckBox
+        Me.chkCurveSpiral = New System.Windows.Forms.CheckBox
+        Me.chkRotateSpiral = New System.Windows.Forms.CheckBox
+        Me.chkSkipSource = New System.Windows.Forms.CheckBox
+        Me.chkSubPaths = New System.Windows.Forms.CheckBox
+        Me.chkKeepIntersection = New System.Windows.Forms.CheckBox
+        Me.ConvertEllipses = New System.Windows.Forms.Button
+        Me.Undo = New System.Windows.Forms.Button
+        Me.LoadSettings = New System.Windows.Forms.Button
+        Me.SaveSettings = New System.Windows.Forms.Button
+        Me.ObjetMultiples = New System.Windows.Forms.Button
+        Me.Button14 = New System.Windows.Forms.Button
+        Me.SpirographeShapeCtl = New System.Windows.Forms.Button
+        Me.Button6 = New System.Windows.Forms.Button
+        Me.Button15 = New System.Windows.Forms.Button
+        Me.Button3 = New System.Windows.Forms.Button
+        Me.Button5 = New System.Windows.Forms.Button
+        Me.Button1 = New System.Windows.Forms.Button
+        Me.Button13 = New System.Windows.Forms.Button
+        Me.Button9 = New System.Windows.Forms.Button
+        Me.Button10 = New System.Windows.Forms.Button
+        Me.SpiralStyleToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        CType(Me.nudLedSize, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudSpacing, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.grbSpiral.SuspendLayout()
+        '
+        'grbSpiral
+        '
+        Me.grbSpiral.Controls.Add(Me.lblSpiralLed)
+        Me.grbSpiral.Controls.Add(Me.nudLedSize)
+        Me.grbSpiral.Controls.Add(Me.lblSpiralGap)
+        Me.grbSpiral.Controls.Add(Me.nudSpacing)
+        Me.grbSpiral.Controls.Add(Me.chkUseRotationCenter)
+        Me.grbSpiral.Controls.Add(Me.chkIntersectObject)
+        Me.grbSpiral.Controls.Add(Me.chkCopyFill)
+        Me.grbSpiral.Controls.Add(Me.chkCurveSpiral)
+        Me.grbSpiral.Controls.Add(Me.chkRotateSpiral)
+        Me.grbSpiral.Controls.Add(Me.chkSkipSource)
+        Me.grbSpiral.Controls.Add(Me.chkSubPaths)
+        Me.grbSpiral.Controls.Add(Me.chkKeepIntersection)
+        Me.grbSpiral.Controls.Add(Me.ConvertEllipses)
+        Me.grbSpiral.Controls.Add(Me.Undo)
+        Me.grbSpiral.Controls.Add(Me.LoadSettings)
+        Me.grbSpiral.Controls.Add(Me.SaveSettings)
+        Me.grbSpiral.Controls.Add(Me.ObjetMultiples)
+        Me.grbSpiral.Controls.Add(Me.Button14)
+        Me.grbSpiral.Controls.Add(Me.SpirographeShapeCtl)
+        Me.grbSpiral.Controls.Add(Me.Button6)
+        Me.grbSpiral.Controls.Add(Me.Button15)
+        Me.grbSpiral.Controls.Add(Me.Button3)
+        Me.grbSpiral.Controls.Add(Me.Button5)
+        Me.grbSpiral.Controls.Add(Me.Button1)
+        Me.grbSpiral.Controls.Add(Me.Button13)
+        Me.grbSpiral.Controls.Add(Me.Button9)
+        Me.grbSpiral.Controls.Add(Me.Button10)
+        Me.grbSpiral.Name = "grbSpiral"
+        Me.grbSpiral.Size = New System.Drawing.Size(270, 255)
+        Me.grbSpiral.TabStop = False
+        Me.grbSpiral.Text = "Spiral fill"
+        '
+        'lblSpiralLed
+        '
+        Me.lblSpiralLed.Location = New System.Drawing.Point(6, 22)
+        Me.lblSpiralLed.Name = "lblSpiralLed"
+        Me.lblSpiralLed.Size = New System.Drawing.Size(60, 13)
+        Me.lblSpiralLed.Text = "Spacing"
+        '
+        'nudLedSize
+        '
+        Me.nudLedSize.Location = New System.Drawing.Point(70, 19)
+        Me.nudLedSize.Name = "nudLedSize"
+        Me.nudLedSize.Size = New System.Drawing.Size(60, 20)
+        Me.nudLedSize.DecimalPlaces = 3
+        Me.nudLedSize.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        Me.nudLedSize.Value = New Decimal(New Integer() {2, 0, 0, 0})
+        '
+        'lblSpiralGap
+        '
+        Me.lblSpiralGap.Location = New System.Drawing.Point(136, 22)
+        Me.lblSpiralGap.Name = "lblSpiralGap"
+        Me.lblSpiralGap.Size = New System.Drawing.Size(60, 13)
+        Me.lblSpiralGap.Text = "Turn gap"
+        '
+        'nudSpacing
+        '
+        Me.nudSpacing.Location = New System.Drawing.Point(200, 19)
+        Me.nudSpacing.Name = "nudSpacing"
+        Me.nudSpacing.Size = New System.Drawing.Size(60, 20)
+        Me.nudSpacing.DecimalPlaces = 3
+        Me.nudSpacing.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        Me.nudSpacing.Value = New Decimal(New Integer() {1, 0, 0, 0})
+        '
+        'chkUseRotationCenter
+        '
+        Me.chkUseRotationCenter.Location = New System.Drawing.Point(6, 45)
+        Me.chkUseRotationCenter.Name = "chkUseRotationCenter"
+        Me.chkUseRotationCenter.Size = New System.Drawing.Size(130, 17)
+        Me.chkUseRotationCenter.Text = "Rotation centre"
+        Me.chkUseRotationCenter.UseVisualStyleBackColor = True
+        '
+        'chkIntersectObject
+        '
+        Me.chkIntersectObject.Location = New System.Drawing.Point(140, 45)
+        Me.chkIntersectObject.Name = "chkIntersectObject"
+        Me.chkIntersectObject.Size = New System.Drawing.Size(125, 17)
+        Me.chkIntersectObject.Text = "Clicked shape"
+        Me.chkIntersectObject.UseVisualStyleBackColor = True
+        '
+        'chkCopyFill
+        '
+        Me.chkCopyFill.Location = New System.Drawing.Point(6, 66)
+        Me.chkCopyFill.Name = "chkCopyFill"
+        Me.chkCopyFill.Size = New System.Drawing.Size(130, 17)
+        Me.chkCopyFill.Text = "Copy fill"
+        Me.chkCopyFill.UseVisualStyleBackColor = True
+        '
+        'chkCurveSpiral
+        '
+        Me.chkCurveSpiral.Location = New System.Drawing.Point(140, 66)
+        Me.chkCurveSpiral.Name = "chkCurveSpiral"
+        Me.chkCurveSpiral.Size = New System.Drawing.Size(125, 17)
+        Me.chkCurveSpiral.Text = "Straight segments"
+        Me.chkCurveSpiral.UseVisualStyleBackColor = True
+        '
+        'chkRotateSpiral
+        '
+        Me.chkRotateSpiral.Location = New System.Drawing.Point(6, 87)
+        Me.chkRotateSpiral.Name = "chkRotateSpiral"
+        Me.chkRotateSpiral.Size = New System.Drawing.Size(130, 17)
+        Me.chkRotateSpiral.Text = "Rotate 45"
+        Me.chkRotateSpiral.UseVisualStyleBackColor = True
+        '
+        'chkSkipSource
+        '
+        Me.chkSkipSource.Location = New System.Drawing.Point(140, 87)
+        Me.chkSkipSource.Name = "chkSkipSource"
+        Me.chkSkipSource.Size = New System.Drawing.Size(125, 17)
+        Me.chkSkipSource.Text = "Skip the outline"
+        Me.chkSkipSource.UseVisualStyleBackColor = True
+        '
+        'chkSubPaths
+        '
+        Me.chkSubPaths.Location = New System.Drawing.Point(6, 108)
+        Me.chkSubPaths.Name = "chkSubPaths"
+        Me.chkSubPaths.Size = New System.Drawing.Size(130, 17)
+        Me.chkSubPaths.Text = "Split subpaths"
+        Me.chkSubPaths.UseVisualStyleBackColor = True
+        '
+        'chkKeepIntersection
+        '
+        Me.chkKeepIntersection.Location = New System.Drawing.Point(140, 108)
+        Me.chkKeepIntersection.Name = "chkKeepIntersection"
+        Me.chkKeepIntersection.Size = New System.Drawing.Size(125, 17)
+        Me.chkKeepIntersection.Text = "Keep the spiral"
+        Me.chkKeepIntersection.UseVisualStyleBackColor = True
+        '
+        'ConvertEllipses
+        '
+        Me.ConvertEllipses.Location = New System.Drawing.Point(6, 131)
+        Me.ConvertEllipses.Name = "ConvertEllipses"
+        Me.ConvertEllipses.Size = New System.Drawing.Size(62, 25)
+        Me.ConvertEllipses.Text = "To circles"
+        Me.ConvertEllipses.UseVisualStyleBackColor = True
+        '
+        'Undo
+        '
+        Me.Undo.Location = New System.Drawing.Point(72, 131)
+        Me.Undo.Name = "Undo"
+        Me.Undo.Size = New System.Drawing.Size(62, 25)
+        Me.Undo.Text = "Undo"
+        Me.Undo.UseVisualStyleBackColor = True
+        '
+        'LoadSettings
+        '
+        Me.LoadSettings.Location = New System.Drawing.Point(138, 131)
+        Me.LoadSettings.Name = "LoadSettings"
+        Me.LoadSettings.Size = New System.Drawing.Size(62, 25)
+        Me.LoadSettings.Text = "Load"
+        Me.LoadSettings.UseVisualStyleBackColor = True
+        '
+        'SaveSettings
+        '
+        Me.SaveSettings.Location = New System.Drawing.Point(204, 131)
+        Me.SaveSettings.Name = "SaveSettings"
+        Me.SaveSettings.Size = New System.Drawing.Size(62, 25)
+        Me.SaveSettings.Text = "Save"
+        Me.SaveSettings.UseVisualStyleBackColor = True
+        '
+        'ObjetMultiples
+        '
+        Me.ObjetMultiples.Location = New System.Drawing.Point(6, 162)
+        Me.ObjetMultiples.Name = "ObjetMultiples"
+        Me.ObjetMultiples.Size = New System.Drawing.Size(84, 25)
+        Me.ObjetMultiples.Text = "Multiple"
+        Me.ObjetMultiples.UseVisualStyleBackColor = True
+        '
+        'Button14
+        '
+        Me.Button14.Location = New System.Drawing.Point(94, 162)
+        Me.Button14.Name = "Button14"
+        Me.Button14.Size = New System.Drawing.Size(84, 25)
+        Me.Button14.Text = "Button14"
+        Me.Button14.UseVisualStyleBackColor = True
+        '
+        'SpirographeShapeCtl
+        '
+        Me.SpirographeShapeCtl.Location = New System.Drawing.Point(182, 162)
+        Me.SpirographeShapeCtl.Name = "SpirographeShapeCtl"
+        Me.SpirographeShapeCtl.Size = New System.Drawing.Size(84, 25)
+        Me.SpirographeShapeCtl.Text = "Spirograph"
+        Me.SpirographeShapeCtl.UseVisualStyleBackColor = True
+        '
+        'Button6
+        '
+        Me.Button6.Location = New System.Drawing.Point(6, 191)
+        Me.Button6.Name = "Button6"
+        Me.Button6.Size = New System.Drawing.Size(62, 25)
+        Me.Button6.Text = "Button6"
+        Me.Button6.UseVisualStyleBackColor = True
+        '
+        'Button15
+        '
+        Me.Button15.Location = New System.Drawing.Point(72, 191)
+        Me.Button15.Name = "Button15"
+        Me.Button15.Size = New System.Drawing.Size(62, 25)
+        Me.Button15.Text = "Button15"
+        Me.Button15.UseVisualStyleBackColor = True
+        '
+        'Button3
+        '
+        Me.Button3.Location = New System.Drawing.Point(138, 191)
+        Me.Button3.Name = "Button3"
+        Me.Button3.Size = New System.Drawing.Size(62, 25)
+        Me.Button3.Text = "Button3"
+        Me.Button3.UseVisualStyleBackColor = True
+        '
+        'Button5
+        '
+        Me.Button5.Location = New System.Drawing.Point(204, 191)
+        Me.Button5.Name = "Button5"
+        Me.Button5.Size = New System.Drawing.Size(62, 25)
+        Me.Button5.Text = "Button5"
+        Me.Button5.UseVisualStyleBackColor = True
+        '
+        'Button1
+        '
+        Me.Button1.Location = New System.Drawing.Point(6, 220)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(62, 25)
+        Me.Button1.Text = "Button1"
+        Me.Button1.UseVisualStyleBackColor = True
+        '
+        'Button13
+        '
+        Me.Button13.Location = New System.Drawing.Point(72, 220)
+        Me.Button13.Name = "Button13"
+        Me.Button13.Size = New System.Drawing.Size(62, 25)
+        Me.Button13.Text = "Button13"
+        Me.Button13.UseVisualStyleBackColor = True
+        '
+        'Button9
+        '
+        Me.Button9.Location = New System.Drawing.Point(138, 220)
+        Me.Button9.Name = "Button9"
+        Me.Button9.Size = New System.Drawing.Size(62, 25)
+        Me.Button9.Text = "Button9"
+        Me.Button9.UseVisualStyleBackColor = True
+        '
+        'Button10
+        '
+        Me.Button10.Location = New System.Drawing.Point(204, 220)
+        Me.Button10.Name = "Button10"
+        Me.Button10.Size = New System.Drawing.Size(62, 25)
+        Me.Button10.Text = "Button10"
+        Me.Button10.UseVisualStyleBackColor = True
+        '
+        'SpiralStyleToolStripMenuItem
+        '
+        Me.ContextMenuStrip7.Items.Add(Me.SpiralStyleToolStripMenuItem)
+        Me.SpiralStyleToolStripMenuItem.Name = "SpiralStyleToolStripMenuItem"
+        Me.SpiralStyleToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.SpiralStyleToolStripMenuItem.Text = "Spiral style"
+        Me.pnlTools.Controls.Add(Me.grbSpiral)
+        CType(Me.nudLedSize, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudSpacing, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.grbSpiral.ResumeLayout(False)
+        Me.grbSpiral.PerformLayout()
         '
         'pnlTools
         '

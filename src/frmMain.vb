@@ -248,6 +248,25 @@ Partial Public Class frmMain
     Friend WithEvents CheckBox39 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox38 As System.Windows.Forms.CheckBox
     Friend WithEvents pnlTools As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents grbSpiral As System.Windows.Forms.GroupBox
+    Friend WithEvents lblSpiralLed As System.Windows.Forms.Label
+    Friend WithEvents nudLedSize As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblSpiralGap As System.Windows.Forms.Label
+    Friend WithEvents nudSpacing As System.Windows.Forms.NumericUpDown
+    Friend WithEvents chkUseRotationCenter As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIntersectObject As System.Windows.Forms.CheckBox
+    Friend WithEvents chkCopyFill As System.Windows.Forms.CheckBox
+    Friend WithEvents chkCurveSpiral As System.Windows.Forms.CheckBox
+    Friend WithEvents chkRotateSpiral As System.Windows.Forms.CheckBox
+    Friend WithEvents chkSkipSource As System.Windows.Forms.CheckBox
+    Friend WithEvents chkSubPaths As System.Windows.Forms.CheckBox
+    Friend WithEvents chkKeepIntersection As System.Windows.Forms.CheckBox
+    Friend WithEvents ConvertEllipses As System.Windows.Forms.Button
+    Friend WithEvents Undo As System.Windows.Forms.Button
+    Friend WithEvents LoadSettings As System.Windows.Forms.Button
+    Friend WithEvents SaveSettings As System.Windows.Forms.Button
+    Friend WithEvents ObjetMultiples As System.Windows.Forms.Button
+    Friend WithEvents SpirographeShapeCtl As System.Windows.Forms.Button
     Friend WithEvents grbMatrix As System.Windows.Forms.GroupBox
     Friend WithEvents chkCustomLed As System.Windows.Forms.CheckBox
     Friend WithEvents chkKeepColor As System.Windows.Forms.CheckBox

@@ -461,6 +461,12 @@ Namespace CorelDRAW
         Friend Sub New(list As IEnumerable(Of Segment))
             Items.AddRange(list)
         End Sub
+
+        Public Function All() As SegmentRange
+            Dim r As New SegmentRange()
+            r.Items.AddRange(Items)
+            Return r
+        End Function
     End Class
 
     ''' <summary>A segment: from node I to the next node of the subpath.</summary>
@@ -529,6 +535,19 @@ Namespace CorelDRAW
 
         Friend Sub New(x As Double, y As Double, offset As Double)
             PositionX = x : PositionY = y : Me.Offset = offset
+        End Sub
+    End Class
+
+    Public Class SegmentRange
+        Inherits ItemList(Of Segment)
+
+        ''' <summary>A line segment runs straight to its end node; a curve segment gets its control points at the thirds of the line.</summary>
+        Public Sub SetType(type As cdrSegmentType)
+            For Each sg In Items
+                Dim a = sg.P.Nodes(sg.I), b = sg.P.Nodes((sg.I + 1) Mod sg.P.Nodes.Count)
+                If type = cdrSegmentType.cdrLineSegment Then b.IsCurve = False : Continue For
+                If Not b.IsCurve Then b.IsCurve = True : b.C1X = (2 * a.X + b.X) / 3 : b.C1Y = (2 * a.Y + b.Y) / 3 : b.C2X = (a.X + 2 * b.X) / 3 : b.C2Y = (a.Y + 2 * b.Y) / 3
+            Next
         End Sub
     End Class
 

@@ -276,6 +276,27 @@ Namespace CorelDRAW
 
         Public Property Visible As Boolean = True
         Public Property Editable As Boolean = True
+
+        ''' <summary>
+        ''' A symmetric (Archimedean) spiral curve from the centre of the box out to its edge in the number of turns,
+        ''' counterclockwise, one curve node per quarter turn; growth only shapes logarithmic spirals, which src never asks for.
+        ''' </summary>
+        Public Function CreateSpiral(x1 As Double, y1 As Double, x2 As Double, y2 As Double, revolutions As Integer,
+                                     Optional spiralType As cdrSpiralType = cdrSpiralType.cdrSymmetricSpiral, Optional growthRate As Integer = 100) As Shape
+            Dim cx = Doc.ToMM((x1 + x2) / 2), cy = Doc.ToMM((y1 + y2) / 2), rx = Doc.ToMM(Math.Abs(x2 - x1) / 2), ry = Doc.ToMM(Math.Abs(y2 - y1) / 2)
+            Dim full = 2 * Math.PI * Math.Max(1, revolutions), h = 4 / 3 * Math.Tan(Math.PI / 8)
+            ' point and derivative (per radian) of r = theta / full at angle t
+            Dim px = Function(t As Double) cx + rx * t / full * Math.Cos(t), py = Function(t As Double) cy + ry * t / full * Math.Sin(t)
+            Dim dx = Function(t As Double) rx / full * (Math.Cos(t) - t * Math.Sin(t)), dy = Function(t As Double) ry / full * (Math.Sin(t) + t * Math.Cos(t))
+            Dim p As New PPath
+            p.Nodes.Add(New PNode(cx, cy))
+            For k = 1 To CInt(full / (Math.PI / 2))
+                Dim a = (k - 1) * Math.PI / 2, b = k * Math.PI / 2
+                p.Nodes.Add(New PNode(px(b), py(b)) With {.IsCurve = True, .Kind = If(b >= full - 0.000001, cdrNodeType.cdrCuspNode, cdrNodeType.cdrSmoothNode),
+                    .C1X = px(a) + h * dx(a), .C1Y = py(a) + h * dy(a), .C2X = px(b) - h * dx(b), .C2Y = py(b) - h * dy(b)})
+            Next
+            Return Add(cdrShapeType.cdrCurveShape, p)
+        End Function
     End Class
 
 End Namespace
