@@ -13,7 +13,7 @@ Partial Public Class frmMain
 
     Private pe As Boolean
 
-    Private Sub rp(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub rp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ArcsStyleToolStripMenuItem.Click
         Dim radius As Double
         Dim shiftState As Long
         If (a.z.ActiveShape Is Nothing) Then
@@ -126,9 +126,9 @@ Partial Public Class frmMain
                 End If
             End While
             If Not (pathRange Is Nothing) Then pathRange.CreateSelection()
-            ' Unless bc is checked, the outline itself joins the selection, so modules are
+            ' Unless chkNoOutline is checked, the outline itself joins the selection, so modules are
             ' also laid along it.
-            If Not bc.Checked Then baseShape.AddToSelection()
+            If Not chkNoOutline.Checked Then baseShape.AddToSelection()
             deleteData = False
             selRange = a.z.ActiveSelectionRange
             ' The guides are sent behind so the placed modules sit on top of them.
@@ -207,7 +207,7 @@ StopError:
         Stopped()
     End Sub
 
-    Private Sub rq(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub rq(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectUnderTheOutlineToolStripMenuItem.Click
         Dim counter As Long
         On Error GoTo StopError
         If (a.z.ActiveShape Is Nothing) Then
@@ -298,7 +298,7 @@ StopError:
         Stopped()
     End Sub
 
-    Private Sub rr(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub rr(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnArcsUndo.Click
         'undo
         On Error GoTo StopError
         a.z.Optimization = True
@@ -313,7 +313,7 @@ StopError:
         a.z.Windows.Refresh()
     End Sub
 
-    Private Sub rs(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub rs(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cw.ValueChanged, cz.ValueChanged
         Try
             a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
             ' ToUnits converts from the unit a.ab into the document unit, millimetres here, so
@@ -325,5 +325,10 @@ StopError:
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
     End Sub
+
+    ''' <summary>The name the arcs fill uses for Lange.</summary>
+    Private Function ph(ByVal cx As Double, ByVal cy As Double, ByVal x As Double, ByVal y As Double, ByVal w As Double, ByVal h As Double) As Double
+        Return Lange(cx, cy, x, y, w, h)
+    End Function
 
 End Class

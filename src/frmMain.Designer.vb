@@ -5081,6 +5081,146 @@ Partial Class frmMain
         Me.MatrixFillFromBitmapToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
         Me.MatrixFillFromBitmapToolStripMenuItem.Text = "Matrix fill from bitmap"
         Me.ContextMenuStrip3.Items.Add(Me.MatrixFillFromBitmapToolStripMenuItem)
+        Me.grbArcs = New System.Windows.Forms.GroupBox
+        Me.lblArcSpacing = New System.Windows.Forms.Label
+        Me.cw = New System.Windows.Forms.NumericUpDown
+        Me.lblArcGap = New System.Windows.Forms.Label
+        Me.cz = New System.Windows.Forms.NumericUpDown
+        Me.chkRotationCenter = New System.Windows.Forms.CheckBox
+        Me.db = New System.Windows.Forms.CheckBox
+        Me.bd = New System.Windows.Forms.CheckBox
+        Me.bj = New System.Windows.Forms.CheckBox
+        Me.chkNoOutline = New System.Windows.Forms.CheckBox
+        Me.be = New System.Windows.Forms.CheckBox
+        Me.btnArcsUndo = New System.Windows.Forms.Button
+        Me.ArcsStyleToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.SelectUnderTheOutlineToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        CType(Me.cw, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cz, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.grbArcs.SuspendLayout()
+        '
+        'grbArcs
+        '
+        Me.grbArcs.Controls.Add(Me.lblArcSpacing)
+        Me.grbArcs.Controls.Add(Me.cw)
+        Me.grbArcs.Controls.Add(Me.lblArcGap)
+        Me.grbArcs.Controls.Add(Me.cz)
+        Me.grbArcs.Controls.Add(Me.chkRotationCenter)
+        Me.grbArcs.Controls.Add(Me.db)
+        Me.grbArcs.Controls.Add(Me.bd)
+        Me.grbArcs.Controls.Add(Me.bj)
+        Me.grbArcs.Controls.Add(Me.chkNoOutline)
+        Me.grbArcs.Controls.Add(Me.be)
+        Me.grbArcs.Controls.Add(Me.btnArcsUndo)
+        Me.grbArcs.Name = "grbArcs"
+        Me.grbArcs.Size = New System.Drawing.Size(270, 145)
+        Me.grbArcs.TabStop = False
+        Me.grbArcs.Text = "Arcs fill"
+        '
+        'lblArcSpacing
+        '
+        Me.lblArcSpacing.Location = New System.Drawing.Point(6, 22)
+        Me.lblArcSpacing.Name = "lblArcSpacing"
+        Me.lblArcSpacing.Size = New System.Drawing.Size(60, 13)
+        Me.lblArcSpacing.Text = "Spacing"
+        '
+        'cw
+        '
+        Me.cw.Location = New System.Drawing.Point(70, 19)
+        Me.cw.Name = "cw"
+        Me.cw.Size = New System.Drawing.Size(60, 20)
+        Me.cw.DecimalPlaces = 3
+        Me.cw.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        '
+        'lblArcGap
+        '
+        Me.lblArcGap.Location = New System.Drawing.Point(136, 22)
+        Me.lblArcGap.Name = "lblArcGap"
+        Me.lblArcGap.Size = New System.Drawing.Size(60, 13)
+        Me.lblArcGap.Text = "Arc gap"
+        '
+        'cz
+        '
+        Me.cz.Location = New System.Drawing.Point(200, 19)
+        Me.cz.Name = "cz"
+        Me.cz.Size = New System.Drawing.Size(60, 20)
+        Me.cz.DecimalPlaces = 3
+        Me.cz.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        '
+        'chkRotationCenter
+        '
+        Me.chkRotationCenter.Location = New System.Drawing.Point(6, 45)
+        Me.chkRotationCenter.Name = "chkRotationCenter"
+        Me.chkRotationCenter.Size = New System.Drawing.Size(125, 17)
+        Me.chkRotationCenter.Text = "Rotation centre"
+        Me.chkRotationCenter.UseVisualStyleBackColor = True
+        '
+        'db
+        '
+        Me.db.Location = New System.Drawing.Point(136, 45)
+        Me.db.Name = "db"
+        Me.db.Size = New System.Drawing.Size(125, 17)
+        Me.db.Text = "Clicked module"
+        Me.db.UseVisualStyleBackColor = True
+        '
+        'bd
+        '
+        Me.bd.Location = New System.Drawing.Point(6, 66)
+        Me.bd.Name = "bd"
+        Me.bd.Size = New System.Drawing.Size(125, 17)
+        Me.bd.Text = "Colour from outline"
+        Me.bd.UseVisualStyleBackColor = True
+        '
+        'bj
+        '
+        Me.bj.Location = New System.Drawing.Point(136, 66)
+        Me.bj.Name = "bj"
+        Me.bj.Size = New System.Drawing.Size(125, 17)
+        Me.bj.Text = "Split at cusps"
+        Me.bj.UseVisualStyleBackColor = True
+        '
+        'chkNoOutline
+        '
+        Me.chkNoOutline.Location = New System.Drawing.Point(6, 87)
+        Me.chkNoOutline.Name = "chkNoOutline"
+        Me.chkNoOutline.Size = New System.Drawing.Size(125, 17)
+        Me.chkNoOutline.Text = "Leave outline out"
+        Me.chkNoOutline.UseVisualStyleBackColor = True
+        '
+        'be
+        '
+        Me.be.Location = New System.Drawing.Point(136, 87)
+        Me.be.Name = "be"
+        Me.be.Size = New System.Drawing.Size(125, 17)
+        Me.be.Text = "Keep arcs"
+        Me.be.UseVisualStyleBackColor = True
+        '
+        'btnArcsUndo
+        '
+        Me.btnArcsUndo.Location = New System.Drawing.Point(6, 112)
+        Me.btnArcsUndo.Name = "btnArcsUndo"
+        Me.btnArcsUndo.Size = New System.Drawing.Size(125, 25)
+        Me.btnArcsUndo.Text = "Undo"
+        Me.btnArcsUndo.UseVisualStyleBackColor = True
+        '
+        'ArcsStyleToolStripMenuItem
+        '
+        Me.ContextMenuStrip7.Items.Add(Me.ArcsStyleToolStripMenuItem)
+        Me.ArcsStyleToolStripMenuItem.Name = "ArcsStyleToolStripMenuItem"
+        Me.ArcsStyleToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.ArcsStyleToolStripMenuItem.Text = "Arcs style"
+        '
+        'SelectUnderTheOutlineToolStripMenuItem
+        '
+        Me.ContextMenuStrip6.Items.Add(Me.SelectUnderTheOutlineToolStripMenuItem)
+        Me.SelectUnderTheOutlineToolStripMenuItem.Name = "SelectUnderTheOutlineToolStripMenuItem"
+        Me.SelectUnderTheOutlineToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.SelectUnderTheOutlineToolStripMenuItem.Text = "Select under the outline"
+        Me.pnlTools.Controls.Add(Me.grbArcs)
+        CType(Me.cw, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cz, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.grbArcs.ResumeLayout(False)
+        Me.grbArcs.PerformLayout()
         '
         'pnlTools
         '

@@ -248,6 +248,18 @@ Partial Public Class frmMain
     Friend WithEvents CheckBox39 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox38 As System.Windows.Forms.CheckBox
     Friend WithEvents pnlTools As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents grbArcs As System.Windows.Forms.GroupBox
+    Friend WithEvents lblArcSpacing As System.Windows.Forms.Label
+    Friend WithEvents cw As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblArcGap As System.Windows.Forms.Label
+    Friend WithEvents cz As System.Windows.Forms.NumericUpDown
+    Friend WithEvents chkRotationCenter As System.Windows.Forms.CheckBox
+    Friend WithEvents db As System.Windows.Forms.CheckBox
+    Friend WithEvents bd As System.Windows.Forms.CheckBox
+    Friend WithEvents bj As System.Windows.Forms.CheckBox
+    Friend WithEvents chkNoOutline As System.Windows.Forms.CheckBox
+    Friend WithEvents be As System.Windows.Forms.CheckBox
+    Friend WithEvents btnArcsUndo As System.Windows.Forms.Button
     Friend WithEvents grbMatrix As System.Windows.Forms.GroupBox
     Friend WithEvents chkCustomLed As System.Windows.Forms.CheckBox
     Friend WithEvents chkKeepColor As System.Windows.Forms.CheckBox

@@ -153,7 +153,7 @@ Namespace CorelDRAW
             End Get
         End Property
 
-        ''' <summary>Setting False removes the closing segment; True closes it with a line.</summary>
+        ''' <summary>Setting False opens it at its start node, keeping the closing segment; True closes it with a line.</summary>
         Public Property Closed As Boolean
             Get
                 Return P.Closed
@@ -167,6 +167,9 @@ Namespace CorelDRAW
                     P.Nodes.RemoveAt(P.Nodes.Count - 1)
                 ElseIf value AndAlso Not P.Closed Then
                     P.Nodes(0).IsCurve = False
+                ElseIf Not value AndAlso P.Closed Then
+                    ' the start node is split: the copy at the end takes the closing segment
+                    P.Nodes.Add(P.Nodes(0).Clone()) : P.Nodes(0).IsCurve = False
                 End If
                 P.Closed = value
             End Set

@@ -681,6 +681,13 @@ Namespace CorelDRAW
             Dim p = RefPoint(referencePoint)
             x = F(p(0)) : y = F(p(1))
         End Sub
+
+        ''' <summary>Whether the shape takes an outline: not a bitmap or a group.</summary>
+        Public ReadOnly Property CanHaveOutline As Boolean
+            Get
+                Return Kind <> cdrShapeType.cdrBitmapShape AndAlso Kind <> cdrShapeType.cdrGroupShape
+            End Get
+        End Property
     End Class
 
     ''' <summary>A contour or blend: the shapes it made.</summary>

@@ -176,6 +176,15 @@ Namespace CorelDRAW
             Next
         End Sub
 
+        ''' <summary>The shapes as a new range.</summary>
+        Public Function All() As ShapeRange
+            Return New ShapeRange(Items)
+        End Function
+
+        Public Sub ApplyUniformFill(color As Color)
+            For Each s In Items : s.Fill.ApplyUniformFill(color) : Next
+        End Sub
+
     End Class
 
 End Namespace
