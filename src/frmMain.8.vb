@@ -75,7 +75,6 @@ Partial Public Class frmMain
         dblGastCntrOffset = Convert.ToDouble(txtCntrOffset.Value)
 
 
-        a.z.ActiveDocument.BeginCommandGroup(h.bn(-1908637057))
         ccOuterColor = New CorelDRAW.ColorClass()
         If chkOuterSolid.Checked = True Then
             If chkOutlineSize.Checked = True Then

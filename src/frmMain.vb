@@ -267,6 +267,18 @@ Partial Public Class frmMain
     Friend WithEvents SaveSettings As System.Windows.Forms.Button
     Friend WithEvents ObjetMultiples As System.Windows.Forms.Button
     Friend WithEvents SpirographeShapeCtl As System.Windows.Forms.Button
+    Friend WithEvents grbArcs As System.Windows.Forms.GroupBox
+    Friend WithEvents lblArcSpacing As System.Windows.Forms.Label
+    Friend WithEvents cw As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblArcGap As System.Windows.Forms.Label
+    Friend WithEvents cz As System.Windows.Forms.NumericUpDown
+    Friend WithEvents chkRotationCenter As System.Windows.Forms.CheckBox
+    Friend WithEvents db As System.Windows.Forms.CheckBox
+    Friend WithEvents bd As System.Windows.Forms.CheckBox
+    Friend WithEvents bj As System.Windows.Forms.CheckBox
+    Friend WithEvents chkNoOutline As System.Windows.Forms.CheckBox
+    Friend WithEvents be As System.Windows.Forms.CheckBox
+    Friend WithEvents btnArcsUndo As System.Windows.Forms.Button
     Friend WithEvents grbMatrix As System.Windows.Forms.GroupBox
     Friend WithEvents chkCustomLed As System.Windows.Forms.CheckBox
     Friend WithEvents chkKeepColor As System.Windows.Forms.CheckBox

@@ -738,6 +738,13 @@ Namespace CorelDRAW
             Doc.Selection.AddRange(list)
             Children = New List(Of Shape)
         End Sub
+
+        ''' <summary>Whether the shape takes an outline: not a bitmap or a group.</summary>
+        Public ReadOnly Property CanHaveOutline As Boolean
+            Get
+                Return Kind <> cdrShapeType.cdrBitmapShape AndAlso Kind <> cdrShapeType.cdrGroupShape
+            End Get
+        End Property
     End Class
 
     ''' <summary>A contour or blend: the shapes it made.</summary>

@@ -31,6 +31,14 @@ Public Class CenterlineTests
         Assert.All(Leds(), Sub(s) Assert.True(Math.Abs(s.CenterX - 5) < 0.01 OrElse Math.Abs(s.CenterX - 55) < 0.01 OrElse
                                               Math.Abs(s.CenterY - 5) < 0.01 OrElse Math.Abs(s.CenterY - 25) < 0.01))
         Assert.Equal(Leds().Count + 1, Shapes().Count)
+        ' Each fill is one command group: undo takes back the second fill only, then the first.
+        Dim first = Leds().Count
+        Ui.Do(Sub()
+                  a.z.ActiveLayer.CreateRectangle2(100, 0, 60, 30)
+                  w.btnCenterline.PerformClick()
+                  w.btnCntrUndo.PerformClick()
+              End Sub)
+        Assert.Equal(first, Leds().Count)
         Ui.Do(Sub() w.btnCntrUndo.PerformClick())
         Assert.Single(Shapes())
     End Sub
