@@ -307,12 +307,6 @@ Namespace CorelDRAW
             End Get
         End Property
 
-        Public ReadOnly Property LastNode As Node
-            Get
-                Return Items.LastOrDefault()
-            End Get
-        End Property
-
         ''' <summary>
         ''' Breaks each node's subpath at the node: a closed subpath opens there, an open one splits in two
         ''' there (the node ends the first part and starts the second); the parts stay in the same curve.
@@ -415,13 +409,6 @@ Namespace CorelDRAW
             Get
                 If I + 1 < P.Nodes.Count Then Return New Node(Sh, P, I + 1)
                 Return If(P.Closed, New Node(Sh, P, 0), Nothing)
-            End Get
-        End Property
-
-        Public ReadOnly Property Previous As Node
-            Get
-                If I > 0 Then Return New Node(Sh, P, I - 1)
-                Return If(P.Closed, New Node(Sh, P, P.Nodes.Count - 1), Nothing)
             End Get
         End Property
 

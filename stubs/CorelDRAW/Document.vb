@@ -117,7 +117,6 @@ Namespace CorelDRAW
 
     Public Class Rulers
         Public Property HUnits As cdrUnit = cdrUnit.cdrMillimeter
-        Public Property VUnits As cdrUnit = cdrUnit.cdrMillimeter
     End Class
 
     Public Class Pages

@@ -16,7 +16,7 @@ Namespace CorelDRAW
             Dim root = XDocument.Load(path).Root
             Dim u As cdrUnit = cdrUnit.cdrMillimeter
             UnitNames.TryGetValue(If(CStr(root.Attribute("unit")), "mm"), u)
-            d.Rulers.HUnits = u : d.Rulers.VUnits = u : d.Unit = u
+            d.Rulers.HUnits = u : d.Unit = u
             Restore(d, root)
             Dim clicks = root.Element("clicks")
             If clicks IsNot Nothing Then

@@ -114,10 +114,6 @@ Namespace CorelDRAW
             ApplyUniform(color.RGB())
         End Sub
 
-        Public Sub ApplyNoFill()
-            Type = cdrFillType.cdrNoFill
-        End Sub
-
         Public ReadOnly Property Fountain As FountainFill
             Get
                 Return New FountainFill(Leaves)
@@ -138,11 +134,6 @@ Namespace CorelDRAW
             End Get
         End Property
 
-        Public ReadOnly Property EndColor As Color
-            Get
-                Return New Color(If(Leaves.Count = 0, {0, 0, 0}, Leaves(0).FEnd), Sub(c) Leaves.ForEach(Sub(s) s.FEnd = CType(c.Clone(), Integer())))
-            End Get
-        End Property
     End Class
 
     ''' <summary>The outline of a shape (of every leaf of a group or selection; read from the first). Width is in document units.</summary>

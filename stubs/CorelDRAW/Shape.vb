@@ -293,30 +293,12 @@ Namespace CorelDRAW
             End Set
         End Property
 
-        Public Property RightX As Double
-            Get
-                Return F(Bounds()(2))
-            End Get
-            Set(value As Double)
-                MoveMM(U(value) - Bounds()(2), 0)
-            End Set
-        End Property
-
         Public Property BottomY As Double
             Get
                 Return F(Bounds()(1))
             End Get
             Set(value As Double)
                 MoveMM(0, U(value) - Bounds()(1))
-            End Set
-        End Property
-
-        Public Property TopY As Double
-            Get
-                Return F(Bounds()(3))
-            End Get
-            Set(value As Double)
-                MoveMM(0, U(value) - Bounds()(3))
             End Set
         End Property
 
@@ -337,10 +319,6 @@ Namespace CorelDRAW
                 MoveMM(0, U(value) - RefPoint(cdrReferencePoint.cdrCenter)(1))
             End Set
         End Property
-
-        Public Sub Move(deltaX As Double, deltaY As Double)
-            MoveMM(U(deltaX), U(deltaY))
-        End Sub
 
         '--- rotation --------------------------------------------------------------------------
 

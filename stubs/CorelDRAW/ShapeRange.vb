@@ -33,12 +33,6 @@ Namespace CorelDRAW
             End Get
         End Property
 
-        Public ReadOnly Property FirstShape As Shape
-            Get
-                Return Items.FirstOrDefault()
-            End Get
-        End Property
-
         Public Sub Add(shape As Shape)
             Items.Add(shape)
         End Sub
