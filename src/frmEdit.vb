@@ -124,6 +124,8 @@ Public Class frmEdit
                     DataGridView1.Rows.Add(arg)
                 Next x
             End If
+            ' The cell that entered edit mode while the rows were added shows its value.
+            DataGridView1.RefreshEdit()
 
             Select Case ComboBox1.SelectedIndex
                 Case 0

@@ -114,23 +114,36 @@ Public Class HoleOptionsTests
               End Sub)
     End Sub
 
+    ''' <summary>Types into a cell as a user does: the cell enters edit mode, then the current cell moves on.</summary>
+    Private Shared Sub Type(ByVal grid As DataGridView, ByVal row As Integer, ByVal column As Integer, ByVal text As String)
+        grid.CurrentCell = grid.Rows(row).Cells(column)
+        grid.EditingControl.Text = text
+        grid.CurrentCell = grid.Rows(row).Cells(column + 1)
+    End Sub
+
     <Fact>
-    Public Sub EditorSavesAnEditedOffsetAndReadsItBack()
+    Public Sub EditorSavesEveryOffsetOfAnEditedLayout()
         Dim templates = Path.Combine(Ui.Folder, "LEDTool6", "templates.xml"), shipped = File.ReadAllText(templates)
         Ui.NewDrawing()
         Try
-            ' Template 7 keeps one offset list, like template 0.
+            ' Template 7 keeps one offset list, like template 0; template 6 a horizontal and a vertical one.
             InEditor(Sub(ed)
                          ed.ComboBox1.SelectedIndex = 7
+                         Assert.Equal("0", ed.DataGridView1.CurrentCell.EditedFormattedValue)
                          Assert.Equal("PANTONE 032 C", ed.DataGridView1.Rows(1).Cells(2).Value)
-                         ed.DataGridView1.Rows(0).Cells(0).Value = "0.75"
+                         Type(ed.DataGridView1, 1, 0, "0.75")
+                         ed.Button4.PerformClick()
+                         ed.ComboBox1.SelectedIndex = 6
+                         Type(ed.DataGridView1, 2, 1, "5")
                          ed.Button4.PerformClick()
                          ed.Button3.PerformClick()
-                         Assert.Equal(7, ed.ComboBox1.SelectedIndex)
-                         Assert.Equal("0.75", ed.DataGridView1.Rows(0).Cells(0).Value)
+                         Assert.Equal(6, ed.ComboBox1.SelectedIndex)
+                         Assert.Equal("5", ed.DataGridView1.Rows(2).Cells(1).Value)
                      End Sub)
-            Assert.Contains("layout_string=""0.75#1.5""", File.ReadAllText(templates))
-            Assert.Contains("Changes were saved successfully.", Ui.Messages)
+            Dim saved = File.ReadAllText(templates)
+            Assert.Contains("layout_string=""0#0.75""", saved)
+            Assert.Contains("layout_hstring=""0#2#4"" layout_vstring=""0#2#5""", saved)
+            Assert.Equal(2, Ui.Messages.Where(Function(m) m = "Changes were saved successfully.").Count())
         Finally
             File.WriteAllText(templates, shipped)
         End Try
