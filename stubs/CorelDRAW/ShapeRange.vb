@@ -33,8 +33,9 @@ Namespace CorelDRAW
             End Get
         End Property
 
+        ''' <summary>A selection-kind shape adds the shapes selected at that moment.</summary>
         Public Sub Add(shape As Shape)
-            Items.Add(shape)
+            If shape.Kind = cdrShapeType.cdrSelectionShape Then Items.AddRange(shape.Doc.Selection) Else Items.Add(shape)
         End Sub
 
         Public Sub AddRange(range As ShapeRange)

@@ -55,6 +55,29 @@ Public Class FillTests
     End Sub
 
     <Fact>
+    Public Sub FillAtAnAngleTurnsEveryRowBackIntoItsTarget()
+        Dim w = Ui.Window()
+        Ui.NewDrawing()
+        Dim targets As New List(Of CorelDRAW.Shape)
+        Ui.Do(Sub()
+                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.ab = cdrUnit.cdrMillimeter
+                  w.cmbShape.SelectedIndex = 0 : w.txtStdL.Text = "5"
+                  w.ObjWidth.Value = 0 : w.ObjSpaceBetween.Value = 5 : w.ObjOffset.Value = 5 : w.ObjRotation.Value = 90
+                  targets.Add(a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 60))
+                  targets.Add(a.z.ActiveLayer.CreateRectangle2(200, 0, 60, 40))
+                  targets(0).AddToSelection()
+                  w.GenObj.PerformClick()
+                  w.ObjRotation.Value = 0
+              End Sub)
+        Dim copies = a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name.StartsWith("+Rd")).ToList()
+        Assert.Equal({"0,0,100,60", "200,0,60,40"}, targets.Select(Function(t) Math.Round(t.LeftX, 3) & "," & Math.Round(t.BottomY, 3) & "," & Math.Round(t.SizeWidth, 3) & "," & Math.Round(t.SizeHeight, 3)))
+        Assert.All(copies, Sub(s) Assert.True(targets.Any(Function(t) s.CenterX > t.LeftX AndAlso s.CenterX < t.LeftX + t.SizeWidth AndAlso s.CenterY > t.BottomY AndAlso s.CenterY < t.BottomY + t.SizeHeight)))
+        ' The turned 100 x 60 target is 95 high inside its contour: 9 rows 10.44 apart, halved unregistered to rows 0
+        ' to 4, which turn back into columns from 3 mm; the 60 x 40 one gets rows 0 to 2, 10.8 apart.
+        Assert.Equal({3.0, 13.44, 23.89, 34.33, 44.78, 203.0, 213.8, 224.6}, copies.Select(Function(s) Math.Round(s.CenterX, 2)).Distinct().OrderBy(Function(x) x))
+    End Sub
+
+    <Fact>
     Public Sub FillWithNothingSelectedOnlyWarns()
         Dim w = Ui.Window()
         Ui.NewDrawing()
