@@ -1,7 +1,7 @@
 Partial Public Class frmMain
    Inherits System.Windows.Forms.Form
 
-   Private Sub ModulesOptimazing(ByVal node As CorelDRAW.Shape)
+   Private Sub ModulesOptimazing(ByVal node As CorelDRAW.Shape, Optional ByVal source As CorelDRAW.Shape = Nothing)
 
       Dim str() As String
       Dim boolIsClose As Boolean, i%, j%, k%
@@ -13,8 +13,10 @@ Partial Public Class frmMain
 
       node.GetBoundingBox(shXmin, shYmmax, dblSizeX, dblSizeY)
       shapeRangeModule = app.ActiveDocument.ActivePage.SelectShapesFromRectangle(shXmin, shYmmax + dblSizeY, shXmin + dblSizeX, shYmmax, True)
-      ' The path itself lies inside its own bounds and must not be counted as a module.
+      ' The path itself, and the path a segment copy was taken from, lie inside these bounds and
+      ' must not be counted as modules.
       node.RemoveFromSelection()
+      If Not source Is Nothing Then source.RemoveFromSelection()
       ' A recursive search reaches modules inside groups.
       Dim shapeRang As CorelDRAW.ShapeRange = app.ActiveSelection.Shapes.FindShapes(Recursive:=True, Query:="")
       If shapeRang.Shapes.Count = 0 Then
@@ -264,7 +266,7 @@ errEx:
             End If
          End If
       Next
-      ModulesOptimazing(shapeReferens)
+      ModulesOptimazing(shapeReferens, shapeNode)
       If Not shapeReferens Is Nothing Then shapeReferens.Delete()
 errEx:
       Stopped()
@@ -297,7 +299,7 @@ errEx:
          Dim curveForm As CorelDRAW.Curve = segm.GetCopy
          shapeNodeSelect = app.ActiveLayer.CreateCurve(curveForm)
 
-         ModulesOptimazing(shapeNodeSelect)
+         ModulesOptimazing(shapeNodeSelect, shapeNode)
          shapeNodeSelect.Delete()
 
 

@@ -2626,14 +2626,14 @@ Partial Class frmMain
         Me.grbMenus = New System.Windows.Forms.GroupBox
         Me.btnMatrix = New System.Windows.Forms.Button
         Me.btnUnder = New System.Windows.Forms.Button
-        Me.Button12 = New System.Windows.Forms.Button
+        Me.btnSpacing = New System.Windows.Forms.Button
         Me.grbMenus.SuspendLayout()
         '
         'grbMenus
         '
         Me.grbMenus.Controls.Add(Me.btnMatrix)
         Me.grbMenus.Controls.Add(Me.btnUnder)
-        Me.grbMenus.Controls.Add(Me.Button12)
+        Me.grbMenus.Controls.Add(Me.btnSpacing)
         Me.grbMenus.Name = "grbMenus"
         Me.grbMenus.Size = New System.Drawing.Size(270, 55)
         Me.grbMenus.TabStop = False
@@ -2655,13 +2655,13 @@ Partial Class frmMain
         Me.btnUnder.Text = "Under"
         Me.btnUnder.UseVisualStyleBackColor = True
         '
-        'Button12
+        'btnSpacing
         '
-        Me.Button12.Location = New System.Drawing.Point(134, 19)
-        Me.Button12.Name = "Button12"
-        Me.Button12.Size = New System.Drawing.Size(60, 25)
-        Me.Button12.Text = "Spacing"
-        Me.Button12.UseVisualStyleBackColor = True
+        Me.btnSpacing.Location = New System.Drawing.Point(134, 19)
+        Me.btnSpacing.Name = "btnSpacing"
+        Me.btnSpacing.Size = New System.Drawing.Size(60, 25)
+        Me.btnSpacing.Text = "Spacing"
+        Me.btnSpacing.UseVisualStyleBackColor = True
         Me.pnlTools.Controls.Add(Me.grbMenus)
         Me.grbMenus.ResumeLayout(False)
         Me.grbMenus.PerformLayout()
@@ -5374,6 +5374,7 @@ Partial Class frmMain
         Me.Button13 = New System.Windows.Forms.Button
         Me.Button9 = New System.Windows.Forms.Button
         Me.Button10 = New System.Windows.Forms.Button
+        Me.Button12 = New System.Windows.Forms.Button
         Me.SpiralStyleToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         CType(Me.nudLedSize, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.nudSpacing, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -5408,8 +5409,9 @@ Partial Class frmMain
         Me.grbSpiral.Controls.Add(Me.Button13)
         Me.grbSpiral.Controls.Add(Me.Button9)
         Me.grbSpiral.Controls.Add(Me.Button10)
+        Me.grbSpiral.Controls.Add(Me.Button12)
         Me.grbSpiral.Name = "grbSpiral"
-        Me.grbSpiral.Size = New System.Drawing.Size(270, 255)
+        Me.grbSpiral.Size = New System.Drawing.Size(270, 285)
         Me.grbSpiral.TabStop = False
         Me.grbSpiral.Text = "Spiral fill"
         '
@@ -5628,6 +5630,14 @@ Partial Class frmMain
         Me.Button10.Size = New System.Drawing.Size(62, 25)
         Me.Button10.Text = "Button10"
         Me.Button10.UseVisualStyleBackColor = True
+        '
+        'Button12
+        '
+        Me.Button12.Location = New System.Drawing.Point(6, 250)
+        Me.Button12.Name = "Button12"
+        Me.Button12.Size = New System.Drawing.Size(62, 25)
+        Me.Button12.Text = "Button12"
+        Me.Button12.UseVisualStyleBackColor = True
         '
         'SpiralStyleToolStripMenuItem
         '

@@ -48,6 +48,7 @@ Partial Public Class frmMain
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents NumericUpDown1 As System.Windows.Forms.NumericUpDown
     Friend WithEvents btnMatrix As System.Windows.Forms.Button
+    Friend WithEvents btnSpacing As System.Windows.Forms.Button
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
@@ -742,8 +743,8 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>Each tool button opens its menu below it.</summary>
-    Private Sub ToolMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnMatrix.Click, btnUnder.Click, Button12.Click, Button16.Click
-        Dim menus As New Dictionary(Of Object, ContextMenuStrip) From {{btnMatrix, ContextMenuStrip3}, {btnUnder, ContextMenuStrip6}, {Button12, ContextMenuStrip5}, {Button16, ContextMenuStrip7}}
+    Private Sub ToolMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnMatrix.Click, btnUnder.Click, btnSpacing.Click, Button16.Click
+        Dim menus As New Dictionary(Of Object, ContextMenuStrip) From {{btnMatrix, ContextMenuStrip3}, {btnUnder, ContextMenuStrip6}, {btnSpacing, ContextMenuStrip5}, {Button16, ContextMenuStrip7}}
         menus(sender).Show(CType(sender, Control), 0, CType(sender, Control).Height)
     End Sub
 

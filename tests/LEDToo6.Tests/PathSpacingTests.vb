@@ -170,4 +170,45 @@ Public Class PathSpacingTests
                   f.Close()
               End Sub)
     End Sub
+
+    ''' <summary>The L path (0,300)-(100,300)-(100,400): a square opened at its first corner and cut at its third.</summary>
+    Private Shared Function LPath() As CorelDRAW.Shape
+        Dim l = a.z.ActiveLayer.CreateRectangle2(0, 300, 100, 100)
+        l.ConvertToCurves()
+        l.Curve.Nodes(1).BreakApart()
+        l.Curve.Nodes(3).BreakApart()
+        l.BreakApart()
+        a.z.ActiveSelection.Shapes(2).Delete()
+        Return l
+    End Function
+
+    Private Shared Function Centres(ByVal shapes As IEnumerable(Of CorelDRAW.Shape)) As String()
+        Return shapes.Select(Function(s) Math.Round(s.CenterX, 3) & "," & Math.Round(s.CenterY, 3)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub SegmentModesSpaceTheirModulesAndLeaveThePath()
+        Dim w = Ui.Window()
+        Ui.NewDrawing()
+        Ui.Do(Sub()
+                  Dim l = LPath()
+                  Dim m = {20, 30, 60}.Select(Function(x) a.z.ActiveLayer.CreateRectangle2(x - 5, 298, 10, 4)).ToList()
+                  ShapePanelTests.Click(50, 300)
+                  w.EqualSpacingAlongASingleSegmentToolStripMenuItem.PerformClick()
+                  Assert.Equal({"0,300", "50,300", "100,300"}, Centres(m))
+                  Assert.Equal({"50,350"}, Centres({l}))
+              End Sub)
+        Ui.NewDrawing()
+        Ui.Do(Sub()
+                  Dim l = LPath()
+                  Dim m = {20, 30, 60}.Select(Function(x) a.z.ActiveLayer.CreateRectangle2(x - 5, 298, 10, 4)).ToList()
+                  m.AddRange({330, 360}.Select(Function(y) a.z.ActiveLayer.CreateRectangle2(95, y - 2, 10, 4)))
+                  m(3).Rotate(90) : m(4).Rotate(90)
+                  l.CreateSelection()
+                  w.EqualSpacingAlongEachSegmentsToolStripMenuItem.PerformClick()
+                  ' The module on the corner ends the first segment and starts the second.
+                  Assert.Equal({"0,300", "50,300", "100,300", "100,350", "100,400"}, Centres(m))
+                  Assert.Equal({"50,350"}, Centres({l}))
+              End Sub)
+    End Sub
 End Class

@@ -75,8 +75,15 @@ Public Class SpiralTests
                 Assert.Equal(Drawing.Color.White, w.ObjetMultiples.BackColor)
                 Assert.Equal(SystemColors.Control, w.Button6.BackColor)
             Next
+            ' The spacing tools keep their own opener.
+            Ui.Do(Sub() w.btnSpacing.PerformClick())
+            Assert.True(w.btnSpacing.Visible)
+            Assert.True(w.ContextMenuStrip5.Visible)
         Finally
-            Ui.Do(Sub() Array.ForEach(tools, Sub(b) b.Visible = True))
+            Ui.Do(Sub()
+                      w.ContextMenuStrip5.Close()
+                      Array.ForEach(tools, Sub(b) b.Visible = True)
+                  End Sub)
         End Try
     End Sub
 
