@@ -5190,7 +5190,7 @@ Partial Class frmMain
         Me.chkOutlineSize.Location = New System.Drawing.Point(135, 70)
         Me.chkOutlineSize.Name = "chkOutlineSize"
         Me.chkOutlineSize.Size = New System.Drawing.Size(130, 17)
-        Me.chkOutlineSize.Text = "Keep its colour"
+        Me.chkOutlineSize.Text = "Colour from shape"
         Me.chkOutlineSize.UseVisualStyleBackColor = True
         '
         'chkOuterOff

@@ -1089,13 +1089,13 @@ OutMy:
 
     Private Sub Eraser_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox4.CheckedChanged
 
-        CheckBox2.Checked = False
+        If CheckBox4.Checked Then CheckBox2.Checked = False
         If CheckBox4.Checked Then BEndUp = True Else BEndUp = False
 
     End Sub
 
     Private Sub PictureBox5_Click1(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
-        CheckBox4.Checked = False
+        If CheckBox2.Checked Then CheckBox4.Checked = False
 
         If CheckBox2.Checked Then Begerase = True Else Begerase = False
 

@@ -49,7 +49,7 @@ Namespace CorelDRAW
                 Dim s = Read(d, e, layer.Items)
                 If s IsNot Nothing Then layer.Items.Add(s)
             Next
-            For Each s In d.AllShapes().Where(Function(q) q.Id >= d.NextId).ToList() : d.NextId = s.Id + 1 : Next
+            For Each s In d.AllShapes().Where(Function(q) q.Id >= d.NextId).ToList() : d.NextId = Math.Max(d.NextId, s.Id + 1) : Next
         End Sub
 
         Private Function Fmt(v As Double) As String

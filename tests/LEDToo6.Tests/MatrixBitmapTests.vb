@@ -68,6 +68,22 @@ Public Class MatrixBitmapTests
     End Sub
 
     <Fact>
+    Public Sub TickingTheEraserClearsTheBrushAndErases()
+        Drawing()
+        InWindow(Sub(f)
+                     f.CheckBox2.Checked = True
+                     f.CheckBox4.Checked = True
+                     Assert.Equal({True, False}, {f.CheckBox4.Checked, f.CheckBox2.Checked})
+                     For Each stroke In {"OnMouseDown", "OnMouseMove"}
+                         f.PictureBox9.GetType().GetMethod(stroke, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.PictureBox9, {New MouseEventArgs(MouseButtons.Left, 1, 50, 50, 0)})
+                     Next
+                     Assert.Equal(f.Panel1.BackColor.ToArgb(), CType(f.PictureBox9.Image, Bitmap).GetPixel(50, 50).ToArgb())
+                 End Sub)
+        Ui.NewDrawing()
+        RemoveExports()
+    End Sub
+
+    <Fact>
     Public Sub MosaicColoursOneDotPerCellOfTheMarkedRaster()
         Drawing()
         ShapePanelTests.Click(150, 25)
