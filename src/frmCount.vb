@@ -127,7 +127,7 @@ err:
         theAPP.Optimization = False
         theAPP.EventsEnabled = True
 
-        If theAPP.Documents.Count < 1 Then theAPP.ActiveWindow.Refresh()
+        If theAPP.Documents.Count > 0 Then theAPP.ActiveWindow.Refresh()
         theAPP.Application.Refresh()
         theAPP.Windows.Refresh()
         Me.Refresh()

@@ -290,7 +290,7 @@ Sprung1:
         corelApp.ActiveDocument.Undo()
 Err1:
         corelApp.Optimization = False
-        If corelApp.Documents.Count < 1 Then corelApp.ActiveWindow.Refresh()
+        If corelApp.Documents.Count > 0 Then corelApp.ActiveWindow.Refresh()
         corelApp.Application.Refresh()
         corelApp.Windows.Refresh()
     End Sub

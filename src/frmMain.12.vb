@@ -306,7 +306,7 @@ StopError:
 StopError:
         a.z.Optimization = False
         ' This block runs after the undo whether or not it failed.
-        If a.z.Documents.Count < 1 Then
+        If a.z.Documents.Count > 0 Then
             a.z.ActiveWindow.Refresh()
         End If
         a.z.Application.Refresh()

@@ -478,7 +478,7 @@ L0:
         ' Optimization is switched off and the view refreshed even when the undo fails, so the
         ' screen is redrawn in every case.
         CorelApp.Optimization = False
-        If CorelApp.Documents.Count < 1 Then
+        If CorelApp.Documents.Count > 0 Then
             CorelApp.ActiveWindow.Refresh()
 
         End If

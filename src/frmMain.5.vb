@@ -323,7 +323,7 @@ errTag:
         vgapp.Optimization = False
         vgapp.EventsEnabled = True
 
-        If vgapp.Documents.Count < 1 Then vgapp.ActiveWindow.Refresh()
+        If vgapp.Documents.Count > 0 Then vgapp.ActiveWindow.Refresh()
         vgapp.Application.Refresh()
     End Sub
     Public Sub showProg(ByVal maxpr As Int32, ByVal title As String)
@@ -358,7 +358,7 @@ errTag:
 errtak:
         vgapp.Optimization = False
 
-        If vgapp.Documents.Count < 1 Then vgapp.ActiveWindow.Refresh()
+        If vgapp.Documents.Count > 0 Then vgapp.ActiveWindow.Refresh()
 
         vgapp.Application.Refresh()
         vgapp.Windows.Refresh()

@@ -267,7 +267,7 @@ Exit_CreateLedMatrix:
         a.z.ActiveDocument.Undo()
 Exit_UndoLedMatrix:
         a.z.Optimization = False
-        If a.z.Documents.Count < 1 Then a.z.ActiveWindow.Refresh()
+        If a.z.Documents.Count > 0 Then a.z.ActiveWindow.Refresh()
         a.z.Application.Refresh()
         a.z.Windows.Refresh()
     End Sub

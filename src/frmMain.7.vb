@@ -352,8 +352,8 @@ L1:
         a.z.ActiveDocument.Undo()
 NoUndo:
         a.z.Optimization = False
-        ' The active window is refreshed here only when no document is open.
-        If a.z.Documents.Count < 1 Then
+        ' The active window is refreshed here when a document is open.
+        If a.z.Documents.Count > 0 Then
             a.z.ActiveWindow.Refresh()
         End If
         a.z.Application.Refresh()

@@ -307,7 +307,7 @@ LabelErrorB:
 ' the refresh.
 LabelError:
         a.z.Optimization = False
-        If a.z.Documents.Count < 1 Then
+        If a.z.Documents.Count > 0 Then
             a.z.ActiveWindow.Refresh()
         End If
         a.z.Application.Refresh()

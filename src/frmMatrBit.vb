@@ -865,7 +865,7 @@ OutMy:
         CorelApp.Optimization = False
         CorelApp.EventsEnabled = True
 
-        If CorelApp.Documents.Count < 1 Then CorelApp.ActiveWindow.Refresh()
+        If CorelApp.Documents.Count > 0 Then CorelApp.ActiveWindow.Refresh()
         CorelApp.Application.Refresh()
         CorelApp.Windows.Refresh()
 

@@ -649,7 +649,7 @@ Final:
         objApp.ActiveDocument.Undo()
 Final:
         objApp.Optimization = False
-        If objApp.Documents.Count < 1 Then
+        If objApp.Documents.Count > 0 Then
             objApp.ActiveWindow.Refresh()
         End If
         objApp.Application.Refresh()
