@@ -233,6 +233,7 @@ L0:
 
                 clicked = False
                 clicked = CorelApp.ActiveDocument.GetUserClick(clickX, clickY, shiftState, 1000, False, CType(396, CorelDRAW.cdrCursorShape))
+                If clicked = False Then GoTo L1
 
             Else
                 clickX = mainShape.RotationCenterX
@@ -257,6 +258,7 @@ L0:
                 picked = False
 
                 picked = CorelApp.ActiveDocument.GetUserClick(pickX, pickY, shiftState, 10, False, CType(2, CorelDRAW.cdrCursorShape))
+                If picked = False Then GoTo L1
                 pickedShape = CorelApp.ActivePage.SelectShapesAtPoint(pickX, pickY, False, -1)
 
                 If CorelApp.ActiveShape Is Nothing Then
@@ -347,7 +349,7 @@ L0:
                 If mainShape.Fill.Type = CorelDRAW.cdrFillType.cdrNoFill And mainShape.Outline.Type = CorelDRAW.cdrOutlineType.cdrOutline Then
                     ' A shape with no fill but with an outline passes on its outline colour
                     ' instead.
-                    fillColor = mainShape.Outline.Color
+                    fillColor.CopyAssign(mainShape.Outline.Color)
 
                 End If
 
@@ -443,9 +445,10 @@ L1:
     Private Sub LoadSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadSettings.Click
         Try
             om.Load(oo)
-            ' Stored values are millimetres. They are converted to the document unit and rounded
-            ' to 3 decimals. A missing file or element shows the error message and leaves both
-            ' fields as they were.
+            ' Stored values are millimetres. They are converted to UserUnit, the unit the spiral
+            ' reads the fields in, and rounded to 3 decimals. A missing file or element shows the
+            ' error message and leaves both fields as they were.
+            CorelApp.ActiveDocument.Unit = UserUnit
             nudLedSize.Value = Math.Round(CorelApp.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement(GetText(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
             nudSpacing.Value = Math.Round(CorelApp.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement(GetText(-1908636661)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
 
@@ -456,8 +459,8 @@ L1:
     End Sub
 
     Private Sub SaveSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveSettings.Click
-        ' Any failing step is skipped, so the file can be saved with only some values updated.
-        On Error Resume Next
+        ' A failing step stops the save and shows the error message, as LoadSettings does.
+        On Error GoTo L0
 
         ' The document unit is switched to millimetres so ToUnits converts from UserUnit into
         ' millimetres, which is the unit LoadSettings reads back.
@@ -467,6 +470,9 @@ L1:
         om.DocumentElement(GetText(-1908636661)).InnerText = ToStoredNumber(CorelApp.ActiveDocument.ToUnits(nudSpacing.Value, UserUnit))
 
         om.Save(oo)
+        Exit Sub
+L0:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, Text)
     End Sub
 
     Private Sub Undo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Undo.Click

@@ -6,12 +6,12 @@ Partial Public Class frmMain
     Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button19.Click
         Try
             If moApp.ActiveShape Is Nothing Then
-                MsgBox(SR.SR_D0226_Err_NoActiveShape, MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.SystemModal)
+                MsgBox(SR.SR_D0226_Err_NoActiveShape, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal)
                 Exit Try
             End If
 
             If moApp.ActiveShape.Type = cdrShapeType.cdrGroupShape Then
-                MsgBox(SR.SR_D0333_Err_SelectedShapeisGroupShape, MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.SystemModal)
+                MsgBox(SR.SR_D0333_Err_SelectedShapeisGroupShape, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal)
                 Exit Try
             End If
 
@@ -23,7 +23,7 @@ Partial Public Class frmMain
             '首先校验所选对象是不是有组合对象
             Dim oTestRange As CorelDRAW.ShapeRange = oSelRange.Shapes.FindShapes(Query:=ConstQuery_GroupShape)
             If oTestRange.Shapes.Count = 0 Then
-                MsgBox(SR.SR_D0335_Err_NoSelected, MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.SystemModal)
+                MsgBox(SR.SR_D0335_Err_NoSelected, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal)
                 Exit Try
             End If
 
@@ -118,19 +118,20 @@ ContinueLoop0:
             Stopped()
             MsgBox(SR.SR_D0336_Msg_DeleteFillerShapes & CStr(removeIndex), MsgBoxStyle.Information Or MsgBoxStyle.SystemModal)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal)
         End Try
         Stopped()
     End Sub
 
     Private Sub Button20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button20.Click
         If moApp.ActiveShape Is Nothing Then
-            MsgBox(SR.SR_D0226_Err_NoActiveShape, MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.SystemModal)
+            MsgBox(SR.SR_D0226_Err_NoActiveShape, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal)
         Else
             Dim oSelRange As CorelDRAW.ShapeRange
             oSelRange = moApp.ActiveSelectionRange
             Dim oTestRange As CorelDRAW.ShapeRange = oSelRange.Shapes.FindShapes(Query:=ConstQuery_GroupShape)
             If oTestRange.Shapes.Count = 0 Then
-                MsgBox(SR.SR_D0335_Err_NoSelected, MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.SystemModal)
+                MsgBox(SR.SR_D0335_Err_NoSelected, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal)
             Else
                 ' Narrows the selection to only the group shapes.
                 oTestRange.CreateSelection()

@@ -289,19 +289,21 @@ Partial Class frmMain
             renkADI = Split(ComboBox7.Items.Item(e.Index).ToString, "©")(0)
             renkKODU = Split(ComboBox7.Items.Item(e.Index).ToString, "©")(1)
 
-            pens = Drawing.Pens.Black
+            pens = New Pen(Color.Black)
             pens.Width = 1.0!
             b = New SolidBrush(Color.FromName(renkKODU))
 
             e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
             e.Graphics.FillEllipse(b, rectTesterror)
             e.Graphics.DrawEllipse(pens, rectTesterror)
-            e.Graphics.DrawString(renkADI, e.Font, New SolidBrush(e.ForeColor), New RectangleF(e.Bounds.X + 20, e.Bounds.Y + 2, e.Bounds.Width, e.Bounds.Height))
+            Dim textBrush As New SolidBrush(e.ForeColor)
+            e.Graphics.DrawString(renkADI, e.Font, textBrush, New RectangleF(e.Bounds.X + 20, e.Bounds.Y + 2, e.Bounds.Width, e.Bounds.Height))
 
             e.DrawFocusRectangle()
 
             pens.Dispose()
             b.Dispose()
+            textBrush.Dispose()
 
         End If
     End Sub

@@ -36,6 +36,24 @@ Public Class SpiralTests
     End Sub
 
     <Fact>
+    Public Sub SpiralFillWithTheCentreClickCancelledBuildsNothing()
+        Dim w = Ui.Window()
+        Ui.NewDrawing()
+        Ui.Do(Sub()
+                  w.cmbShape.SelectedIndex = 0 : w.txtStdL.Text = "3"
+                  w.chkSkipSource.Checked = True
+                  w.nudLedSize.Value = 2 : w.nudSpacing.Value = 1
+                  a.z.ActiveLayer.CreateRectangle2(10, 10, 20, 20)
+                  w.SpiralStyleToolStripMenuItem.PerformClick()
+                  w.chkSkipSource.Checked = False
+              End Sub)
+        ' No click is queued, so the wait for the spiral's centre answers cancelled.
+        Assert.Empty(Modules())
+        Assert.Equal(1, a.z.ActiveLayer.Shapes.Count)
+        Ui.NewDrawing()
+    End Sub
+
+    <Fact>
     Public Sub CurvesBecomeCirclesOfTheirWidths()
         Ui.Window()
         Ui.NewDrawing()
@@ -88,7 +106,7 @@ Public Class SpiralTests
     End Sub
 
     <Fact>
-    Public Sub SavedSettingsReadBackInMillimetres()
+    Public Sub SavedSettingsAreStoredInMillimetresAndReadBackInTheWorkingUnit()
         Dim w = Ui.Window()
         Dim file = IO.Path.Combine(Ui.Folder, "CorelDRAW", "LEDTool.xml"), kept = IO.File.ReadAllText(file)
         Try
@@ -99,8 +117,8 @@ Public Class SpiralTests
                       w.nudLedSize.Value = 0 : w.nudSpacing.Value = 0
                       w.LoadSettings.PerformClick()
                   End Sub)
-            Assert.Equal(25.4D, w.nudLedSize.Value)
-            Assert.Equal(12.7D, w.nudSpacing.Value)
+            Assert.Equal(1D, w.nudLedSize.Value)
+            Assert.Equal(0.5D, w.nudSpacing.Value)
             Assert.Contains("<bn-1908636647>25.4</bn-1908636647>", IO.File.ReadAllText(file))
             Assert.Empty(Ui.Messages)
         Finally
