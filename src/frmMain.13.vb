@@ -44,9 +44,10 @@ Partial Public Class frmMain
                      shapeModule.Rotate(-dbl)
                      dblLen += shapeModule.SizeWidth
                      ReDim Preserve str(count)
-                     ' Each record is "offset,StaticID,width", with the offset of the first
-                     ' crossing on the path first so that it leads the sort.
-                     str(count) = Math.Round(crossPoints.Item(1).Offset, 3) & "," & shapeModule.StaticID & "," & shapeModule.SizeWidth
+                     ' Each record is offset, StaticID and width parted by tabs, with the offset of
+                     ' the first crossing on the path first so that it leads the sort. A tab sorts
+                     ' below every digit and stays apart from a decimal comma.
+                     str(count) = Math.Round(crossPoints.Item(1).Offset, 3) & vbTab & shapeModule.StaticID & vbTab & shapeModule.SizeWidth
                      count += 1
                      Exit For
                   End If
@@ -68,7 +69,7 @@ Partial Public Class frmMain
                      shapeModule.Rotate(-dbl)
                      dblLen += shapeModule.SizeWidth
                      ReDim Preserve str(count)
-                     str(count) = Math.Round(crossPoints.Item(1).Offset, 3) & "," & shapeModule.StaticID & "," & shapeModule.SizeWidth
+                     str(count) = Math.Round(crossPoints.Item(1).Offset, 3) & vbTab & shapeModule.StaticID & vbTab & shapeModule.SizeWidth
                      count += 1
                      Exit For
                   End If
@@ -82,6 +83,8 @@ Partial Public Class frmMain
       shapeNodeSelect.CreateSelection()
 
       app.ActivePage.ActiveLayer.Shapes.FindShapes(Name:="Convert To Curves_al").Delete()
+      ' No module crossed the path, so no record was made.
+      If count = 0 Then MsgBox(locale.Strings(28), MsgBoxStyle.Exclamation) : Exit Sub
 
       For i = 0 To str.Length - 1
          For j = 0 To str.Length - 2
@@ -89,11 +92,11 @@ Partial Public Class frmMain
             ' along the path.
             If str(j) > str(j + 1) Then
                Dim le As Double, nom As Double, sizeX As Double
-               le = Split(str(j), ",")(0)
-               nom = Split(str(j), ",")(1)
-               sizeX = Split(str(j), ",")(2)
+               le = Split(str(j), vbTab)(0)
+               nom = Split(str(j), vbTab)(1)
+               sizeX = Split(str(j), vbTab)(2)
                str(j) = str(j + 1)
-               str(j + 1) = le & "," & nom & "," & sizeX
+               str(j + 1) = le & vbTab & nom & vbTab & sizeX
             End If
          Next
       Next
@@ -108,7 +111,7 @@ Partial Public Class frmMain
 
       Dim shapeoooo As New CorelDRAW.ShapeRange
       For k = 0 To str.Length - 1
-         Dim nomObj As Double = Split(str(k), ",")(1)
+         Dim nomObj As Double = Split(str(k), vbTab)(1)
          Dim shape1 As CorelDRAW.Shape = app.ActiveLayer.FindShape(StaticID:=nomObj)
          shape1.OrderToFront()
          If boolIsClose = False Then
@@ -157,8 +160,8 @@ Partial Public Class frmMain
             If boolIsClose = False Then
                If j > 1 And j < shapeoooo.Shapes.Count Then
                   Dim dbl1#, dbl2#
-                  dbl1 = Split(str(j - 2), ",")(2) / 2
-                  dbl2 = Split(str(j - 1), ",")(2) / 2
+                  dbl1 = Split(str(j - 2), vbTab)(2) / 2
+                  dbl2 = Split(str(j - 1), vbTab)(2) / 2
                   ' The next centre lies half the previous width, one gap and half this width
                   ' further on. str is 0-based and the shapes are 1-based, hence j-2 and j-1.
                   dbl = dbl + dbl1 + dblSinges + dbl2
@@ -181,8 +184,8 @@ Partial Public Class frmMain
                ' end.
                If j > 1 And j <= shapeoooo.Shapes.Count Then
                Dim dbl1#, dbl2#
-               dbl1 = Split(str(j - 2), ",")(2) / 2
-               dbl2 = Split(str(j - 1), ",")(2) / 2
+               dbl1 = Split(str(j - 2), vbTab)(2) / 2
+               dbl2 = Split(str(j - 1), vbTab)(2) / 2
                dbl = dbl + dbl1 + dblSinges + dbl2
                node.Curve.SubPaths.Item(1).GetPointPositionAt(dblShapePosX, dblShapePosY, dbl, 0)
                dblRotation = node.Curve.SubPaths.Item(1).GetPerpendicularAt(dbl, 0) - 90
@@ -263,6 +266,8 @@ errEx:
                shapeReferens = app.ActiveLayer.CreateCurve(curveForm)
                If bl = True Then shapeNode.Outline.Type = CorelDRAW.cdrOutlineType.cdrNoOutline
                Exit For
+            ElseIf bl = True Then
+               shapeNode.Outline.Type = CorelDRAW.cdrOutlineType.cdrNoOutline
             End If
          End If
       Next

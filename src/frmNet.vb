@@ -44,11 +44,11 @@ Public Class frmNet
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         If IsNothing(objApp.ActiveShape) Then
             MsgBox("Не выбран объект.", vbExclamation)
-            GoTo Final
+            Exit Sub
         End If
         If objApp.ActiveShape.Type = cdrShapeType.cdrTextShape Then
             MsgBox("Неверный тип объекта.", vbExclamation)
-            GoTo Final
+            Exit Sub
         End If
         On Error GoTo Final
 
@@ -78,7 +78,8 @@ Public Class frmNet
         Next subpath
 
         tmpShape.CreateSelection()
-' Every path, including errors, ends here so Optimization is switched off and the window redrawn.
+' Every path past the checks, including errors, ends here so Optimization is switched off and the
+' window redrawn.
 Final:
         objApp.ActiveDocument.EndCommandGroup()
         objApp.Clipboard.Clear()
@@ -342,12 +343,12 @@ Final:
         objApp.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrBottomLeft
         If IsNothing(objApp.ActiveShape) Then
             MsgBox("Не выбран объект.", vbExclamation)
-            GoTo Final
+            Exit Sub
         End If
         If objApp.ActiveSelection.Type = cdrShapeType.cdrGroupShape Then
 
             MsgBox("Не выбран объект.", vbExclamation)
-            GoTo Final
+            Exit Sub
         End If
 
         ' Arrows named "ugl" are dropped from the selection so a shape shown with its arrows still
@@ -355,7 +356,7 @@ Final:
         objApp.ActiveSelection.Shapes.FindShapes(Name:="ugl").RemoveFromSelection()
         If objApp.ActiveSelection.Shapes.Count > 1 Then
             MsgBox("Выброво много объектов. Должен быть выделен один объект.", vbExclamation)
-            GoTo Final
+            Exit Sub
         End If
 
         objApp.ActiveDocument.Unit = ldk

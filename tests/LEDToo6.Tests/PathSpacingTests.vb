@@ -60,6 +60,20 @@ Public Class PathSpacingTests
                   Assert.Equal({0.0, 0.0, 90.0, 180.0, 180.0}, m.Select(Function(s) Math.Round(s.RotationAngle, 3)))
               End Sub)
         Ui.NewDrawing()
+        Dim kept = Threading.Thread.CurrentThread.CurrentCulture
+        Ui.Do(Sub()
+                  ' A culture whose decimal separator is a comma, with fractional offsets and widths.
+                  Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                  Try
+                      Dim m = Modules({20, 33, 70}, 10.5)
+                      a.z.ActiveLayer.CreateLineSegment(0, 0, 100, 0)
+                      w.EqualSpacingAlongTheCurveToolStripMenuItem.PerformClick()
+                      Assert.Equal({0.0, 50.0, 100.0}, m.Select(Function(s) Math.Round(s.CenterX, 3)))
+                  Finally
+                      Threading.Thread.CurrentThread.CurrentCulture = kept
+                  End Try
+              End Sub)
+        Ui.NewDrawing()
         Ui.Do(Sub() w.EqualSpacingAlongTheCurveToolStripMenuItem.PerformClick())
         Assert.Equal({"locale26"}, Ui.Messages)
     End Sub
@@ -209,6 +223,15 @@ Public Class PathSpacingTests
                   ' The module on the corner ends the first segment and starts the second.
                   Assert.Equal({"0,300", "50,300", "100,300", "100,350", "100,400"}, Centres(m))
                   Assert.Equal({"50,350"}, Centres({l}))
+              End Sub)
+        Ui.NewDrawing()
+        Ui.Do(Sub()
+                  ' A click inside an outline-less shape, off its edge, leaves it without an outline.
+                  Dim r = a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 50)
+                  r.ConvertToCurves() : r.Fill.ApplyUniformFill(a.z.CreateRGBColor(0, 0, 255)) : r.Outline.Type = cdrOutlineType.cdrNoOutline
+                  ShapePanelTests.Click(50, 25)
+                  w.EqualSpacingAlongASingleSegmentToolStripMenuItem.PerformClick()
+                  Assert.Equal(cdrOutlineType.cdrNoOutline, r.Outline.Type)
               End Sub)
     End Sub
 End Class
