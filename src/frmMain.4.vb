@@ -307,7 +307,7 @@ Partial Public Class frmMain
                     ' Nodes.Item is 1-based, so the loop runs 1 to 4 and slot 0 of st_circle stays
                     ' empty. Each dot is centred on one corner node of the halved copy; for 100 x
                     ' 60 those corners are (25,15), (75,15), (25,45) and (75,45).
-                    st_circle(i) = VG.ActiveLayer.CreateEllipse2(node_circle.Curve.Nodes.Item(i).PositionX, node_circle.Curve.Nodes.Item(i).PositionY, chp2, 0, 90, 90)
+                    st_circle(i) = VG.ActiveLayer.CreateEllipse2(node_circle.Curve.Nodes.Item(i).PositionX, node_circle.Curve.Nodes.Item(i).PositionY, chp2 / 2, 0, 90, 90)
                     st_circle(i).Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
                     If env_col.R < 255 Or env_col.G < 255 Or env_col.B < 255 Then
                         st_circle(i).Outline.SetNoOutline()
@@ -367,7 +367,7 @@ Partial Public Class frmMain
 
                 env_col = btnColor.BackColor
                 For i As Integer = 1 To 4
-                    st_circle4r(i) = VG.ActiveLayer.CreateEllipse2(pltop4r.Curve.Nodes.Item(i).PositionX, pltop4r.Curve.Nodes.Item(i).PositionY, chp2, 0, 90, 90)
+                    st_circle4r(i) = VG.ActiveLayer.CreateEllipse2(pltop4r.Curve.Nodes.Item(i).PositionX, pltop4r.Curve.Nodes.Item(i).PositionY, chp2 / 2, 0, 90, 90)
                     st_circle4r(i).Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
                     If env_col.R < 255 Or env_col.G < 255 Or env_col.B < 255 Then
                         st_circle4r(i).Outline.SetNoOutline()
@@ -377,7 +377,7 @@ Partial Public Class frmMain
                 pltop4r.Delete()
                 ' A fifth dot goes at the centre of the rectangle, added after the four corner
                 ' dots and drawn with the colour read before the loop.
-                PL34r = VG.ActiveLayer.CreateEllipse2(msh5 / 2, hdt5 / 2, chp2, 0, 90, 90)
+                PL34r = VG.ActiveLayer.CreateEllipse2(msh5 / 2, hdt5 / 2, chp2 / 2, 0, 90, 90)
                 PL34r.Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
                 If env_col.R < 255 Or env_col.G < 255 Or env_col.B < 255 Then
                     PL34r.Outline.SetNoOutline()

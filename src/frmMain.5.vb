@@ -176,7 +176,7 @@ Partial Public Class frmMain
                     CrossClr.CopyAssign(aShape.Fill.UniformColor)
                 End If
                 If aShape.Fill.Type = CorelDRAW.cdrFillType.cdrNoFill And aShape.Outline.Type = CorelDRAW.cdrOutlineType.cdrOutline Then
-                    CrossClr = aShape.Outline.Color
+                    CrossClr.CopyAssign(aShape.Outline.Color)
                 End If
             End If
             Dim RotateAddedObject As Double

@@ -101,7 +101,7 @@ Partial Public Class frmMain
                 targetShape = selection.Shapes(shapeIndex)
                 If chkCustomLed.Checked AndAlso chkKeepColor.Checked Then
                     If targetShape.Fill.Type = cdrFillType.cdrUniformFill Then fillColor.CopyAssign(targetShape.Fill.UniformColor)
-                    If targetShape.Fill.Type = cdrFillType.cdrNoFill And targetShape.Outline.Type = cdrOutlineType.cdrOutline Then fillColor = targetShape.Outline.Color
+                    If targetShape.Fill.Type = cdrFillType.cdrNoFill And targetShape.Outline.Type = cdrOutlineType.cdrOutline Then fillColor.CopyAssign(targetShape.Outline.Color)
                 End If
                 angle = CDbl(nudAngle.Value)
                 ' The target is turned by 180 - angle, filled with an axis-aligned grid, and then

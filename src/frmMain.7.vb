@@ -170,7 +170,7 @@ Partial Public Class frmMain
                     End If
                     ' An unfilled shape with an outline lends its outline colour instead.
                     If shp.Fill.Type = 0 And shp.Outline.Type = 1 Then 'fillnone + outline=true
-                        color1 = shp.Outline.Color
+                        color1.CopyAssign(shp.Outline.Color)
                     End If
                 End If
             End If

@@ -29,6 +29,14 @@ Public Class FillTests
                   Assert.Equal({20.0, 100.0}, dots.Select(Function(s) Math.Round(s.CenterX, 3)))
                   Assert.All(dots, Sub(s) Assert.Equal(20, s.CenterY, 3))
                   Assert.All(dots, Sub(s) Assert.Equal(cdrOutlineType.cdrNoOutline, s.Outline.Type))
+                  ' The 4 and 5 LED modules' dots are as wide as the 2 LED module's (htt, 3 mm).
+                  For Each shape In {4, 5}
+                      Template(w, shape, "100 x 60")
+                      Dim more = a.z.ActiveShape.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.SizeWidth < 50).ToList()
+                      Assert.Equal(shape, more.Count)
+                      Assert.All(more, Sub(s) Assert.Equal(3, s.SizeWidth, 3))
+                  Next
+                  w.ch3.Checked = False
               End Sub)
     End Sub
 
@@ -75,6 +83,32 @@ Public Class FillTests
         ' The turned 100 x 60 target is 95 high inside its contour: 9 rows 10.44 apart, halved unregistered to rows 0
         ' to 4, which turn back into columns from 3 mm; the 60 x 40 one gets rows 0 to 2, 10.8 apart.
         Assert.Equal({3.0, 13.44, 23.89, 34.33, 44.78, 203.0, 213.8, 224.6}, copies.Select(Function(s) Math.Round(s.CenterX, 2)).Distinct().OrderBy(Function(x) x))
+    End Sub
+
+    <Fact>
+    Public Sub ClickedElementTakesEachTargetsColourAndLeavesTheTargetsAsTheyWere()
+        Dim w = Ui.Window()
+        Ui.NewDrawing()
+        Dim outlined As CorelDRAW.Shape = Nothing
+        Ui.Do(Sub()
+                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.ab = cdrUnit.cdrMillimeter
+                  w.ObjWidth.Value = 0 : w.ObjSpaceBetween.Value = 5 : w.ObjOffset.Value = 5
+                  w.txCross.Checked = True : w.txCrossClr.Checked = True
+                  a.z.ActiveLayer.CreateEllipse2(200, 200, 2.5).Fill.UniformColor.RGBAssign(0, 255, 0)
+                  outlined = a.z.ActiveLayer.CreateRectangle2(0, 100, 100, 60)
+                  outlined.Outline.Color.RGBAssign(255, 0, 0)
+                  a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 60).Fill.UniformColor.RGBAssign(0, 0, 255)
+                  outlined.AddToSelection()
+                  ShapePanelTests.Click(200, 200)
+                  w.GenObj.PerformClick()
+                  w.txCross.Checked = False : w.txCrossClr.Checked = False
+              End Sub)
+        ' The outlined target, walked first, lends its outline colour; the filled one then lends its fill.
+        Assert.Equal({255, 0, 0}, {outlined.Outline.Color.RGBRed, outlined.Outline.Color.RGBGreen, outlined.Outline.Color.RGBBlue})
+        Dim copies = a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name = "_ALONGPATH_" AndAlso s.CenterY < 150).ToList()
+        Assert.Contains(copies, Function(s) s.CenterY > 100 AndAlso s.Fill.UniformColor.RGBRed = 255)
+        Assert.Contains(copies, Function(s) s.CenterY < 60 AndAlso s.Fill.UniformColor.RGBBlue = 255)
+        Ui.NewDrawing()
     End Sub
 
     <Fact>

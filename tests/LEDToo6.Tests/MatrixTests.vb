@@ -64,6 +64,33 @@ Public Class MatrixTests
     End Sub
 
     <Fact>
+    Public Sub ClickedLedKeepsEachTargetsColourAndLeavesTheTargetsAsTheyWere()
+        Dim w = Ui.Window()
+        Ui.NewDrawing()
+        Dim outlined As Shape = Nothing
+        Ui.Do(Sub()
+                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.ab = cdrUnit.cdrMillimeter
+                  w.nudRowSpacing.Value = 5 : w.nudColumnSpacing.Value = 5 : w.nudContour.Value = 0
+                  w.nudAngle.Value = 0 : w.cboLayout.SelectedIndex = 0
+                  w.chkCustomLed.Checked = True : w.chkKeepColor.Checked = True
+                  a.z.ActiveLayer.CreateEllipse2(200, 200, 2.5).Fill.UniformColor.RGBAssign(0, 255, 0)
+                  outlined = a.z.ActiveLayer.CreateRectangle2(0, 100, 100, 60)
+                  outlined.Outline.Color.RGBAssign(255, 0, 0)
+                  a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 60).Fill.UniformColor.RGBAssign(0, 0, 255)
+                  outlined.AddToSelection()
+                  ShapePanelTests.Click(200, 200)
+                  w.MatrixToolStripMenuItem.PerformClick()
+                  w.chkCustomLed.Checked = False : w.chkKeepColor.Checked = False
+              End Sub)
+        ' The outlined target, walked first, lends its outline colour; the filled one then lends its fill.
+        Assert.Equal({255, 0, 0}, {outlined.Outline.Color.RGBRed, outlined.Outline.Color.RGBGreen, outlined.Outline.Color.RGBBlue})
+        Dim copies = a.z.ActiveLayer.Shapes.Cast(Of Shape).Where(Function(s) s.CenterY < 150 AndAlso s.SizeWidth < 10).ToList()
+        Assert.Contains(copies, Function(s) s.CenterY > 100 AndAlso s.Fill.UniformColor.RGBRed = 255)
+        Assert.Contains(copies, Function(s) s.CenterY < 60 AndAlso s.Fill.UniformColor.RGBBlue = 255)
+        Ui.NewDrawing()
+    End Sub
+
+    <Fact>
     Public Sub NothingSelectedOrAGroupOnlyWarns()
         Dim w = Ui.Window()
         Ui.NewDrawing()

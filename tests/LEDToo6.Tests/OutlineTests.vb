@@ -61,6 +61,33 @@ Public Class OutlineTests
     End Sub
 
     <Fact>
+    Public Sub ClickedMarkTakesEachPathsColourAndLeavesThePathsAsTheyWere()
+        Dim w = Ui.Window()
+        Ui.NewDrawing()
+        Dim outlined As CorelDRAW.Shape = Nothing
+        Ui.Do(Sub()
+                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.ab = cdrUnit.cdrMillimeter
+                  w.modClosed.Checked = True : w.modSelPoint.Checked = False : w.modRoute.Checked = False
+                  w.TextBox1.Value = 0 : w.TextBox2.Value = 10 : w.TextBox3.Value = 1 : w.SpinButton1.Value = 1
+                  w.modFinal.Checked = True : w.modOut.Checked = True
+                  a.z.ActiveLayer.CreateEllipse2(200, 200, 2.5).Fill.UniformColor.RGBAssign(0, 255, 0)
+                  outlined = a.z.ActiveLayer.CreateRectangle2(0, 100, 100, 50)
+                  outlined.Outline.Color.RGBAssign(255, 0, 0)
+                  a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 50).Fill.UniformColor.RGBAssign(0, 0, 255)
+                  outlined.AddToSelection()
+                  ShapePanelTests.Click(200, 200)
+                  w.btnGenerar.PerformClick()
+                  w.modFinal.Checked = False : w.modOut.Checked = False
+              End Sub)
+        ' The outlined path, walked first, lends its outline colour; the filled one then lends its fill.
+        Assert.Equal({255, 0, 0}, {outlined.Outline.Color.RGBRed, outlined.Outline.Color.RGBGreen, outlined.Outline.Color.RGBBlue})
+        Dim marks = a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.CenterY < 175 AndAlso s.SizeWidth < 10).ToList()
+        Assert.Contains(marks, Function(s) s.CenterY >= 100 AndAlso s.Fill.UniformColor.RGBRed = 255)
+        Assert.Contains(marks, Function(s) s.CenterY <= 50 AndAlso s.Fill.UniformColor.RGBBlue = 255)
+        Ui.NewDrawing()
+    End Sub
+
+    <Fact>
     Public Sub NothingSelectedAGroupOrABitmapOnlyWarn()
         Dim w = Ui.Window()
         Ui.NewDrawing()
