@@ -91,11 +91,11 @@ Partial Public Class frmMain
             MsgBox("Nie zaznaczono żadnego obiektu wyjściowego.", MsgBoxStyle.Exclamation)
             GoTo errTag
         End If
-        If vgapp.ActiveShape.Type = CorelDRAW.cdrShapeType.cdrGroupShape Then
+        If vgapp.ActiveShape.Type = CorelDRAW.cdrShapeType.cdrGroupShape Or vgapp.ActiveShape.Type = CorelDRAW.cdrShapeType.cdrBitmapShape Then
             MsgBox("Nie można użyć jako obiektu bitmapy.", MsgBoxStyle.Exclamation)
             GoTo errTag
         End If
-        If vgapp.ActiveShape.Type = CorelDRAW.cdrShapeType.cdrBitmapShape Then
+        If vgapp.ActiveShape.Type = CorelDRAW.cdrShapeType.cdrTextShape Then
             MsgBox("Ten kreator nie obsługuje tekstu. Przekonwertuj tekst na obiekt.", MsgBoxStyle.Exclamation)
             GoTo errTag
         End If
@@ -131,6 +131,7 @@ Partial Public Class frmMain
 
             'Interactive service
             WasntCanceled = vgapp.ActiveDocument.GetUserClick(XClick, YClick, CInt(ShiftState), 10, False, CType(2, CorelDRAW.cdrCursorShape)) <> 0
+            If WasntCanceled = False Then GoTo errTag
             CrossObj = vgapp.ActivePage.SelectShapesAtPoint(XClick, YClick)
             If vgapp.ActiveShape Is Nothing Then
                 MsgBox("Kliknij na ścieżce, wzdłuż której będzie rozłożony obiekt.", MsgBoxStyle.Exclamation + MsgBoxStyle.SystemModal)

@@ -75,6 +75,7 @@ Partial Public Class frmMain
                 MsgBox(h.bn(-1908636392), MsgBoxStyle.Information + MsgBoxStyle.SystemModal)
                 clicked = False
                 clicked = a.z.ActiveDocument.GetUserClick(clickX, clickY, shiftState, 10, False, cdrCursorShape.cdrCursorExtPick)
+                If clicked = False Then GoTo Exit_CreateLedMatrix
                 clickedShapes = a.z.ActivePage.SelectShapesAtPoint(clickX, clickY, False, -1)
                 If a.z.ActiveShape Is Nothing Then
                     MsgBox(h.bn(-1908636392), MsgBoxStyle.Exclamation + MsgBoxStyle.SystemModal)

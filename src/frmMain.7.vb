@@ -125,6 +125,7 @@ Partial Public Class frmMain
             Dim GrabLEDToo6 As Long
             Continued = False
             Continued = a.z.ActiveDocument.GetUserClick(xClick, yClick, GrabLEDToo6, 10, False, 2)
+            If Continued = False Then GoTo L1
             Dim clickShape As Shape
             clickShape = a.z.ActivePage.SelectShapesAtPoint(xClick, yClick, False)
             If a.z.ActiveShape Is Nothing Then
