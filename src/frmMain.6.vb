@@ -75,6 +75,7 @@ Partial Public Class frmMain
                 MsgBox(h.bn(-1908636392), MsgBoxStyle.Information + MsgBoxStyle.SystemModal)
                 clicked = False
                 clicked = a.z.ActiveDocument.GetUserClick(clickX, clickY, shiftState, 10, False, cdrCursorShape.cdrCursorExtPick)
+                If clicked = False Then GoTo Exit_CreateLedMatrix
                 clickedShapes = a.z.ActivePage.SelectShapesAtPoint(clickX, clickY, False, -1)
                 If a.z.ActiveShape Is Nothing Then
                     MsgBox(h.bn(-1908636392), MsgBoxStyle.Exclamation + MsgBoxStyle.SystemModal)
@@ -101,7 +102,7 @@ Partial Public Class frmMain
                 targetShape = selection.Shapes(shapeIndex)
                 If chkCustomLed.Checked AndAlso chkKeepColor.Checked Then
                     If targetShape.Fill.Type = cdrFillType.cdrUniformFill Then fillColor.CopyAssign(targetShape.Fill.UniformColor)
-                    If targetShape.Fill.Type = cdrFillType.cdrNoFill And targetShape.Outline.Type = cdrOutlineType.cdrOutline Then fillColor = targetShape.Outline.Color
+                    If targetShape.Fill.Type = cdrFillType.cdrNoFill And targetShape.Outline.Type = cdrOutlineType.cdrOutline Then fillColor.CopyAssign(targetShape.Outline.Color)
                 End If
                 angle = CDbl(nudAngle.Value)
                 ' The target is turned by 180 - angle, filled with an axis-aligned grid, and then

@@ -125,6 +125,7 @@ Partial Public Class frmMain
             Dim GrabLEDToo6 As Long
             Continued = False
             Continued = a.z.ActiveDocument.GetUserClick(xClick, yClick, GrabLEDToo6, 10, False, 2)
+            If Continued = False Then GoTo L1
             Dim clickShape As Shape
             clickShape = a.z.ActivePage.SelectShapesAtPoint(xClick, yClick, False)
             If a.z.ActiveShape Is Nothing Then
@@ -170,7 +171,7 @@ Partial Public Class frmMain
                     End If
                     ' An unfilled shape with an outline lends its outline colour instead.
                     If shp.Fill.Type = 0 And shp.Outline.Type = 1 Then 'fillnone + outline=true
-                        color1 = shp.Outline.Color
+                        color1.CopyAssign(shp.Outline.Color)
                     End If
                 End If
             End If
