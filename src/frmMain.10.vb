@@ -82,11 +82,10 @@ Partial Public Class frmMain
                                     If MyIntersections.Count > 0 Then
                                         If NoFill = False Then MyOutline.Fill.UniformColor.CopyAssign(SourceColor)
                                         MyFilteredRange.Add(MyOutline)
+                                        ' This exits at the first subpath of MyOutline that crosses,
+                                        ' so every subpath of MyOutline is tested until one does.
+                                        Exit For
                                     End If
-                                    ' This exits after the first subpath of MyOutline, so for each
-                                    ' subpath of the active shape only MyOutline's first subpath
-                                    ' is tested.
-                                    Exit For
                                 Next
                             Next
                         Else
@@ -102,8 +101,8 @@ Partial Public Class frmMain
                                     If MyIntersections.Count > 0 Then
                                         If NoFill = False Then MyOutline.Fill.UniformColor.CopyAssign(SourceColor)
                                         MyFilteredRange.Add(MyOutline)
+                                        Exit For
                                     End If
-                                    Exit For
                                 Next
                             Next
                         End If
@@ -195,6 +194,7 @@ Stopped:
         Dim AngleOut As Double
         Dim Start_x, Start_y, End_x, End_y As Double
         UserDoneSearching = ActDoc.GetUserClick(xOut, yOut, KeyCode, 100, False, CType(396, CorelDRAW.cdrCursorShape))
+        If Not UserDoneSearching Then GoTo Err_GetSubPathSearchSpeedToolStripMenuItem_Click
         MySelection = MainApplication.ActiveDocument.ActivePage.SelectShapesAtPoint(xOut, yOut, False)
 
         For Each CurrenShape In MySelection.Shapes
@@ -244,6 +244,7 @@ Err_GetSubPathSearchSpeedToolStripMenuItem_Click:
         Dim AngleOut As Double
         Dim Start_x, Start_y, End_x, End_y As Double
         UserDoneSearching = ActDoc.GetUserClick(xOut, yOut, KeyCode, 100, False, CType(396, CorelDRAW.cdrCursorShape))
+        If Not UserDoneSearching Then GoTo Err_GetSubPathSearchSpeedToolStripMenuItem_Click
 
         MySelection = MainApplication.ActiveDocument.ActivePage.SelectShapesAtPoint(xOut, yOut, False)
 

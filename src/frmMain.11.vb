@@ -192,6 +192,7 @@ Partial Public Class frmMain
                 MsgBox(strings.messText(34), MsgBoxStyle.SystemModal Or MsgBoxStyle.Information)
                 Dim TwoClick As Boolean = False
                 TwoClick = corelApp.ActiveDocument.GetUserClick(leftX, leftY, fPoint, 10, False, CorelDRAW.cdrCursorShape.cdrCursorPick)
+                If Not TwoClick Then GoTo Sprung1
                 Dim mShape As CorelDRAW.Shape = corelApp.ActivePage.SelectShapesAtPoint(leftX, leftY, False)
                 If mShape.Shapes.Count = 0 Then
                     MsgBox(strings.messText(34), MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.SystemModal)
@@ -218,7 +219,7 @@ Partial Public Class frmMain
                 If rbSel.Checked AndAlso chk_Farbe.Checked Then
                     If theshape2.Fill.Type = CorelDRAW.cdrFillType.cdrUniformFill Then mColor.CopyAssign(theshape2.Fill.UniformColor)
                     If theshape2.Fill.Type = CorelDRAW.cdrFillType.cdrNoFill And theshape2.Outline.Type = CorelDRAW.cdrOutlineType.cdrOutline Then
-                        mColor = theshape2.Outline.Color
+                        mColor.CopyAssign(theshape2.Outline.Color)
                     End If
                 End If
                 If chk_split.Checked Then
@@ -275,10 +276,10 @@ Partial Public Class frmMain
             End If
         End If
         mainShape.OrderToBack()
-        selectedShape.Delete()
+        If selectedShape IsNot Nothing Then selectedShape.Delete()
         GoTo Sprung1
 Err1:
-
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, Me.Text)
 Sprung1:
         Stopped()
     End Sub

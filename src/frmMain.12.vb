@@ -62,6 +62,7 @@ Partial Public Class frmMain
             If Not chkRotationCenter.Checked Then
                 clicked = False
                 clicked = a.z.ActiveDocument.GetUserClick(centerX, centerY, CInt(shiftState), 1000, False, 396)
+                If Not clicked Then GoTo StopError
             Else
                 centerX = baseShape.RotationCenterX
                 centerY = baseShape.RotationCenterY
@@ -78,6 +79,7 @@ Partial Public Class frmMain
                 MsgBox(h.bn(-1908636392), MsgBoxStyle.OkOnly)
                 picked = False
                 picked = a.z.ActiveDocument.GetUserClick(pickX, pickY, CInt(shiftState), 10, False, 2)
+                If Not picked Then GoTo StopError
                 pickedShapes = a.z.ActivePage.SelectShapesAtPoint(pickX, pickY)
                 If (a.z.ActiveShape Is Nothing) Then
                     MsgBox(h.bn(-1908636392), MsgBoxStyle.OkOnly)
@@ -145,7 +147,7 @@ Partial Public Class frmMain
                     ' The module takes the outline's uniform fill colour. An outline with no
                     ' fill gives its pen colour instead.
                     If (baseShape.Fill.Type = cdrFillType.cdrUniformFill) Then fillColor.CopyAssign(baseShape.Fill.UniformColor)
-                    If (baseShape.Fill.Type = cdrFillType.cdrNoFill) And (baseShape.Outline.Type = cdrOutlineType.cdrOutline) Then fillColor = baseShape.Outline.Color
+                    If (baseShape.Fill.Type = cdrFillType.cdrNoFill) And (baseShape.Outline.Type = cdrOutlineType.cdrOutline) Then fillColor.CopyAssign(baseShape.Outline.Color)
                 End If
             End If
             For Each pathShape In selRange.Shapes
