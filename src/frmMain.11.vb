@@ -195,7 +195,7 @@ Partial Public Class frmMain
                 If Not TwoClick Then GoTo Sprung1
                 Dim mShape As CorelDRAW.Shape = corelApp.ActivePage.SelectShapesAtPoint(leftX, leftY, False)
                 If mShape.Shapes.Count = 0 Then
-                    MsgBox(strings.messText(34), MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.SystemModal)
+                    MsgBox(strings.messText(34), MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal)
                     GoTo Sprung1
                 Else
                     ' Several shapes found at the click point are grouped into one module.
