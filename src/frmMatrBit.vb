@@ -671,10 +671,10 @@ ResetTools:
         ' Ds is the distance from the first to the last column position. LeftOffsDiv centres that
         ' span in the artwork width, e.g. (100 - 90) / 2 = 5.
         Dim Ds As Double = (NudPdx + rSx) * (LftOffs - 1)
-        ' Document spans are mapped to preview pixels at 180 pixels per XM. With Ds 90 and XM 100,
-        ' Cr is 162 pixels, rBitmapOffsetX is (210 - 162) / 2 = 24, and MeshOffsetY is 162 / 9 =
-        ' 18 pixels between sampled columns.
-        Dim Cr As Double = Ds * 180 / XM
+        ' Document spans are mapped to preview pixels at RasterWidth pixels per XM. With Ds 90 and
+        ' XM 100, Cr is 189 pixels, rBitmapOffsetX is (210 - 189) / 2 = 10, and MeshOffsetY is
+        ' 189 / 9 = 21 pixels between sampled columns.
+        Dim Cr As Double = Ds * RasterWidth / XM
         LeftOffsDiv = (XM - Ds) / 2
         rBitmapOffsetX = CInt((RasterWidth - Cr) / 2)
         MeshOffsetY = If(LftOffs > 1, Cr / (LftOffs - 1), 0)
@@ -685,8 +685,8 @@ ResetTools:
         If ComboBox1.SelectedIndex = 0 Then
             TpOffs = CInt(Fix((YM - rSy) / (NudPdy + rSy)) + 1)
             Ph = (NudPdy + rSy) * (TpOffs - 1)
-            Ch = CInt(Ph * 180 / XM)
-            TopOffsWidthDiv = Ch / (TpOffs - 1)
+            Ch = CInt(Ph * RasterWidth / XM)
+            TopOffsWidthDiv = If(TpOffs > 1, Ch / (TpOffs - 1), 0)
         End If
         Dim rShiftPx As Integer
         If ComboBox1.SelectedIndex = 1 Then
@@ -696,9 +696,9 @@ ResetTools:
             rBitmapWidthOffset = rSy + NudPdy - (rSy + NudPdx) * Math.Tan(Dop) / 2
             TpOffs = CInt(Fix((YM - rSy) / (NudPdy + rSy - rBitmapWidthOffset)) + 1)
             Ph = (NudPdy + rSy - rBitmapWidthOffset) * (TpOffs - 1)
-            rShiftPx = CInt(rBitmapWidthOffset * 180 / XM)
-            Ch = CInt(Ph * 180 / XM)
-            TopOffsWidthDiv = Ch / (TpOffs - 1)
+            rShiftPx = CInt(rBitmapWidthOffset * RasterWidth / XM)
+            Ch = CInt(Ph * RasterWidth / XM)
+            TopOffsWidthDiv = If(TpOffs > 1, Ch / (TpOffs - 1), 0)
         End If
 
         ' Rows are centred the same way as columns. The vertical pixel scale also divides by XM,

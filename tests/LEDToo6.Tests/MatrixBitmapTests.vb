@@ -27,14 +27,14 @@ Public Class MatrixBitmapTests
     End Sub
 
     ''' <summary>A red and a blue 50 mm square side by side, selected, and a 5 mm black dot at (150, 25) to pick.</summary>
-    Private Shared Sub Drawing(Optional ByVal width As Double = 50)
+    Private Shared Sub Drawing(Optional ByVal width As Double = 50, Optional ByVal blueWidth As Double = 0)
         Ui.NewDrawing()
         Ui.Do(Sub()
                   a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
                   a.z.ActiveLayer.CreateEllipse2(150, 25, 2.5).Fill.UniformColor.RGBAssign(0, 0, 0)
                   Dim red = a.z.ActiveLayer.CreateRectangle2(0, 0, width, 50)
                   red.Fill.UniformColor.RGBAssign(255, 0, 0)
-                  Dim blue = a.z.ActiveLayer.CreateRectangle2(width, 0, width, 50)
+                  Dim blue = a.z.ActiveLayer.CreateRectangle2(width, 0, If(blueWidth = 0, width, blueWidth), 50)
                   blue.Fill.UniformColor.RGBAssign(0, 0, 255)
                   red.AddToSelection()
               End Sub)
@@ -105,6 +105,22 @@ Public Class MatrixBitmapTests
         Assert.All(made, Sub(s) Assert.InRange(s.CenterX, 0, 50))
         Assert.All(made, Sub(s) Assert.InRange(s.CenterY, 25, 50))
         Assert.All(made, Sub(s) Assert.Equal(255, s.Fill.UniformColor.RGBRed))
+        Ui.NewDrawing()
+        RemoveExports()
+    End Sub
+
+    <Fact>
+    Public Sub EachDotTakesThePixelUnderItsCentre()
+        Drawing(10, 90)
+        ShapePanelTests.Click(150, 25)
+        InWindow(Sub(f)
+                     f.Button1.PerformClick()
+                     f.Button3.PerformClick()
+                 End Sub)
+        ' 20 columns of 5 mm by 5 rows: the two columns on the 10 mm red strip are red, the rest blue.
+        Dim made = Dots()
+        Assert.Equal(100, made.Count)
+        Assert.All(made, Sub(s) Assert.Equal(If(s.CenterX < 10, 255, 0), s.Fill.UniformColor.RGBRed))
         Ui.NewDrawing()
         RemoveExports()
     End Sub
