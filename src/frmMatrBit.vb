@@ -54,7 +54,7 @@ Public Class frmMatrBit
     Dim prevPoint As Point? = Nothing
     Dim Bdeltax, BdeltaY As Double
 
-    Private Declare Function GetAsyncKeyState Lib "user32" (ByVal vkey As Long) As Integer
+    Private Declare Function GetAsyncKeyState Lib "user32" (ByVal vkey As Integer) As Integer
 
     Public Sub New()
         InitializeComponent()
@@ -94,6 +94,7 @@ Public Class frmMatrBit
         End If
         Dim myImg As New Bitmap(bmp, m_Width, m_Height)
         grf = Graphics.FromImage(myImg)
+        grf.Dispose()
         ResizeBitMap = myImg
     End Function
 
@@ -210,8 +211,8 @@ Public Class frmMatrBit
             Bcol = bm.GetPixel(e.X, e.Y)
             sensit = TrackBar1.Value
             Dim mycol As System.Drawing.Color
-            For y As Integer = 1 To CInt(RasterHeight - 1) Step 1
-                For x As Integer = 1 To CInt(RasterWidth - 1) Step 1
+            For y As Integer = 0 To CInt(RasterHeight - 1) Step 1
+                For x As Integer = 0 To CInt(RasterWidth - 1) Step 1
                     mycol = bm.GetPixel(x, y)
                     ' Widening to Long keeps the channel differences signed. The root is rounded
                     ' to a whole number before the compare.
@@ -237,8 +238,8 @@ Public Class frmMatrBit
             Bcol = bm3.GetPixel(e.X, e.Y)
             sensit = TrackBar1.Value
 
-            For y As Integer = 1 To RasterHeight - 1 Step 1
-                For x As Integer = 1 To RasterWidth - 1 Step 1
+            For y As Integer = 0 To RasterHeight - 1 Step 1
+                For x As Integer = 0 To RasterWidth - 1 Step 1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
                         Continue For
@@ -251,8 +252,8 @@ Public Class frmMatrBit
                 Next x
             Next y
 
-            For y As Integer = 1 To RasterHeight - 1 Step 1
-                For x As Integer = RasterWidth - 1 To 1 Step -1
+            For y As Integer = 0 To RasterHeight - 1 Step 1
+                For x As Integer = RasterWidth - 1 To 0 Step -1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
                         Continue For
@@ -266,8 +267,8 @@ Public Class frmMatrBit
             Next y
 
 
-            For x As Integer = 1 To RasterWidth - 1 Step 1
-                For y As Integer = 1 To RasterHeight - 1 Step 1
+            For x As Integer = 0 To RasterWidth - 1 Step 1
+                For y As Integer = 0 To RasterHeight - 1 Step 1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
                         Continue For
@@ -280,8 +281,8 @@ Public Class frmMatrBit
                 Next y
             Next x
 
-            For x As Integer = 1 To RasterWidth - 1 Step +1
-                For y As Integer = RasterHeight - 1 To 1 Step -1
+            For x As Integer = 0 To RasterWidth - 1 Step +1
+                For y As Integer = RasterHeight - 1 To 0 Step -1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
                         Continue For
@@ -324,10 +325,12 @@ ResetTools:
                     eraseBrush = New SolidBrush(BkIm)
                     ' The disc is centred on the cursor: size 6 at (50,50) starts at (47,47).
                     g.FillEllipse(eraseBrush, CInt(e.X - brushSize / 2), CInt(e.Y - brushSize / 2), brushSize, brushSize)
+                    eraseBrush.Dispose()
                 End If
                 If Begerase Then
                     paintBrush = New SolidBrush(BkCol)
                     g.FillEllipse(paintBrush, CInt(e.X - brushSize / 2), CInt(e.Y - brushSize / 2), brushSize, brushSize)
+                    paintBrush.Dispose()
                 End If
             End Using
             PictureBox9.Invalidate()
@@ -466,7 +469,11 @@ ResetTools:
         sr = CorelApp.ActiveDocument.ExportBitmap(MyClassName, cdrFilter.cdrBMP, cdrExportRange.cdrSelection, cdrImageType.cdrPalettedImage, RasterWidth, RasterHeight, 96, 96, cdrAntiAliasingType.cdrNoAntiAliasing, False, False, False, False, cdrCompressionType.cdrCompressionNone, optSpt, Nothing)
         sr.Finish()
 
-        dummy = New System.Drawing.Bitmap(MyClassName)
+        ' A copy of the export is kept, so the file is released and removed.
+        Using exported As New System.Drawing.Bitmap(MyClassName)
+            dummy = New System.Drawing.Bitmap(exported)
+        End Using
+        IO.File.Delete(MyClassName)
 
         ' BkIm is the value that marks a pixel as empty for the tools and for Button3.
         BkIm = Panel1.BackColor
@@ -616,7 +623,7 @@ ResetTools:
         Dim Ch, TpOffs As Integer
 
         ' Any runtime error jumps to OutMy, so the cleanup there runs after success and after
-        ' failure alike.
+        ' failure alike; a failure is shown there.
         On Error GoTo OutMy
 
         CorelApp.ActiveDocument.Unit = myUnits
@@ -852,6 +859,7 @@ ResetTools:
         If CheckBox1.Checked Then SR.Delete()
 
 OutMy:
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, Text)
         If CorelApp.Documents.Count > 0 Then
             CorelApp.ActiveDocument.EndCommandGroup()
         End If

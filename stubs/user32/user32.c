@@ -1,11 +1,11 @@
 /* Stand-in for the Windows user32 call GetAsyncKeyState, the one user32 function the program calls
    (frmMatrBit's colour sampler). Mono loads it as libuser32.so beside LEDToo6.exe. It answers from the
    X server: mouse buttons (VK_LBUTTON 1, VK_RBUTTON 2, VK_MBUTTON 4) from XQueryPointer's button mask,
-   other keys from XQueryKeymap; 0x8000 when down, 0 when up or unknown. vkey is VB's Long (64-bit). */
+   other keys from XQueryKeymap; 0x8000 when down, 0 when up or unknown. vkey is an int, as in Windows. */
 #include <X11/Xlib.h>
 #include <X11/keysym.h>
 
-int GetAsyncKeyState(long vkey) {
+int GetAsyncKeyState(int vkey) {
     static Display *d;
     if (!d && !(d = XOpenDisplay(NULL))) return 0;
     if (vkey == 1 || vkey == 2 || vkey == 4) {
