@@ -211,8 +211,8 @@ Public Class frmMatrBit
             Bcol = bm.GetPixel(e.X, e.Y)
             sensit = TrackBar1.Value
             Dim mycol As System.Drawing.Color
-            For y As Integer = 0 To CInt(RasterHeight - 1) Step 1
-                For x As Integer = 0 To CInt(RasterWidth - 1) Step 1
+            For y As Integer = 0 To CInt(bm.Height - 1) Step 1
+                For x As Integer = 0 To CInt(bm.Width - 1) Step 1
                     mycol = bm.GetPixel(x, y)
                     ' Widening to Long keeps the channel differences signed. The root is rounded
                     ' to a whole number before the compare.
@@ -238,8 +238,8 @@ Public Class frmMatrBit
             Bcol = bm3.GetPixel(e.X, e.Y)
             sensit = TrackBar1.Value
 
-            For y As Integer = 0 To RasterHeight - 1 Step 1
-                For x As Integer = 0 To RasterWidth - 1 Step 1
+            For y As Integer = 0 To bm3.Height - 1 Step 1
+                For x As Integer = 0 To bm3.Width - 1 Step 1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
                         Continue For
@@ -252,8 +252,8 @@ Public Class frmMatrBit
                 Next x
             Next y
 
-            For y As Integer = 0 To RasterHeight - 1 Step 1
-                For x As Integer = RasterWidth - 1 To 0 Step -1
+            For y As Integer = 0 To bm3.Height - 1 Step 1
+                For x As Integer = bm3.Width - 1 To 0 Step -1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
                         Continue For
@@ -267,8 +267,8 @@ Public Class frmMatrBit
             Next y
 
 
-            For x As Integer = 0 To RasterWidth - 1 Step 1
-                For y As Integer = 0 To RasterHeight - 1 Step 1
+            For x As Integer = 0 To bm3.Width - 1 Step 1
+                For y As Integer = 0 To bm3.Height - 1 Step 1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
                         Continue For
@@ -281,8 +281,8 @@ Public Class frmMatrBit
                 Next y
             Next x
 
-            For x As Integer = 0 To RasterWidth - 1 Step +1
-                For y As Integer = RasterHeight - 1 To 0 Step -1
+            For x As Integer = 0 To bm3.Width - 1 Step +1
+                For y As Integer = bm3.Height - 1 To 0 Step -1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
                         Continue For
@@ -678,12 +678,12 @@ ResetTools:
         ' Ds is the distance from the first to the last column position. LeftOffsDiv centres that
         ' span in the artwork width, e.g. (100 - 90) / 2 = 5.
         Dim Ds As Double = (NudPdx + rSx) * (LftOffs - 1)
-        ' Document spans are mapped to preview pixels at RasterWidth pixels per XM. With Ds 90 and
-        ' XM 100, Cr is 189 pixels, rBitmapOffsetX is (210 - 189) / 2 = 10, and MeshOffsetY is
-        ' 189 / 9 = 21 pixels between sampled columns.
-        Dim Cr As Double = Ds * RasterWidth / XM
+        ' Document spans are mapped to preview pixels at the preview's width in pixels per XM. With
+        ' Ds 90 and XM 100 on the 210-pixel preview, Cr is 189 pixels, rBitmapOffsetX is
+        ' (210 - 189) / 2 = 10, and MeshOffsetY is 189 / 9 = 21 pixels between sampled columns.
+        Dim Cr As Double = Ds * BitM.Width / XM
         LeftOffsDiv = (XM - Ds) / 2
-        rBitmapOffsetX = CInt((RasterWidth - Cr) / 2)
+        rBitmapOffsetX = CInt((BitM.Width - Cr) / 2)
         MeshOffsetY = If(LftOffs > 1, Cr / (LftOffs - 1), 0)
         If rBitmapOffsetX < 0 Then rBitmapOffsetX = 0
         ' Sixty degrees in radians; its tangent is about 1.732.
@@ -692,7 +692,7 @@ ResetTools:
         If ComboBox1.SelectedIndex = 0 Then
             TpOffs = CInt(Fix((YM - rSy) / (NudPdy + rSy)) + 1)
             Ph = (NudPdy + rSy) * (TpOffs - 1)
-            Ch = CInt(Ph * RasterWidth / XM)
+            Ch = CInt(Ph * BitM.Width / XM)
             TopOffsWidthDiv = If(TpOffs > 1, Ch / (TpOffs - 1), 0)
         End If
         Dim rShiftPx As Integer
@@ -703,15 +703,15 @@ ResetTools:
             rBitmapWidthOffset = rSy + NudPdy - (rSy + NudPdx) * Math.Tan(Dop) / 2
             TpOffs = CInt(Fix((YM - rSy) / (NudPdy + rSy - rBitmapWidthOffset)) + 1)
             Ph = (NudPdy + rSy - rBitmapWidthOffset) * (TpOffs - 1)
-            rShiftPx = CInt(rBitmapWidthOffset * RasterWidth / XM)
-            Ch = CInt(Ph * RasterWidth / XM)
+            rShiftPx = CInt(rBitmapWidthOffset * BitM.Width / XM)
+            Ch = CInt(Ph * BitM.Width / XM)
             TopOffsWidthDiv = If(TpOffs > 1, Ch / (TpOffs - 1), 0)
         End If
 
         ' Rows are centred the same way as columns. The vertical pixel scale also divides by XM,
         ' so preview pixels map to square document steps.
         TopOffsDiv = (YM - Ph) / 2
-        rBitmapOffsetY = CInt((RasterHeight - Ch) / 2)
+        rBitmapOffsetY = CInt((BitM.Height - Ch) / 2)
         If rBitmapOffsetY < 0 Then rBitmapOffsetY = 0
 
         Me.Cursor = Cursors.WaitCursor
@@ -741,9 +741,9 @@ ResetTools:
 
                 If ComboBox1.SelectedIndex = 0 Then
                     PixX = CInt(rBitmapOffsetX + MeshOffsetY * PrHor)
-                    If PixX >= RasterWidth Then PixX = RasterWidth - 1
+                    If PixX >= BitM.Width Then PixX = BitM.Width - 1
                     PixY = CInt(rBitmapOffsetY + TopOffsWidthDiv * PRND)
-                    If PixY >= RasterHeight Then PixY = RasterHeight - 1
+                    If PixY >= BitM.Height Then PixY = BitM.Height - 1
 
                     PixColor = BitM.GetPixel(PixX, PixY)
                     Alph = PixColor.A
@@ -805,9 +805,9 @@ ResetTools:
                         PixShift = CInt(MeshOffsetY / 2)
                     End If
                     PixX = CInt(rBitmapOffsetX + PixShift + MeshOffsetY * PrHor)
-                    If PixX >= RasterWidth Then PixX = RasterWidth - 1
+                    If PixX >= BitM.Width Then PixX = BitM.Width - 1
                     PixY = CInt(rBitmapOffsetY + TopOffsWidthDiv * PRND)
-                    If PixY >= RasterHeight Then PixY = RasterHeight - 1
+                    If PixY >= BitM.Height Then PixY = BitM.Height - 1
 
                     PixColor = BitM.GetPixel(PixX, PixY)
                     Alph = PixColor.A

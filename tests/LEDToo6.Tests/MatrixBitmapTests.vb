@@ -111,16 +111,24 @@ Public Class MatrixBitmapTests
 
     <Fact>
     Public Sub EachDotTakesThePixelUnderItsCentre()
-        Drawing(10, 90)
-        ShapePanelTests.Click(150, 25)
-        InWindow(Sub(f)
-                     f.Button1.PerformClick()
-                     f.Button3.PerformClick()
-                 End Sub)
-        ' 20 columns of 5 mm by 5 rows: the two columns on the 10 mm red strip are red, the rest blue.
-        Dim made = Dots()
-        Assert.Equal(100, made.Count)
-        Assert.All(made, Sub(s) Assert.Equal(If(s.CenterX < 10, 255, 0), s.Fill.UniformColor.RGBRed))
+        ' 20 columns of 5 mm by 5 rows: the two columns on the 10 mm blue strip are blue, the rest red.
+        ' On the zoomed preview the blue strip, right of the first 210 pixels, is marked empty.
+        For Each zoom In {False, True}
+            Drawing(90, 10)
+            ShapePanelTests.Click(150, 25)
+            InWindow(Sub(f)
+                         If zoom Then
+                             f.Button11.PerformClick()
+                             f.Button2.PerformClick()
+                             Press(f.PictureBox9, 240, 60)
+                         End If
+                         f.Button1.PerformClick()
+                         f.Button3.PerformClick()
+                     End Sub)
+            Dim made = Dots()
+            Assert.Equal(If(zoom, 90, 100), made.Count)
+            Assert.All(made, Sub(s) Assert.Equal(If(s.CenterX < 90, 255, 0), s.Fill.UniformColor.RGBRed))
+        Next
         Ui.NewDrawing()
         RemoveExports()
     End Sub
