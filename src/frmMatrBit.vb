@@ -54,7 +54,7 @@ Public Class frmMatrBit
     Dim prevPoint As Point? = Nothing
     Dim Bdeltax, BdeltaY As Double
 
-    Private Declare Function GetAsyncKeyState Lib "user32" (ByVal vkey As Long) As Integer
+    Private Declare Function GetAsyncKeyState Lib "user32" (ByVal vkey As Integer) As Integer
 
     Public Sub New()
         InitializeComponent()
@@ -94,6 +94,7 @@ Public Class frmMatrBit
         End If
         Dim myImg As New Bitmap(bmp, m_Width, m_Height)
         grf = Graphics.FromImage(myImg)
+        grf.Dispose()
         ResizeBitMap = myImg
     End Function
 
@@ -210,8 +211,8 @@ Public Class frmMatrBit
             Bcol = bm.GetPixel(e.X, e.Y)
             sensit = TrackBar1.Value
             Dim mycol As System.Drawing.Color
-            For y As Integer = 1 To CInt(RasterHeight - 1) Step 1
-                For x As Integer = 1 To CInt(RasterWidth - 1) Step 1
+            For y As Integer = 0 To CInt(bm.Height - 1) Step 1
+                For x As Integer = 0 To CInt(bm.Width - 1) Step 1
                     mycol = bm.GetPixel(x, y)
                     ' Widening to Long keeps the channel differences signed. The root is rounded
                     ' to a whole number before the compare.
@@ -237,8 +238,8 @@ Public Class frmMatrBit
             Bcol = bm3.GetPixel(e.X, e.Y)
             sensit = TrackBar1.Value
 
-            For y As Integer = 1 To RasterHeight - 1 Step 1
-                For x As Integer = 1 To RasterWidth - 1 Step 1
+            For y As Integer = 0 To bm3.Height - 1 Step 1
+                For x As Integer = 0 To bm3.Width - 1 Step 1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
                         Continue For
@@ -251,8 +252,8 @@ Public Class frmMatrBit
                 Next x
             Next y
 
-            For y As Integer = 1 To RasterHeight - 1 Step 1
-                For x As Integer = RasterWidth - 1 To 1 Step -1
+            For y As Integer = 0 To bm3.Height - 1 Step 1
+                For x As Integer = bm3.Width - 1 To 0 Step -1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
                         Continue For
@@ -266,8 +267,8 @@ Public Class frmMatrBit
             Next y
 
 
-            For x As Integer = 1 To RasterWidth - 1 Step 1
-                For y As Integer = 1 To RasterHeight - 1 Step 1
+            For x As Integer = 0 To bm3.Width - 1 Step 1
+                For y As Integer = 0 To bm3.Height - 1 Step 1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
                         Continue For
@@ -280,8 +281,8 @@ Public Class frmMatrBit
                 Next y
             Next x
 
-            For x As Integer = 1 To RasterWidth - 1 Step +1
-                For y As Integer = RasterHeight - 1 To 1 Step -1
+            For x As Integer = 0 To bm3.Width - 1 Step +1
+                For y As Integer = bm3.Height - 1 To 0 Step -1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
                         Continue For
@@ -324,10 +325,12 @@ ResetTools:
                     eraseBrush = New SolidBrush(BkIm)
                     ' The disc is centred on the cursor: size 6 at (50,50) starts at (47,47).
                     g.FillEllipse(eraseBrush, CInt(e.X - brushSize / 2), CInt(e.Y - brushSize / 2), brushSize, brushSize)
+                    eraseBrush.Dispose()
                 End If
                 If Begerase Then
                     paintBrush = New SolidBrush(BkCol)
                     g.FillEllipse(paintBrush, CInt(e.X - brushSize / 2), CInt(e.Y - brushSize / 2), brushSize, brushSize)
+                    paintBrush.Dispose()
                 End If
             End Using
             PictureBox9.Invalidate()
@@ -466,7 +469,11 @@ ResetTools:
         sr = CorelApp.ActiveDocument.ExportBitmap(MyClassName, cdrFilter.cdrBMP, cdrExportRange.cdrSelection, cdrImageType.cdrPalettedImage, RasterWidth, RasterHeight, 96, 96, cdrAntiAliasingType.cdrNoAntiAliasing, False, False, False, False, cdrCompressionType.cdrCompressionNone, optSpt, Nothing)
         sr.Finish()
 
-        dummy = New System.Drawing.Bitmap(MyClassName)
+        ' A copy of the export is kept, so the file is released and removed.
+        Using exported As New System.Drawing.Bitmap(MyClassName)
+            dummy = New System.Drawing.Bitmap(exported)
+        End Using
+        IO.File.Delete(MyClassName)
 
         ' BkIm is the value that marks a pixel as empty for the tools and for Button3.
         BkIm = Panel1.BackColor
@@ -616,7 +623,7 @@ ResetTools:
         Dim Ch, TpOffs As Integer
 
         ' Any runtime error jumps to OutMy, so the cleanup there runs after success and after
-        ' failure alike.
+        ' failure alike; a failure is shown there.
         On Error GoTo OutMy
 
         CorelApp.ActiveDocument.Unit = myUnits
@@ -671,12 +678,12 @@ ResetTools:
         ' Ds is the distance from the first to the last column position. LeftOffsDiv centres that
         ' span in the artwork width, e.g. (100 - 90) / 2 = 5.
         Dim Ds As Double = (NudPdx + rSx) * (LftOffs - 1)
-        ' Document spans are mapped to preview pixels at 180 pixels per XM. With Ds 90 and XM 100,
-        ' Cr is 162 pixels, rBitmapOffsetX is (210 - 162) / 2 = 24, and MeshOffsetY is 162 / 9 =
-        ' 18 pixels between sampled columns.
-        Dim Cr As Double = Ds * 180 / XM
+        ' Document spans are mapped to preview pixels at the preview's width in pixels per XM. With
+        ' Ds 90 and XM 100 on the 210-pixel preview, Cr is 189 pixels, rBitmapOffsetX is
+        ' (210 - 189) / 2 = 10, and MeshOffsetY is 189 / 9 = 21 pixels between sampled columns.
+        Dim Cr As Double = Ds * BitM.Width / XM
         LeftOffsDiv = (XM - Ds) / 2
-        rBitmapOffsetX = CInt((RasterWidth - Cr) / 2)
+        rBitmapOffsetX = CInt((BitM.Width - Cr) / 2)
         MeshOffsetY = If(LftOffs > 1, Cr / (LftOffs - 1), 0)
         If rBitmapOffsetX < 0 Then rBitmapOffsetX = 0
         ' Sixty degrees in radians; its tangent is about 1.732.
@@ -685,8 +692,8 @@ ResetTools:
         If ComboBox1.SelectedIndex = 0 Then
             TpOffs = CInt(Fix((YM - rSy) / (NudPdy + rSy)) + 1)
             Ph = (NudPdy + rSy) * (TpOffs - 1)
-            Ch = CInt(Ph * 180 / XM)
-            TopOffsWidthDiv = Ch / (TpOffs - 1)
+            Ch = CInt(Ph * BitM.Width / XM)
+            TopOffsWidthDiv = If(TpOffs > 1, Ch / (TpOffs - 1), 0)
         End If
         Dim rShiftPx As Integer
         If ComboBox1.SelectedIndex = 1 Then
@@ -696,15 +703,15 @@ ResetTools:
             rBitmapWidthOffset = rSy + NudPdy - (rSy + NudPdx) * Math.Tan(Dop) / 2
             TpOffs = CInt(Fix((YM - rSy) / (NudPdy + rSy - rBitmapWidthOffset)) + 1)
             Ph = (NudPdy + rSy - rBitmapWidthOffset) * (TpOffs - 1)
-            rShiftPx = CInt(rBitmapWidthOffset * 180 / XM)
-            Ch = CInt(Ph * 180 / XM)
-            TopOffsWidthDiv = Ch / (TpOffs - 1)
+            rShiftPx = CInt(rBitmapWidthOffset * BitM.Width / XM)
+            Ch = CInt(Ph * BitM.Width / XM)
+            TopOffsWidthDiv = If(TpOffs > 1, Ch / (TpOffs - 1), 0)
         End If
 
         ' Rows are centred the same way as columns. The vertical pixel scale also divides by XM,
         ' so preview pixels map to square document steps.
         TopOffsDiv = (YM - Ph) / 2
-        rBitmapOffsetY = CInt((RasterHeight - Ch) / 2)
+        rBitmapOffsetY = CInt((BitM.Height - Ch) / 2)
         If rBitmapOffsetY < 0 Then rBitmapOffsetY = 0
 
         Me.Cursor = Cursors.WaitCursor
@@ -734,9 +741,9 @@ ResetTools:
 
                 If ComboBox1.SelectedIndex = 0 Then
                     PixX = CInt(rBitmapOffsetX + MeshOffsetY * PrHor)
-                    If PixX >= RasterWidth Then PixX = RasterWidth - 1
+                    If PixX >= BitM.Width Then PixX = BitM.Width - 1
                     PixY = CInt(rBitmapOffsetY + TopOffsWidthDiv * PRND)
-                    If PixY >= RasterHeight Then PixY = RasterHeight - 1
+                    If PixY >= BitM.Height Then PixY = BitM.Height - 1
 
                     PixColor = BitM.GetPixel(PixX, PixY)
                     Alph = PixColor.A
@@ -798,9 +805,9 @@ ResetTools:
                         PixShift = CInt(MeshOffsetY / 2)
                     End If
                     PixX = CInt(rBitmapOffsetX + PixShift + MeshOffsetY * PrHor)
-                    If PixX >= RasterWidth Then PixX = RasterWidth - 1
+                    If PixX >= BitM.Width Then PixX = BitM.Width - 1
                     PixY = CInt(rBitmapOffsetY + TopOffsWidthDiv * PRND)
-                    If PixY >= RasterHeight Then PixY = RasterHeight - 1
+                    If PixY >= BitM.Height Then PixY = BitM.Height - 1
 
                     PixColor = BitM.GetPixel(PixX, PixY)
                     Alph = PixColor.A
@@ -852,6 +859,7 @@ ResetTools:
         If CheckBox1.Checked Then SR.Delete()
 
 OutMy:
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, Text)
         If CorelApp.Documents.Count > 0 Then
             CorelApp.ActiveDocument.EndCommandGroup()
         End If

@@ -27,14 +27,14 @@ Public Class MatrixBitmapTests
     End Sub
 
     ''' <summary>A red and a blue 50 mm square side by side, selected, and a 5 mm black dot at (150, 25) to pick.</summary>
-    Private Shared Sub Drawing(Optional ByVal width As Double = 50)
+    Private Shared Sub Drawing(Optional ByVal width As Double = 50, Optional ByVal blueWidth As Double = 0)
         Ui.NewDrawing()
         Ui.Do(Sub()
                   a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
                   a.z.ActiveLayer.CreateEllipse2(150, 25, 2.5).Fill.UniformColor.RGBAssign(0, 0, 0)
                   Dim red = a.z.ActiveLayer.CreateRectangle2(0, 0, width, 50)
                   red.Fill.UniformColor.RGBAssign(255, 0, 0)
-                  Dim blue = a.z.ActiveLayer.CreateRectangle2(width, 0, width, 50)
+                  Dim blue = a.z.ActiveLayer.CreateRectangle2(width, 0, If(blueWidth = 0, width, blueWidth), 50)
                   blue.Fill.UniformColor.RGBAssign(0, 0, 255)
                   red.AddToSelection()
               End Sub)
@@ -105,6 +105,30 @@ Public Class MatrixBitmapTests
         Assert.All(made, Sub(s) Assert.InRange(s.CenterX, 0, 50))
         Assert.All(made, Sub(s) Assert.InRange(s.CenterY, 25, 50))
         Assert.All(made, Sub(s) Assert.Equal(255, s.Fill.UniformColor.RGBRed))
+        Ui.NewDrawing()
+        RemoveExports()
+    End Sub
+
+    <Fact>
+    Public Sub EachDotTakesThePixelUnderItsCentre()
+        ' 20 columns of 5 mm by 5 rows: the two columns on the 10 mm blue strip are blue, the rest red.
+        ' On the zoomed preview the blue strip, right of the first 210 pixels, is marked empty.
+        For Each zoom In {False, True}
+            Drawing(90, 10)
+            ShapePanelTests.Click(150, 25)
+            InWindow(Sub(f)
+                         If zoom Then
+                             f.Button11.PerformClick()
+                             f.Button2.PerformClick()
+                             Press(f.PictureBox9, 240, 60)
+                         End If
+                         f.Button1.PerformClick()
+                         f.Button3.PerformClick()
+                     End Sub)
+            Dim made = Dots()
+            Assert.Equal(If(zoom, 90, 100), made.Count)
+            Assert.All(made, Sub(s) Assert.Equal(If(s.CenterX < 90, 255, 0), s.Fill.UniformColor.RGBRed))
+        Next
         Ui.NewDrawing()
         RemoveExports()
     End Sub
