@@ -68,11 +68,11 @@ Partial Class frmCount
         'Label3
         '
         Me.Label3.AutoSize = True
-        Me.Label3.Location = New System.Drawing.Point(11, 238)
+        Me.Label3.Location = New System.Drawing.Point(9, 238)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(68, 13)
+        Me.Label3.Size = New System.Drawing.Size(70, 13)
         Me.Label3.TabIndex = 2
-        Me.Label3.Text = "Total Chains:"
+        Me.Label3.Text = "Total Weight:"
         '
         'Label4
         '

@@ -72,7 +72,7 @@ Public Class frmCount
             A3 = af(Trim(Split(LedName, ",")(5)))
             ' The wildcard pattern follows the same field order as the name, so the three values
             ' must stay in that order.
-            tmp_shp_R = theAPP.ActiveSelection.Shapes.FindShapes("PP Contour,*" & SubName & "*" & SubString & "*" & a1 & "*")
+            tmp_shp_R = theAPP.ActiveSelection.Shapes.FindShapes("PP Contour,*" & SubName & "," & SubString & "," & a1 & ",*")
             cSum = cSum + tmp_shp_R.Shapes.Count
             ' Group weight is the per-LED weight times the count, e.g. 2.5 × 4 = 10. The running
             ' sum is what Label4 shows.
@@ -101,8 +101,8 @@ Public Class frmCount
 
             Me.ListView1.Items.Item(itr).SubItems.Add(a1)
             Me.ListView1.Items.Item(itr).SubItems.Add(SubString)
-            Me.ListView1.Items.Item(itr).SubItems.Add(a2)
             Me.ListView1.Items.Item(itr).SubItems.Add(A3)
+            Me.ListView1.Items.Item(itr).SubItems.Add(a2)
             Me.ListView1.Items.Item(itr).SubItems.Add(tmp_shp_R.Shapes.Count.ToString)
             Me.ListView1.Items.Item(itr).SubItems.Add(q.ToString)
             Me.ListView1.Items.Item(itr).SubItems.Add(q2.ToString)
@@ -121,7 +121,8 @@ Public Class frmCount
 ' Reached on success, on an empty result and on any error, so optimization and events are always
 ' turned back on.
 err:
-        If theAPP.Documents.Count < 1 Then theAPP.ActiveDocument.EndCommandGroup()
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, Me.Text)
+        If theAPP.Documents.Count > 0 Then theAPP.ActiveDocument.EndCommandGroup()
 
         Me.Cursor = Cursors.Default
         theAPP.Optimization = False
@@ -190,7 +191,7 @@ err:
                 sw.WriteLine()
                 sw.Write("Total LEDs:   " & Me.Label2.Text.ToString)
                 sw.WriteLine()
-                sw.Write("Total Chains: " & Me.Label4.Text.ToString)
+                sw.Write("Total Weight: " & Me.Label4.Text.ToString)
                 sw.WriteLine()
                 sw.Write("Total Length: " & Me.Label6.Text.ToString)
 
@@ -224,7 +225,7 @@ err:
                 ShpChn = Me.ListView1.Items.Item(i).SubItems(4).Text
                 ' This uses the same pattern as the report loop, but searches all_in, since the
                 ' live selection was emptied while the report was built.
-                Dim temp_Shp As CorelDRAW.ShapeRange = all_in.Shapes.FindShapes("PP Contour,*" & ShpName & "*" & ShpChn & "*" & ShpAng & "*")
+                Dim temp_Shp As CorelDRAW.ShapeRange = all_in.Shapes.FindShapes("PP Contour,*" & ShpName & "," & ShpChn & "," & ShpAng & ",*")
                 temp_Shp.CreateSelection()
             End If
         Next

@@ -82,7 +82,7 @@ Partial Public Class frmMain
                     ccOuterColor.CopyAssign(shpReserved.Fill.UniformColor)
                 End If
                 If shpReserved.Fill.Type = cdrFillType.cdrNoFill And shpReserved.Outline.Type = cdrOutlineType.cdrOutline Then
-                    ccOuterColor = shpReserved.Outline.Color
+                    ccOuterColor.CopyAssign(shpReserved.Outline.Color)
                 End If
             End If
         End If
@@ -285,7 +285,7 @@ LabelErrorB:
 
                 a.z.ActiveShape.Delete()
             End If
-            If Not a.z.ActiveShape Is Nothing And a.z.ActiveShape.Name = h.bn(-1908637076) Then
+            If Not a.z.ActiveShape Is Nothing AndAlso a.z.ActiveShape.Name = h.bn(-1908637076) Then
                 a.z.ActiveShape.Delete()
             End If
         End If
@@ -387,11 +387,11 @@ LabelError:
         ' The area is in mm² because of the unit set above. Larger shapes are rasterised at lower
         ' resolution. A 30 mm square at 200 dpi is about 236 pixels across, 300 mm at 96 dpi about
         ' 1134, and 1000 mm at 36 dpi about 1417.
-        If sizX * sizY < 900 Then
+        If sizX * sizY <= 900 Then
             shpToBit = shpReserved.ConvertToBitmap(24, False, False, True, 200, cdrAntiAliasingType.cdrNoAntiAliasing, False, False, False, 95)
-        ElseIf sizX * sizY > 900 And sizX * sizY < 90000 Then
+        ElseIf sizX * sizY > 900 And sizX * sizY <= 90000 Then
             shpToBit = shpReserved.ConvertToBitmap(24, False, False, True, 96, cdrAntiAliasingType.cdrNoAntiAliasing, False, False, False, 95)
-        ElseIf sizX * sizY > 90000 And sizX * sizY < 1000000 Then
+        ElseIf sizX * sizY > 90000 And sizX * sizY <= 1000000 Then
             shpToBit = shpReserved.ConvertToBitmap(24, False, False, True, 36, cdrAntiAliasingType.cdrNoAntiAliasing, False, False, False, 95)
         Else
             shpToBit = shpReserved.ConvertToBitmap(24, False, False, True, 10, cdrAntiAliasingType.cdrNoAntiAliasing, False, False, False, 95)

@@ -71,8 +71,9 @@ Public Class CenterlineTests
         Ui.Do(Sub()
                   a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
                   a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 50).Name = "panel"
-                  For i = 0 To 4
-                      a.z.ActiveLayer.CreateEllipse2(10 + i * 10, 10, 2).Name = If(i < 3, "PP Contour,Ping Pong,1,RED,2.5,1.5,PP Single LED", "PP Contour,Ping Pong,2,BLUE,2,1,PP Single LED")
+                  ' Chain 11 is a kind of its own, not part of chain 1.
+                  For i = 0 To 5
+                      a.z.ActiveLayer.CreateEllipse2(10 + i * 10, 10, 2).Name = If(i < 3, "PP Contour,Ping Pong,1,RED,2.5,1.5,PP Single LED", If(i < 5, "PP Contour,Ping Pong,2,BLUE,2,1,PP Single LED", "PP Contour,Ping Pong,11,RED,2.5,1.5,PP Single LED"))
                   Next
                   a.z.ActivePage.SelectShapesFromRectangle(-1, -1, 101, 51)
                   ' A timer does not tick while its own handler runs: a second one answers the save dialog.
@@ -91,7 +92,7 @@ Public Class CenterlineTests
                                              Try
                                                  rows.AddRange(f.ListView1.Items.Cast(Of ListViewItem).Select(Function(r) String.Join("|", r.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text))))
                                                  rows.Add(f.Label2.Text & "|" & f.Label4.Text & "|" & f.Label6.Text)
-                                                 f.ListView1.Items(rows.Count - 2).Selected = True
+                                                 f.ListView1.Items(0).Selected = True
                                                  afterClick = a.z.ActiveSelectionRange.Count
                                                  f.Button2.PerformClick()
                                              Finally
@@ -103,12 +104,13 @@ Public Class CenterlineTests
                   w.btnReport.PerformClick()
                   t.Stop() : t2.Stop()
               End Sub)
-        Assert.Equal({"1|Ping Pong| |RED|1|2.5|1.5|3|4.5|7.5", "2|Ping Pong| |BLUE|2|2|1|2|2|4", "5|11.5|6.5"}, rows)
-        Assert.Equal(2, afterClick)
+        ' Length, then weight: per LED and for the whole kind; the second total is the weight.
+        Assert.Equal({"1|Ping Pong| |RED|1|1.5|2.5|3|4.5|7.5", "2|Ping Pong| |BLUE|2|1|2|2|2|4", "3|Ping Pong| |RED|11|1.5|2.5|1|1.5|2.5", "6|14|8"}, rows)
+        Assert.Equal(3, afterClick)
         Dim text = IO.File.ReadAllLines(file)
-        Assert.Equal(7, text.Length)
-        Assert.StartsWith("2,Ping Pong,BLUE,2,2,1,2,2,4", text(2).Replace(";", ","))
-        Assert.Equal("Total LEDs:   5", text(4))
+        Assert.Equal(8, text.Length)
+        Assert.StartsWith("2,Ping Pong,BLUE,2,1,2,2,2,4", text(2).Replace(";", ","))
+        Assert.Equal({"Total LEDs:   6", "Total Weight: 14"}, text.Skip(5).Take(2))
         Assert.Equal(FormWindowState.Normal, w.WindowState)
         IO.File.Delete(file)
         Ui.NewDrawing()
