@@ -158,6 +158,7 @@ Partial Public Class frmMain
                 Dim dblxX As Double
                 Dim dblyY As Double
                 blnRet1 = a.z.ActiveDocument.GetUserClick(dblxX, dblyY, lngButton, 10, False, cdrCursorShape.cdrCursorSmallcrosshair)
+                If blnRet1 = False Then GoTo LabelErrorB
 
                 Dim shRangeGroup1 As Shape
                 shRangeGroup1 = a.z.ActivePage.SelectShapesAtPoint(dblxX, dblyY, False, -1)
@@ -552,6 +553,7 @@ LabelError:
         Dim bblVectorial As Boolean
 
         bblVectorial = a.z.ActiveDocument.GetUserClick(dblX, dblY, lngShift, 10, False, cdrCursorShape.cdrCursorEyeDrop)
+        If bblVectorial = False Then GoTo LabelError
 
         a.z.Optimization = True
         Me.Cursor = Cursors.WaitCursor

@@ -29,6 +29,7 @@ Private Sub mbBitmap(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim oX As Double, oY As Double
         Dim State As Integer
         Q = exd.ActiveDocument.GetUserClick(oX, oY, State, 10, False, cdrCursorShape.cdrCursorICrop)
+        If Q = False Then GoTo Exit_zh
         exd.Optimization = True
         Cursor = Cursors.WaitCursor
         Dim objSel As CorelDRAW.Shape = exd.ActivePage.SelectShapesAtPoint(oX, oY, False)
@@ -80,6 +81,7 @@ Private Sub mboBitmap(ByVal sender As System.Object, ByVal e As System.EventArgs
         Dim osiX As Double, siY As Double
         Dim osState As Integer
         Dim Q As Boolean = exd.ActiveDocument.GetUserClick(osiX, siY, osState, 10, False, cdrCursorShape.cdrCursorICrop)
+        If Q = False Then GoTo Exit_zh
         exd.Optimization = True
         Cursor = Cursors.WaitCursor
         Dim objSel As CorelDRAW.Shape = exd.ActivePage.SelectShapesAtPoint(osiX, siY, False)

@@ -64,6 +64,22 @@ Public Class CenterlineTests
     End Sub
 
     <Fact>
+    Public Sub CancelledModuleClickLaysNothing()
+        Dim w = Ui.Window()
+        Ui.NewDrawing()
+        Ui.Do(Sub()
+                  Setup(w, False) : w.chkOuterSolid.Checked = True
+                  a.z.ActiveLayer.CreateEllipse2(0, 0, 2).Fill.ApplyUniformFill(a.z.CreateRGBColor(255, 0, 0))
+                  a.z.ActiveLayer.CreateRectangle2(20, 20, 60, 30)
+                  w.btnCenterline.PerformClick()
+                  w.chkOuterSolid.Checked = False
+              End Sub)
+        ' No click is queued, so the module click is cancelled: the circle at the page origin is not laid.
+        Assert.Single(Shapes(), Function(s) Math.Abs(s.SizeWidth - 4) < 0.01)
+        Ui.NewDrawing()
+    End Sub
+
+    <Fact>
     Public Sub ReportCountsEachKindAndExportsIt()
         Dim w = Ui.Window()
         Dim file = Path.Combine(Ui.Folder, "report.txt"), rows As New List(Of String), afterClick = 0
