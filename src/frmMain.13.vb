@@ -240,6 +240,7 @@ errEx:
       Dim isClick As Boolean = False
       Dim doc As CorelDRAW.Document = app.ActiveDocument
       isClick = doc.GetUserClick(dblX, dblY, X, 1000, False, 396) 'прицел
+      If isClick = False Then GoTo errEx
       Dim shapeRang As CorelDRAW.Shape
 
       app.ActiveDocument.BeginCommandGroup(locale.Strings(18))

@@ -164,7 +164,7 @@ Partial Public Class frmMain
                 shRangeGroup1 = a.z.ActivePage.SelectShapesAtPoint(dblxX, dblyY, False, -1)
 
                 If a.z.ActiveShape Is Nothing Then
-                    MsgBox(h.bn(-1908636392), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.SystemModal)
+                    MsgBox(h.bn(-1908636392), MsgBoxStyle.Critical + MsgBoxStyle.SystemModal)
                     GoTo LabelErrorB
                 End If
                 ' Several shapes under the click are grouped, so size and fill are read from a

@@ -589,6 +589,7 @@ ResetTools:
             CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
             bOk = False
             bOk = CorelApp.ActiveDocument.GetUserClick(ClickX, ClickY, ShiftSt, 10, False, cdrCursorShape.cdrCursorPickOvertarget)
+            If bOk = False Then Exit Sub
             ClickSh = CorelApp.ActivePage.SelectShapesAtPoint(ClickX, ClickY, False, -1)
             B_Sh = CorelApp.ActiveShape
             B_Sh.Name = ""
