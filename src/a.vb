@@ -107,7 +107,7 @@ Module a
         End Set
     End Property
 
-    ''' <summary>The stored-number reader under frmMain.3's name.</summary>
+    ''' <summary>The stored-number reader under the hole options' name.</summary>
     Public Function s2s(ByVal s As String) As String
         Return af(s)
     End Function
