@@ -111,7 +111,7 @@ Partial Class frmMain
         Call Rakam(NumericUpDown2, e)
     End Sub
 
-    Private Sub Label37_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.DoubleClick
+    Private Sub frmMain_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.DoubleClick
         ' Double-click switches between the two colours from Kalem("Renkler", 0) and
         ' Kalem("Renkler", 1). A BackColor that does not equal entry 0 always switches to entry 0.
         If Me.BackColor = Color.FromName(Kalem("Renkler", 0)) Then
@@ -138,12 +138,12 @@ Partial Class frmMain
     ''' (100,50), press at (130,60) gives offsets 30 and 10; moving the cursor to (200,90) puts the
     ''' form at (170,80).
     ''' </summary>
-    Private Sub nothbook_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
+    Private Sub frmMain_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
         X_aradegeri = MousePosition.X - Me.Location.X
         Y_aradegeri = MousePosition.Y - Me.Location.Y
     End Sub
 
-    Private Sub nothbook_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
+    Private Sub frmMain_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         ' Only a left-button drag moves the window. MousePosition and Location are both screen
         ' coordinates for this top-level form, so no conversion is needed.
         If e.Button = Windows.Forms.MouseButtons.Left Then
@@ -281,10 +281,10 @@ Partial Class frmMain
 
             Dim pens As Pen
             Dim b As SolidBrush
-            Dim rectTesterror As Rectangle
+            Dim swatchRect As Rectangle
             ' The swatch is 15×15, inset 3 px from the left and 1 px from the top. The text starts
             ' at +20, leaving 2 px after the swatch's right edge at 18.
-            rectTesterror = New Rectangle(e.Bounds.Left + 3, e.Bounds.Top + 1, 15, 15)
+            swatchRect = New Rectangle(e.Bounds.Left + 3, e.Bounds.Top + 1, 15, 15)
             Dim renkADI, renkKODU As String
             renkADI = Split(ComboBox7.Items.Item(e.Index).ToString, "©")(0)
             renkKODU = Split(ComboBox7.Items.Item(e.Index).ToString, "©")(1)
@@ -294,8 +294,8 @@ Partial Class frmMain
             b = New SolidBrush(Color.FromName(renkKODU))
 
             e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
-            e.Graphics.FillEllipse(b, rectTesterror)
-            e.Graphics.DrawEllipse(pens, rectTesterror)
+            e.Graphics.FillEllipse(b, swatchRect)
+            e.Graphics.DrawEllipse(pens, swatchRect)
             Dim textBrush As New SolidBrush(e.ForeColor)
             e.Graphics.DrawString(renkADI, e.Font, textBrush, New RectangleF(e.Bounds.X + 20, e.Bounds.Y + 2, e.Bounds.Width, e.Bounds.Height))
 
