@@ -31,11 +31,11 @@ Partial Public Class frmMain
     Const EPSH As String = "EPSH"
     Const EPSV As String = "EPSV"
     ' Attribute names of each hole shape (the children of the root's first child).
-    Const KEYSQUAREROTATOR As String = "size"
-    Const KEYCIRCLEROTATOR As String = "width"
-    Const KEYTEXTROTATOR As String = "height"
-    Const KEYENTRYCUTCUREVEWIDTH As String = "entrywidth"
-    Const KEYENTRYCUTEVEHEIGHT As String = "entryheight"
+    Const KEYSIZE As String = "size"
+    Const KEYWIDTH As String = "width"
+    Const KEYHEIGHT As String = "height"
+    Const KEYENTRYWIDTH As String = "entrywidth"
+    Const KEYENTRYHEIGHT As String = "entryheight"
 #End Region
 #Region "declare form load event"
 
@@ -140,14 +140,14 @@ Partial Public Class frmMain
             XMLDOC.Load(XMLFULLPATH)
 
             'set page background color
-            Dim sSPColor As String = XMLDOC.DocumentElement.Item(PGCOLOUR).InnerText
-            Me.BackColor = System.Drawing.Color.FromName(sSPColor)
+            Dim panelColour As String = XMLDOC.DocumentElement.Item(PGCOLOUR).InnerText
+            Me.BackColor = System.Drawing.Color.FromName(panelColour)
             'Load hole shape
-            Dim oSIMgDR As XmlNode = XMLDOC.DocumentElement.FirstChild
+            Dim holeShapesNode As XmlNode = XMLDOC.DocumentElement.FirstChild
             cmbHoleShape.Items.Clear()
             Dim i As Integer
-            For i = 0 To oSIMgDR.ChildNodes.Count - 1
-                cmbHoleShape.Items.Add(oSIMgDR.ChildNodes(i).InnerText)
+            For i = 0 To holeShapesNode.ChildNodes.Count - 1
+                cmbHoleShape.Items.Add(holeShapesNode.ChildNodes(i).InnerText)
             Next i
             cmbHoleShape.SelectedIndex = 0
 
@@ -226,7 +226,7 @@ Partial Public Class frmMain
         End If
     End Sub
     'enable/disable horizontal distance controls
-    Private Sub checkbox1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkNoHDistance.CheckedChanged
+    Private Sub chkNoHDistance_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkNoHDistance.CheckedChanged
         ' A checked box disables the entry/exit cut choice and the horizontal count and border.
         If chkNoHDistance.Checked = True Then
             cmbVCut.Enabled = False
@@ -266,7 +266,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub txtVCCut_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtVCut.ValueChanged
+    Private Sub txtVCut_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtVCut.ValueChanged
         If chkHoleCenter.Checked = True Then
             txtHoleCenter.Value = txtVCut.Value
         End If
@@ -370,12 +370,12 @@ Partial Public Class frmMain
             Dim ocol, tcol As String
             Dim val As Integer
             cmbHoleSize.Items.Clear()
-            ' Shapes 0 and 7 read one size list from KEYSQUAREROTATOR. Shapes 1 to 6 pair entries
-            ' from KEYCIRCLEROTATOR and KEYTEXTROTATOR, shown as "a,b". The text list needs at
-            ' least as many entries as the circle list. A shape index above 7 leaves the size list
+            ' Shapes 0 and 7 read one size list from KEYSIZE. Shapes 1 to 6 pair entries
+            ' from KEYWIDTH and KEYHEIGHT, shown as "a,b". The height list needs at
+            ' least as many entries as the width list. A shape index above 7 leaves the size list
             ' empty.
             If cmbHoleShape.SelectedIndex = 0 Or cmbHoleShape.SelectedIndex = 7 Then
-                tcol = XMLDOC.DocumentElement.FirstChild.ChildNodes(lcol).Attributes.GetNamedItem(KEYSQUAREROTATOR).InnerText
+                tcol = XMLDOC.DocumentElement.FirstChild.ChildNodes(lcol).Attributes.GetNamedItem(KEYSIZE).InnerText
                 TColourSplit = Split(tcol, ",")
                 For Each col In TColourSplit
                     cmbHoleSize.Items.Add(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(s2s(col)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
@@ -388,8 +388,8 @@ Partial Public Class frmMain
                 txtCutoutY.Enabled = False
             End If
             If cmbHoleShape.SelectedIndex > 0 And cmbHoleShape.SelectedIndex < 7 Then
-                ocol = XMLDOC.DocumentElement.FirstChild.ChildNodes(lcol).Attributes.GetNamedItem(KEYCIRCLEROTATOR).InnerText
-                tcol = XMLDOC.DocumentElement.FirstChild.ChildNodes(lcol).Attributes.GetNamedItem(KEYTEXTROTATOR).InnerText
+                ocol = XMLDOC.DocumentElement.FirstChild.ChildNodes(lcol).Attributes.GetNamedItem(KEYWIDTH).InnerText
+                tcol = XMLDOC.DocumentElement.FirstChild.ChildNodes(lcol).Attributes.GetNamedItem(KEYHEIGHT).InnerText
                 TColourSplit = Split(ocol, ",")
                 val = 0
                 For Each col In TColourSplit
@@ -422,26 +422,26 @@ Partial Public Class frmMain
     'set entry exit cut
     Private Sub cmbHoleSize_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbHoleSize.SelectedIndexChanged
         Try
-            Dim ech, ecw, eci, ecv As String
+            Dim entryHeights, entryWidths, entryHeight, entryWidth As String
             ' The size index picks the matching entry in the entry-cut width and height lists, so
             ' those lists must line up with the size lists of the same shape. These values are not
             ' unit-converted.
-            Dim lCol As Integer = cmbHoleSize.SelectedIndex
-            Dim lsc As Integer = cmbHoleShape.SelectedIndex
+            Dim sizeIndex As Integer = cmbHoleSize.SelectedIndex
+            Dim shapeIndex As Integer = cmbHoleShape.SelectedIndex
             XMLDOC.Load(XMLFULLPATH)
-            ecw = XMLDOC.DocumentElement.FirstChild.ChildNodes(lsc).Attributes.GetNamedItem(KEYENTRYCUTCUREVEWIDTH).InnerText
-            ecv = Split(ecw, ",")(lCol)
-            ech = XMLDOC.DocumentElement.FirstChild.ChildNodes(lsc).Attributes.GetNamedItem(KEYENTRYCUTEVEHEIGHT).InnerText
-            eci = Split(ech, ",")(lCol)
-            txtEntryCutWidth.Text = s2s(ecv)
-            txtEntryCutHeight.Text = s2s(eci)
+            entryWidths = XMLDOC.DocumentElement.FirstChild.ChildNodes(shapeIndex).Attributes.GetNamedItem(KEYENTRYWIDTH).InnerText
+            entryWidth = Split(entryWidths, ",")(sizeIndex)
+            entryHeights = XMLDOC.DocumentElement.FirstChild.ChildNodes(shapeIndex).Attributes.GetNamedItem(KEYENTRYHEIGHT).InnerText
+            entryHeight = Split(entryHeights, ",")(sizeIndex)
+            txtEntryCutWidth.Text = s2s(entryWidth)
+            txtEntryCutHeight.Text = s2s(entryHeight)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
     End Sub
 
 #End Region
-#Region "field adn combo box report"
+#Region "edit window"
 
     'pop a window
     Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
