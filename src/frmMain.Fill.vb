@@ -4,7 +4,7 @@ Partial Public Class frmMain
 
     Dim frmProgress As System.Windows.Forms.Form
     Dim prgBar As System.Windows.Forms.ProgressBar
-#Region "stan uk de:"
+#Region "placement flags"
     Dim toright As Boolean
     Dim toleft As Boolean
     Dim totop As Boolean
@@ -26,7 +26,7 @@ Partial Public Class frmMain
         ShapeHeight = ObjectToKopie.SizeHeight
         SubPathCounter = 1
 
-        Dim tmp As Double
+        Dim pointY As Double
         Dim rng As CorelDRAW.ShapeRange
 
         rng = New CorelDRAW.ShapeRange
@@ -35,7 +35,7 @@ Partial Public Class frmMain
 
             objectlength = baseSubPath.Length
 
-            Dim DotIncrement As Double
+            Dim pointX As Double
             Dim objectsalongpath As Integer
 
             'Pod ty dlugosc odstepu i obiektu jest 1 obiekt
@@ -49,31 +49,31 @@ Partial Public Class frmMain
             ' A subpath no longer than one width plus spacing gets a single unrotated copy at its
             ' midpoint.
             If baseSubPath.Length <= distanceRequired + objWidth Then
-                baseSubPath.GetPointPositionAt(DotIncrement, tmp, 0.5, CorelDRAW.cdrSegmentOffsetType.cdrRelativeSegmentOffset)
+                baseSubPath.GetPointPositionAt(pointX, pointY, 0.5, CorelDRAW.cdrSegmentOffsetType.cdrRelativeSegmentOffset)
                 DotRotation = 0
                 aDot = CrossObj.Duplicate(0, 0)
-                aDot.SetPositionEx(CorelDRAW.cdrReferencePoint.cdrCenter, DotIncrement, tmp)
+                aDot.SetPositionEx(CorelDRAW.cdrReferencePoint.cdrCenter, pointX, pointY)
                 If GroupModeBox.Checked = True Then
-                    If aDot IsNot Nothing Then InstatiantiateObjectsAlongPath(aDot, DotIncrement, tmp)
+                    If aDot IsNot Nothing Then InstatiantiateObjectsAlongPath(aDot, pointX, pointY)
                 End If
                 If aDot IsNot Nothing Then rng.Add(aDot)
             Else
                 Dim x As Integer
                 For x = 0 To i
-                    baseSubPath.GetPointPositionAt(DotIncrement, tmp, x / i, CorelDRAW.cdrSegmentOffsetType.cdrRelativeSegmentOffset)
+                    baseSubPath.GetPointPositionAt(pointX, pointY, x / i, CorelDRAW.cdrSegmentOffsetType.cdrRelativeSegmentOffset)
                     ' The perpendicular minus 90 degrees follows the path direction. It is applied
                     ' only where a direction flag and its checkbox are both set.
                     DotRotation = CSng(baseSubPath.GetPerpendicularAt(x / i, CorelDRAW.cdrSegmentOffsetType.cdrRelativeSegmentOffset) - 90) ' Change the -90 value to affect the angle rotation of the objects
                     aDot = CrossObj.Duplicate(0, 0)
-                    aDot.SetPositionEx(CorelDRAW.cdrReferencePoint.cdrCenter, DotIncrement, tmp)
+                    aDot.SetPositionEx(CorelDRAW.cdrReferencePoint.cdrCenter, pointX, pointY)
                     If toright = True And rot90Right.Checked = True Then aDot.Rotate(DotRotation)
                     If toleft = True And rot90Left.Checked = True Then aDot.Rotate(DotRotation)
                     If totop = True And rot90Top.Checked = True Then aDot.Rotate(DotRotation)
                     If tobottom = True And rot90Bottom.Checked = True Then aDot.Rotate(DotRotation)
                     If GroupModeBox.Checked = True Then
-                        If aDot IsNot Nothing Then InstatiantiateObjectsAlongPath(aDot, DotIncrement, tmp)
+                        If aDot IsNot Nothing Then InstatiantiateObjectsAlongPath(aDot, pointX, pointY)
                     ElseIf x = 0 Or x = i Then
-                        InstatiantiateObjectsAlongPath(aDot, DotIncrement, tmp)
+                        InstatiantiateObjectsAlongPath(aDot, pointX, pointY)
                     End If
                     If aDot IsNot Nothing Then rng.Add(aDot)
                     prgBar.Value = x
@@ -130,7 +130,7 @@ Partial Public Class frmMain
             WasntCanceled = False
 
             'Interactive service
-            WasntCanceled = vgapp.ActiveDocument.GetUserClick(XClick, YClick, CInt(ShiftState), 10, False, CType(2, CorelDRAW.cdrCursorShape)) <> 0
+            WasntCanceled = vgapp.ActiveDocument.GetUserClick(XClick, YClick, CInt(ShiftState), 10, False, CorelDRAW.cdrCursorShape.cdrCursorPick) <> 0
             If WasntCanceled = False Then GoTo errTag
             CrossObj = vgapp.ActivePage.SelectShapesAtPoint(XClick, YClick)
             If vgapp.ActiveShape Is Nothing Then
@@ -192,16 +192,16 @@ Partial Public Class frmMain
             SpaceBetweenAdded = CDbl(ObjSpaceBetween.Value)
             OffsetFromLine = CDbl(ObjOffset.Value)
 
-            Dim OrigAddedRot, OrigAddedCenterY As Double
+            Dim OrigAddedCenterX, OrigAddedCenterY As Double
 
             aShape.ConvertToCurves()
 
             If RotateAddedObject <> 0 Then
                 ' if object rotation changed...
-                OrigAddedRot = aShape.RotationCenterX
+                OrigAddedCenterX = aShape.RotationCenterX
 
                 OrigAddedCenterY = aShape.RotationCenterY
-                aShape.RotateEx(RotateAddedObject, OrigAddedRot, OrigAddedCenterY)
+                aShape.RotateEx(RotateAddedObject, OrigAddedCenterX, OrigAddedCenterY)
                 VGShapeRange.Add(aShape)
             End If
 
@@ -215,10 +215,10 @@ Partial Public Class frmMain
                 If TmpSubPath.Closed = False Then TmpSubPath.Closed = True
             Next
 
-            Dim oldDist As Single
+            Dim margin As Single
             ' This is 0.5 mm in document units. It is the margin above and below the rows and past
             ' both ends of each cut line.
-            oldDist = vgapp.ActiveDocument.ToUnits(0.5, CorelDRAW.cdrUnit.cdrMillimeter)
+            margin = vgapp.ActiveDocument.ToUnits(0.5, CorelDRAW.cdrUnit.cdrMillimeter)
 
             'while reading
             Dim CrossReadObj As CorelDRAW.Shape
@@ -235,9 +235,9 @@ Partial Public Class frmMain
             'Sprzwdz
 
             If UsePath.Checked = True Then
-                CrossDup = aShape.CreateContour(CType(0, CorelDRAW.cdrContourDirection), AddedObjWidth + OrgBaseHeight / 2, 1, 0, Nothing, Nothing, Nothing, 0, 0, CType(2, CorelDRAW.cdrContourEndCapType), CType(4, CorelDRAW.cdrContourCornerType), Nothing).Separate()
+                CrossDup = aShape.CreateContour(CorelDRAW.cdrContourDirection.cdrContourInside, AddedObjWidth + OrgBaseHeight / 2, 1, 0, Nothing, Nothing, Nothing, 0, 0, CorelDRAW.cdrContourEndCapType.cdrContourSquareCap, CorelDRAW.cdrContourCornerType.cdrContourCornerMiteredOffsetBevel, Nothing).Separate()
             Else
-                CrossDup = aShape.CreateContour(CType(0, CorelDRAW.cdrContourDirection), AddedObjWidth + OrgBaseWidth / 2, 1, 0, Nothing, Nothing, Nothing, 0, 0, CType(2, CorelDRAW.cdrContourEndCapType), CType(4, CorelDRAW.cdrContourCornerType), Nothing).Separate()
+                CrossDup = aShape.CreateContour(CorelDRAW.cdrContourDirection.cdrContourInside, AddedObjWidth + OrgBaseWidth / 2, 1, 0, Nothing, Nothing, Nothing, 0, 0, CorelDRAW.cdrContourEndCapType.cdrContourSquareCap, CorelDRAW.cdrContourCornerType.cdrContourCornerMiteredOffsetBevel, Nothing).Separate()
             End If
 
             If CrossDup Is Nothing = False Then
@@ -251,14 +251,14 @@ Partial Public Class frmMain
                 CrossReadObj.GetBoundingBox(DupShpLeft, ShpDown, DupShpWidth, DupHeight)
 
                 'Oblicz ile maksymalnie obiektow zmiesci sie na dlugosci sciezki.
-                ObjCountX = Fix((DupHeight - oldDist * 2) / (SpaceBetweenAdded + OrgBaseHeight))
+                ObjCountX = Fix((DupHeight - margin * 2) / (SpaceBetweenAdded + OrgBaseHeight))
 
                 If ObjCountX <= 0 Then ObjCountX = 1
                 ' The gap is recomputed so the rows stretch the full height: (100 - 5 * 15) / 5 =
                 ' 5, putting rows 0 to 5 at 0, 20 ... 100 above the lower margin, the last exactly
                 ' on the upper margin. If the element is taller than the contour, the gap comes
                 ' out negative.
-                SpaceBetweenAdded = (DupHeight - oldDist * 2 - ObjCountX * OrgBaseHeight) / ObjCountX
+                SpaceBetweenAdded = (DupHeight - margin * 2 - ObjCountX * OrgBaseHeight) / ObjCountX
 
                 If WarningShown() = False Then
                     ' Assigning the Double quotient to an Integer rounds half to even, e.g. 5 / 2
@@ -274,7 +274,7 @@ Partial Public Class frmMain
                     vgapp.ActiveDocument.ReferencePoint = CorelDRAW.cdrReferencePoint.cdrBottomLeft
                     ' The cut line spans the contour width plus the margin on each side, at row
                     ' n1. It is deleted right after the intersection.
-                    LineAtY = vgapp.ActiveLayer.CreateLineSegment(DupShpLeft - oldDist, ShpDown + oldDist + (OrgBaseHeight + SpaceBetweenAdded) * n1, DupShpLeft + DupShpWidth + oldDist, ShpDown + oldDist + (OrgBaseHeight + SpaceBetweenAdded) * n1)
+                    LineAtY = vgapp.ActiveLayer.CreateLineSegment(DupShpLeft - margin, ShpDown + margin + (OrgBaseHeight + SpaceBetweenAdded) * n1, DupShpLeft + DupShpWidth + margin, ShpDown + margin + (OrgBaseHeight + SpaceBetweenAdded) * n1)
                     ShowThis = CrossReadObj.Intersect(LineAtY, True, True)
                     LineAtY.Delete()
                     If ShowThis Is Nothing = False Then
@@ -302,7 +302,7 @@ Partial Public Class frmMain
             End If
             ' Turns the copies and the shape back by the opposite angle about the centre saved
             ' before rotating. The rows, cut horizontally, end up tilted against the shape.
-            If RotateAddedObject <> 0 Then VGShapeRange.RotateEx(-(RotateAddedObject), OrigAddedRot, OrigAddedCenterY)
+            If RotateAddedObject <> 0 Then VGShapeRange.RotateEx(-(RotateAddedObject), OrigAddedCenterX, OrigAddedCenterY)
 
         Next
         ' Only the element prepared for this run is removed. A clicked element stays in the
@@ -367,12 +367,12 @@ errtak:
 #Region "Instantiate Objects Along Path"
 
     ''' <summary>
-    ''' Overlap check for one placed copy centred at (distanceRequired, ymin). The copy is deleted
+    ''' Overlap check for one placed copy centred at (centreX, centreY). The copy is deleted
     ''' and ShowWarn set when a shape matched in its bounding rectangle contains its rotation centre
     ''' or crosses its outline.
     ''' </summary>
     Private Sub InstatiantiateObjectsAlongPath(ByVal ObjectToKopie As CorelDRAW.Shape, _
-    ByVal distanceRequired As Double, ByVal ymin As Double)
+    ByVal centreX As Double, ByVal centreY As Double)
         Dim baseShape As CorelDRAW.Shape
         Dim width, height As Double
 
@@ -394,8 +394,8 @@ errtak:
         baseShape = ObjectToKopie.CustomCommand("LV6_Tools", "ConvertToSinglePolygon")
         baseShape.Name = "_GHOST_OBJECT"
 
-        rc = vgapp.ActivePage.SelectShapesFromRectangle(distanceRequired - width / 2, _
-        ymin + height / 2, distanceRequired + width / 2, ymin - height / 2, True)
+        rc = vgapp.ActivePage.SelectShapesFromRectangle(centreX - width / 2, _
+        centreY + height / 2, centreX + width / 2, centreY - height / 2, True)
         If ObjectToKopie.Selected Then ObjectToKopie.RemoveFromSelection()
         If vgapp.ActiveSelection.Shapes.Count > 0 Then
 
