@@ -22,10 +22,10 @@ Partial Public Class frmMain
         Dim node_circle2 As CorelDRAW.Shape
         Dim gl_rec2 As CorelDRAW.Shape
         Dim msl As Double
-        Dim chp2 As Single
+        Dim dotSize As Single
 
         Dim PL4r As CorelDRAW.Shape
-        Dim PL34r As CorelDRAW.Shape
+        Dim centreDot As CorelDRAW.Shape
         Dim pltop4r As CorelDRAW.Shape
 
         Dim msh5 As Double
@@ -39,7 +39,7 @@ Partial Public Class frmMain
         Dim led_circle13 As CorelDRAW.Shape
         Dim led_circle23 As CorelDRAW.Shape
 
-        Dim RR_gp As CorelDRAW.ShapeRange
+        Dim blendDots As CorelDRAW.ShapeRange
 
         If cmbShape.SelectedIndex = 0 Then
 
@@ -286,7 +286,7 @@ Partial Public Class frmMain
             gl_rec2.Fill.UniformColor.RGBAssign(255, 255, 255)
             gl_rec2.Outline.Color.RGBAssign(178, 178, 178)
             gl_rec2.ConvertToCurves()
-            chp2 = VG.ActiveDocument.ToUnits(htt, cdrUnit.cdrMillimeter)
+            dotSize = VG.ActiveDocument.ToUnits(htt, cdrUnit.cdrMillimeter)
 
             If ch3.Checked Then
 
@@ -307,7 +307,7 @@ Partial Public Class frmMain
                     ' Nodes.Item is 1-based, so the loop runs 1 to 4 and slot 0 of st_circle stays
                     ' empty. Each dot is centred on one corner node of the halved copy; for 100 x
                     ' 60 those corners are (25,15), (75,15), (25,45) and (75,45).
-                    st_circle(i) = VG.ActiveLayer.CreateEllipse2(node_circle.Curve.Nodes.Item(i).PositionX, node_circle.Curve.Nodes.Item(i).PositionY, chp2 / 2, 0, 90, 90)
+                    st_circle(i) = VG.ActiveLayer.CreateEllipse2(node_circle.Curve.Nodes.Item(i).PositionX, node_circle.Curve.Nodes.Item(i).PositionY, dotSize / 2, 0, 90, 90)
                     st_circle(i).Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
                     If env_col.R < 255 Or env_col.G < 255 Or env_col.B < 255 Then
                         st_circle(i).Outline.SetNoOutline()
@@ -353,7 +353,7 @@ Partial Public Class frmMain
             gl_rec4r.Outline.Color.RGBAssign(178, 178, 178)
             gl_rec4r.ConvertToCurves()
 
-            chp2 = VG.ActiveDocument.ToUnits(htt, cdrUnit.cdrMillimeter)
+            dotSize = VG.ActiveDocument.ToUnits(htt, cdrUnit.cdrMillimeter)
 
             If ch3.Checked Then
 
@@ -367,7 +367,7 @@ Partial Public Class frmMain
 
                 env_col = btnColor.BackColor
                 For i As Integer = 1 To 4
-                    st_circle4r(i) = VG.ActiveLayer.CreateEllipse2(pltop4r.Curve.Nodes.Item(i).PositionX, pltop4r.Curve.Nodes.Item(i).PositionY, chp2 / 2, 0, 90, 90)
+                    st_circle4r(i) = VG.ActiveLayer.CreateEllipse2(pltop4r.Curve.Nodes.Item(i).PositionX, pltop4r.Curve.Nodes.Item(i).PositionY, dotSize / 2, 0, 90, 90)
                     st_circle4r(i).Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
                     If env_col.R < 255 Or env_col.G < 255 Or env_col.B < 255 Then
                         st_circle4r(i).Outline.SetNoOutline()
@@ -377,14 +377,14 @@ Partial Public Class frmMain
                 pltop4r.Delete()
                 ' A fifth dot goes at the centre of the rectangle, added after the four corner
                 ' dots and drawn with the colour read before the loop.
-                PL34r = VG.ActiveLayer.CreateEllipse2(msh5 / 2, hdt5 / 2, chp2 / 2, 0, 90, 90)
-                PL34r.Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
+                centreDot = VG.ActiveLayer.CreateEllipse2(msh5 / 2, hdt5 / 2, dotSize / 2, 0, 90, 90)
+                centreDot.Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
                 If env_col.R < 255 Or env_col.G < 255 Or env_col.B < 255 Then
-                    PL34r.Outline.SetNoOutline()
+                    centreDot.Outline.SetNoOutline()
                 End If
 
                 gl_rec4r.CreateSelection()
-                PL34r.AddToSelection()
+                centreDot.AddToSelection()
                 For sp As Integer = 1 To 4
 
                     st_circle4r(sp).AddToSelection()
@@ -420,18 +420,18 @@ Partial Public Class frmMain
             gl_rec3.Fill.UniformColor.RGBAssign(255, 255, 255)
             gl_rec3.Outline.Color.RGBAssign(178, 178, 178)
             gl_rec3.ConvertToCurves()
-            chp2 = VG.ActiveDocument.ToUnits(htt, cdrUnit.cdrMillimeter)
+            dotSize = VG.ActiveDocument.ToUnits(htt, cdrUnit.cdrMillimeter)
 
             If ch3.Checked Then
 
 
-                led_circle3 = VG.ActiveLayer.CreateEllipse2(hdt3 / 2, hdt3 / 2, chp2 / 2, 0, 90, 90)
+                led_circle3 = VG.ActiveLayer.CreateEllipse2(hdt3 / 2, hdt3 / 2, dotSize / 2, 0, 90, 90)
                 env_col = btnColor.BackColor
                 led_circle3.Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
                 If env_col.R < 255 Or env_col.G < 255 Or env_col.B < 255 Then
                     led_circle3.Outline.SetNoOutline()
                 End If
-                led_circle23 = VG.ActiveLayer.CreateEllipse2(msh3 - hdt3 / 2, hdt3 / 2, chp2 / 2, 0, 90, 90)
+                led_circle23 = VG.ActiveLayer.CreateEllipse2(msh3 - hdt3 / 2, hdt3 / 2, dotSize / 2, 0, 90, 90)
                 env_col = btnColor.BackColor
                 led_circle23.Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
                 If env_col.R < 255 Or env_col.G < 255 Or env_col.B < 255 Then
@@ -441,11 +441,11 @@ Partial Public Class frmMain
                 ' A direct blend of 4 steps between the two end dots adds four evenly spaced dots.
                 ' For 120 x 20 the ends sit at x = 10 and 110 and the steps at 30, 50, 70 and 90.
                 ' Separate breaks the blend into plain shapes so they can join the group.
-                RR_gp = VG.ActiveShape.CreateBlend(led_circle3, 4, cdrFountainFillBlendType.cdrDirectFountainFillBlend, cdrBlendMode.cdrBlendSteps, 0, 0, False, Nothing, False, 0, 0, False).Separate
+                blendDots = VG.ActiveShape.CreateBlend(led_circle3, 4, cdrFountainFillBlendType.cdrDirectFountainFillBlend, cdrBlendMode.cdrBlendSteps, 0, 0, False, Nothing, False, 0, 0, False).Separate
                 gl_rec3.CreateSelection()
                 led_circle3.AddToSelection()
                 led_circle23.AddToSelection()
-                RR_gp.AddToSelection()
+                blendDots.AddToSelection()
                 Dim Restd_GP As CorelDRAW.Shape
                 Restd_GP = VG.ActiveSelection.Group
                 Restd_GP.Name = "+Rd:" & cmbShape.Text & ":" & txtStdL.Text & ":" & T_par & ":" & repeat & ":" & position_on_sheet
