@@ -11,9 +11,9 @@ Imports System.Management
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private pe As Boolean
+    Private arcsRunning As Boolean
 
-    Private Sub rp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ArcsStyleToolStripMenuItem.Click
+    Private Sub ArcsStyleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ArcsStyleToolStripMenuItem.Click
         Dim radius As Double
         Dim shiftState As Long
         If (a.z.ActiveShape Is Nothing) Then
@@ -31,9 +31,9 @@ Partial Public Class frmMain
             a.z.ActiveDocument.Unit = a.ab
             a.z.ActiveDocument.BeginCommandGroup(h.bn(-1908637421))
             a.z.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrCenter
-            ' pe is cleared only on normal completion, so an error that jumps to StopError
+            ' arcsRunning is cleared only on normal completion, so an error that jumps to StopError
             ' leaves it True.
-            pe = True
+            arcsRunning = True
 
             Dim deleteData, isFountain As Boolean
             Dim fillColor As CorelDRAW.Color
@@ -61,7 +61,7 @@ Partial Public Class frmMain
 
             If Not chkRotationCenter.Checked Then
                 clicked = False
-                clicked = a.z.ActiveDocument.GetUserClick(centerX, centerY, CInt(shiftState), 1000, False, 396)
+                clicked = a.z.ActiveDocument.GetUserClick(centerX, centerY, CInt(shiftState), 1000, False, cdrCursorShape.cdrCursorSmallcrosshair)
                 If Not clicked Then GoTo StopError
             Else
                 centerX = baseShape.RotationCenterX
@@ -78,7 +78,7 @@ Partial Public Class frmMain
             Else
                 MsgBox(h.bn(-1908636392), MsgBoxStyle.OkOnly)
                 picked = False
-                picked = a.z.ActiveDocument.GetUserClick(pickX, pickY, CInt(shiftState), 10, False, 2)
+                picked = a.z.ActiveDocument.GetUserClick(pickX, pickY, CInt(shiftState), 10, False, cdrCursorShape.cdrCursorPick)
                 If Not picked Then GoTo StopError
                 pickedShapes = a.z.ActivePage.SelectShapesAtPoint(pickX, pickY)
                 If (a.z.ActiveShape Is Nothing) Then
@@ -202,14 +202,14 @@ Partial Public Class frmMain
             ' Unless be is checked, the guide arcs are removed once the modules are placed.
             If Not be.Checked Then pathRange.Delete()
             If deleteData Then dataShape.Delete()
-            pe = False
+            arcsRunning = False
         End If
 
 StopError:
         Stopped()
     End Sub
 
-    Private Sub rq(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectUnderTheOutlineToolStripMenuItem.Click
+    Private Sub SelectUnderTheOutlineToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectUnderTheOutlineToolStripMenuItem.Click
         Dim counter As Long
         On Error GoTo StopError
         If (a.z.ActiveShape Is Nothing) Then
@@ -300,7 +300,7 @@ StopError:
         Stopped()
     End Sub
 
-    Private Sub rr(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnArcsUndo.Click
+    Private Sub btnArcsUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnArcsUndo.Click
         'undo
         On Error GoTo StopError
         a.z.Optimization = True
@@ -315,7 +315,7 @@ StopError:
         a.z.Windows.Refresh()
     End Sub
 
-    Private Sub rs(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cw.ValueChanged, cz.ValueChanged
+    Private Sub ArcsSpacing_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cw.ValueChanged, cz.ValueChanged
         Try
             a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
             ' ToUnits converts from the unit a.ab into the document unit, millimetres here, so
