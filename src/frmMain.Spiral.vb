@@ -3,7 +3,7 @@ Imports System.Xml
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private pf As Boolean
+    Private spiralRunning As Boolean
 
     Private Sub ConvertEllipses_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConvertEllipses.Click
         On Error GoTo L0
@@ -196,9 +196,9 @@ L0:
             'Point de reference au centre
             CorelApp.ActiveDocument.ReferencePoint = CorelDRAW.cdrReferencePoint.cdrCenter
 
-            ' pf stays True while the spiral is being built and is reset only when the build
+            ' spiralRunning stays True while the spiral is being built and is reset only when the build
             ' finishes normally.
-            pf = True
+            spiralRunning = True
 
             Dim removeTarget As Boolean, isFountain As Boolean
             Dim fillColor As CorelDRAW.Color
@@ -232,7 +232,7 @@ L0:
             If chkUseRotationCenter.Checked = False Then 'Spiro Center
 
                 clicked = False
-                clicked = CorelApp.ActiveDocument.GetUserClick(clickX, clickY, shiftState, 1000, False, CType(396, CorelDRAW.cdrCursorShape))
+                clicked = CorelApp.ActiveDocument.GetUserClick(clickX, clickY, shiftState, 1000, False, CorelDRAW.cdrCursorShape.cdrCursorSmallcrosshair)
                 If clicked = False Then GoTo L1
 
             Else
@@ -257,7 +257,7 @@ L0:
                 MsgBox(GetText(-1908636392))
                 picked = False
 
-                picked = CorelApp.ActiveDocument.GetUserClick(pickX, pickY, shiftState, 10, False, CType(2, CorelDRAW.cdrCursorShape))
+                picked = CorelApp.ActiveDocument.GetUserClick(pickX, pickY, shiftState, 10, False, CorelDRAW.cdrCursorShape.cdrCursorPick)
                 If picked = False Then GoTo L1
                 pickedShape = CorelApp.ActivePage.SelectShapesAtPoint(pickX, pickY, False, -1)
 
@@ -435,7 +435,7 @@ L0:
                 spiroObject.Delete()
             End If
 
-            pf = False
+            spiralRunning = False
         End If
 
 L1:
