@@ -33,9 +33,9 @@ Partial Public Class frmMain
       Dim count As Integer = 0
       For Each shapeModule In shapeRang.Shapes
          If shapeModule.Type = CorelDRAW.cdrShapeType.cdrCurveShape Then
-            For Each subpotch1 As CorelDRAW.SubPath In node.Curve.SubPaths
-               For Each subpath2 As CorelDRAW.SubPath In shapeModule.Curve.SubPaths
-                  Dim crossPoints As CorelDRAW.CrossPoints = subpotch1.GetIntersections(subpath2, 1)
+            For Each pathSubPath As CorelDRAW.SubPath In node.Curve.SubPaths
+               For Each moduleSubPath As CorelDRAW.SubPath In shapeModule.Curve.SubPaths
+                  Dim crossPoints As CorelDRAW.CrossPoints = pathSubPath.GetIntersections(moduleSubPath, CorelDRAW.cdrSegmentOffsetType.cdrRelativeSegmentOffset)
                   If crossPoints.Count > 0 Then
                      shapeNodeSelect.Add(shapeModule)
                      dbl = shapeModule.RotationAngle
@@ -60,9 +60,9 @@ Partial Public Class frmMain
             ' deleted after the loop.
             shapeNode = shapeModule.CustomCommand("Convert To Curve", "Convert To Curve")
             shapeNode.Name = "Convert To Curves_al"
-            For Each subpotch1 As CorelDRAW.SubPath In node.Curve.SubPaths
-               For Each subpath2 As CorelDRAW.SubPath In shapeNode.Curve.SubPaths
-                  Dim crossPoints As CorelDRAW.CrossPoints = subpotch1.GetIntersections(subpath2, 1)
+            For Each pathSubPath As CorelDRAW.SubPath In node.Curve.SubPaths
+               For Each moduleSubPath As CorelDRAW.SubPath In shapeNode.Curve.SubPaths
+                  Dim crossPoints As CorelDRAW.CrossPoints = pathSubPath.GetIntersections(moduleSubPath, CorelDRAW.cdrSegmentOffsetType.cdrRelativeSegmentOffset)
                   If crossPoints.Count > 0 Then
                      shapeNodeSelect.Add(shapeModule)
                      dbl = shapeModule.RotationAngle
@@ -109,7 +109,7 @@ Partial Public Class frmMain
          boolIsClose = True
       End If
 
-      Dim shapeoooo As New CorelDRAW.ShapeRange
+      Dim orderedModules As New CorelDRAW.ShapeRange
       For k = 0 To str.Length - 1
          Dim nomObj As Double = Split(str(k), vbTab)(1)
          Dim shape1 As CorelDRAW.Shape = app.ActiveLayer.FindShape(StaticID:=nomObj)
@@ -126,26 +126,26 @@ Partial Public Class frmMain
             End If
          End If
 
-         shapeoooo.Add(shape1)
+         orderedModules.Add(shape1)
          i += 1
       Next
 
       If boolIsClose = False Then
          ' Open path: n modules leave n-1 gaps. Example: path 100 mm, three 10 mm modules, dblLen
          ' = 30-5-5 = 20, gap = (100-20)/2 = 40, centres at 0, 50 and 100.
-         dblSinges = (node.Curve.Length - dblLen) / (shapeoooo.Shapes.Count - 1)
+         dblSinges = (node.Curve.Length - dblLen) / (orderedModules.Shapes.Count - 1)
       Else
          ' Closed path: the last gap wraps back to the first module, so there are n gaps. Example:
          ' 100 mm loop, three 10 mm modules, gap = 70/3.
-         dblSinges = (node.Curve.Length - dblLen) / shapeoooo.Shapes.Count
+         dblSinges = (node.Curve.Length - dblLen) / orderedModules.Shapes.Count
       End If
 
       i = 0
-      shapeoooo.CreateSelection()
-      Call showProg(shapeoooo.Shapes.Count, locale.Strings(32))
+      orderedModules.CreateSelection()
+      Call showProg(orderedModules.Shapes.Count, locale.Strings(32))
       ov.Value = 0
-      For j = 1 To shapeoooo.Shapes.Count
-         With shapeoooo.Shapes.Item(j)
+      For j = 1 To orderedModules.Shapes.Count
+         With orderedModules.Shapes.Item(j)
             .CreateSelection()
             If j = 1 Then
                dbl = 0
@@ -153,12 +153,12 @@ Partial Public Class frmMain
                ' The perpendicular minus 90 degrees gives the tangent, so each module's width runs
                ' along the path.
                dblRotation = node.Curve.SubPaths.Item(1).GetPerpendicularAt(dbl, 1) - 90
-               ' Reference point 9 is the centre, which matches the half-width spacing.
-               shapeoooo.Shapes.Item(j).SetPositionEx(9, dblShapePosX, dblShapePosY)
-               shapeoooo.Shapes.Item(j).Rotate(dblRotation)
+               ' The centre reference point matches the half-width spacing.
+               orderedModules.Shapes.Item(j).SetPositionEx(CorelDRAW.cdrReferencePoint.cdrCenter, dblShapePosX, dblShapePosY)
+               orderedModules.Shapes.Item(j).Rotate(dblRotation)
             End If
             If boolIsClose = False Then
-               If j > 1 And j < shapeoooo.Shapes.Count Then
+               If j > 1 And j < orderedModules.Shapes.Count Then
                   Dim dbl1#, dbl2#
                   dbl1 = Split(str(j - 2), vbTab)(2) / 2
                   dbl2 = Split(str(j - 1), vbTab)(2) / 2
@@ -169,37 +169,37 @@ Partial Public Class frmMain
                   ' type 1 with 0 and 1 for start and end.
                   node.Curve.SubPaths.Item(1).GetPointPositionAt(dblShapePosX, dblShapePosY, dbl, 0)
                   dblRotation = node.Curve.SubPaths.Item(1).GetPerpendicularAt(dbl, 0) - 90
-                  shapeoooo.Shapes.Item(j).SetPositionEx(9, dblShapePosX, dblShapePosY)
-                  shapeoooo.Shapes.Item(j).Rotate(dblRotation)
+                  orderedModules.Shapes.Item(j).SetPositionEx(CorelDRAW.cdrReferencePoint.cdrCenter, dblShapePosX, dblShapePosY)
+                  orderedModules.Shapes.Item(j).Rotate(dblRotation)
                End If
-               If j = shapeoooo.Shapes.Count Then
+               If j = orderedModules.Shapes.Count Then
                   dbl = 1
                   node.Curve.SubPaths.Item(1).GetPointPositionAt(dblShapePosX, dblShapePosY, dbl, 1)
                   dblRotation = node.Curve.SubPaths.Item(1).GetPerpendicularAt(dbl, 1) - 90
-                  shapeoooo.Shapes.Item(j).SetPositionEx(9, dblShapePosX, dblShapePosY)
-                  shapeoooo.Shapes.Item(j).Rotate(dblRotation)
+                  orderedModules.Shapes.Item(j).SetPositionEx(CorelDRAW.cdrReferencePoint.cdrCenter, dblShapePosX, dblShapePosY)
+                  orderedModules.Shapes.Item(j).Rotate(dblRotation)
                End If
             Else
                ' On a closed path the last module is also placed by distance, not pinned to the
                ' end.
-               If j > 1 And j <= shapeoooo.Shapes.Count Then
+               If j > 1 And j <= orderedModules.Shapes.Count Then
                Dim dbl1#, dbl2#
                dbl1 = Split(str(j - 2), vbTab)(2) / 2
                dbl2 = Split(str(j - 1), vbTab)(2) / 2
                dbl = dbl + dbl1 + dblSinges + dbl2
                node.Curve.SubPaths.Item(1).GetPointPositionAt(dblShapePosX, dblShapePosY, dbl, 0)
                dblRotation = node.Curve.SubPaths.Item(1).GetPerpendicularAt(dbl, 0) - 90
-               shapeoooo.Shapes.Item(j).SetPositionEx(9, dblShapePosX, dblShapePosY)
-               shapeoooo.Shapes.Item(j).Rotate(dblRotation)
+               orderedModules.Shapes.Item(j).SetPositionEx(CorelDRAW.cdrReferencePoint.cdrCenter, dblShapePosX, dblShapePosY)
+               orderedModules.Shapes.Item(j).Rotate(dblRotation)
                End If
             End If
          End With
          ov.Value = j
       Next j
-      shapeoooo.CreateSelection()
+      orderedModules.CreateSelection()
    End Sub
 
-   Private Sub btVerticalSize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EqualSpacingAlongTheCurveToolStripMenuItem.Click
+   Private Sub EqualSpacingAlongTheCurveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EqualSpacingAlongTheCurveToolStripMenuItem.Click
       If app.ActiveShape Is Nothing Then
          MsgBox(locale.Strings(26), MsgBoxStyle.Exclamation) : GoTo errEx
       End If
@@ -224,7 +224,7 @@ Partial Public Class frmMain
       shape = app.ActiveShape
 
       If shape.Curve.Nodes.Count = 2 And Not (shape.Curve.SubPaths.Item(1).Segments.Item(1).Type = CorelDRAW.cdrSegmentType.cdrLineSegment) Then
-         shape.Curve.SubPaths.Item(1).AddNodeAt(0.5, 1)
+         shape.Curve.SubPaths.Item(1).AddNodeAt(0.5, CorelDRAW.cdrSegmentOffsetType.cdrRelativeSegmentOffset)
       End If
       ModulesOptimazing(shape)
 
@@ -232,14 +232,14 @@ errEx:
       Stopped()
    End Sub
 
-   Private Sub btHorisontalSize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EqualSpacingAlongASingleSegmentToolStripMenuItem.Click
-      Dim X As Long
+   Private Sub EqualSpacingAlongASingleSegmentToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EqualSpacingAlongASingleSegmentToolStripMenuItem.Click
+      Dim shiftState As Long
       Dim shapeReferens As CorelDRAW.Shape, shapeNode As CorelDRAW.Shape
       Dim dblX As Double, dblY As Double
       On Error GoTo errEx
       Dim isClick As Boolean = False
       Dim doc As CorelDRAW.Document = app.ActiveDocument
-      isClick = doc.GetUserClick(dblX, dblY, X, 1000, False, 396) 'прицел
+      isClick = doc.GetUserClick(dblX, dblY, shiftState, 1000, False, CorelDRAW.cdrCursorShape.cdrCursorSmallcrosshair) 'прицел
       If isClick = False Then GoTo errEx
       Dim shapeRang As CorelDRAW.Shape
 
@@ -278,10 +278,9 @@ errEx:
       Stopped()
    End Sub
 
-   Private Sub btHorisontalSizeSegment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EqualSpacingAlongEachSegmentsToolStripMenuItem.Click
+   Private Sub EqualSpacingAlongEachSegmentsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EqualSpacingAlongEachSegmentsToolStripMenuItem.Click
       Dim shapeNodeSelect As CorelDRAW.Shape
       On Error GoTo errEx
-      '[btHorisontalSizeSegment]
       If app.ActiveShape Is Nothing Then
          MsgBox(locale.Strings(22), MsgBoxStyle.Exclamation) : GoTo errEx
       End If
@@ -311,7 +310,6 @@ errEx:
 
       Next
 
-      '[/btHorisontalSizeSegment]
 errEx:
       Stopped()
    End Sub
