@@ -3,15 +3,15 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
     Dim doc As XmlDocument
     Dim config As String
-    Dim fromFile As Boolean
-    Dim redraw As Boolean
+    Dim closedPathFound As Boolean
+    Dim blendRunning As Boolean
     ''' <summary>
     ''' Fills the single selected outline with blend-generated guide lines, keeps the pieces cut by
     ''' the outline, and passes each piece with the chosen module shape to run8. Every exit goes
     ''' through Sprung1, so Stopped always runs.
     ''' </summary>
     Private Sub MakeTranstion(ByVal sender As Object, ByVal e As System.EventArgs) Handles BlendFillToolStripMenuItem.Click
-        Dim fPoint As Long
+        Dim shiftState As Long
         '-----check selection
         If corelApp.ActiveShape Is Nothing Then
             MsgBox(strings.messText(21), MsgBoxStyle.Exclamation)
@@ -44,12 +44,12 @@ Partial Public Class frmMain
         '---- vitri 2 line cat
         '-----------------------------------------
         Dim steps As Integer = System.Convert.ToInt32(toNumStep.Value)
-        Dim ColMin As Double = System.Convert.ToDouble(toNumRange.Value)
+        Dim moduleSpacing As Double = System.Convert.ToDouble(toNumRange.Value)
         Dim lineB As CorelDRAW.Shape
         Dim lineT As CorelDRAW.Shape
         Dim AllSegments As CorelDRAW.ShapeRange
         Dim CenLines As CorelDRAW.ShapeRange
-        Dim mName As CorelDRAW.Shape
+        Dim closedCopy As CorelDRAW.Shape
         '----------
         Dim mainShape As CorelDRAW.Shape = corelApp.ActiveShape
         Dim tTopX As Double = mainShape.Curve.SubPaths(1).StartNode.PositionX
@@ -60,7 +60,7 @@ Partial Public Class frmMain
         Dim tBot2X As Double
         Dim Top2Y As Double
         Dim Bot2Y As Double
-        redraw = True
+        blendRunning = True
         If chk_Medien.Checked Then
             '----------------
             tTop2X = tTopX
@@ -99,10 +99,10 @@ Partial Public Class frmMain
         mainShape.RemoveFromSelection()
         CenLines = corelApp.ActiveSelectionRange
         '--------
-        mName = Nothing
+        closedCopy = Nothing
         ' Closed copy used only for the point tests below. It is deleted once all lines are cut.
-        mName = mainShape.Duplicate(0, 0)
-        mName.Curve.Closed = True
+        closedCopy = mainShape.Duplicate(0, 0)
+        closedCopy.Curve.Closed = True
         Dim selB As New CorelDRAW.ShapeRange
         '-----------------
         Dim theSegment As CorelDRAW.Shape
@@ -149,7 +149,7 @@ Partial Public Class frmMain
                                 ' The piece's midpoint is tested against the closed duplicate,
                                 ' because the main shape may have been opened above; a piece outside it is dropped.
                                 theShape.Curve.SubPaths(1).GetPointPositionAt(oX, oY, 0.5, CorelDRAW.cdrSegmentOffsetType.cdrRelativeSegmentOffset)
-                                If mName.IsOnShape(oX, oY, -1) = CorelDRAW.cdrPositionOfPointOverShape.cdrOutsideShape Then
+                                If closedCopy.IsOnShape(oX, oY, -1) = CorelDRAW.cdrPositionOfPointOverShape.cdrOutsideShape Then
                                     theShape.Delete()
                                     theShape = Nothing
                                 End If
@@ -164,7 +164,7 @@ Partial Public Class frmMain
                 Next
             Next
         Next
-        If mName IsNot Nothing Then mName.Delete()
+        If closedCopy IsNot Nothing Then closedCopy.Delete()
         selB.CreateSelection()
         '-----------------
         mainShape.AddToSelection()
@@ -179,7 +179,7 @@ Partial Public Class frmMain
             Dim leftX As Double
             Dim leftY As Double
             Dim rL As Double
-            Dim tL As Double
+            Dim moduleWidth As Double
             Dim mWidth As Double
             Dim mHeight As Double
             Dim isFountain As Boolean
@@ -190,9 +190,9 @@ Partial Public Class frmMain
                 selectedShape = corelApp.ActiveShape
             Else
                 MsgBox(strings.messText(34), MsgBoxStyle.SystemModal Or MsgBoxStyle.Information)
-                Dim TwoClick As Boolean = False
-                TwoClick = corelApp.ActiveDocument.GetUserClick(leftX, leftY, fPoint, 10, False, CorelDRAW.cdrCursorShape.cdrCursorPick)
-                If Not TwoClick Then GoTo Sprung1
+                Dim clicked As Boolean = False
+                clicked = corelApp.ActiveDocument.GetUserClick(leftX, leftY, shiftState, 10, False, CorelDRAW.cdrCursorShape.cdrCursorPick)
+                If Not clicked Then GoTo Sprung1
                 Dim mShape As CorelDRAW.Shape = corelApp.ActivePage.SelectShapesAtPoint(leftX, leftY, False)
                 If mShape.Shapes.Count = 0 Then
                     MsgBox(strings.messText(34), MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal)
@@ -209,7 +209,7 @@ Partial Public Class frmMain
             End If
             '----kontrol width und hoehe V-Kontur
             selectedShape.GetSize(mWidth, rL)
-            tL = mWidth
+            moduleWidth = mWidth
             mHeight = rL
             If selectedShape.Fill.Type = CorelDRAW.cdrFillType.cdrFountainFill Then isFountain = True Else isFountain = False
 
@@ -224,15 +224,15 @@ Partial Public Class frmMain
                 End If
                 If chk_split.Checked Then
                     For Each subpath As CorelDRAW.SubPath In theshape2.Curve.SubPaths
-                        If subpath.Closed Then fromFile = True
-                        Dim nmode2 As New CorelDRAW.NodeRange
+                        If subpath.Closed Then closedPathFound = True
+                        Dim cuspNodes As New CorelDRAW.NodeRange
                         Dim tmp As CorelDRAW.Curve = subpath.GetCopy
                         Dim shape As CorelDRAW.Shape = corelApp.ActiveLayer.CreateCurve(tmp)
                         For Each node As CorelDRAW.Node In shape.Curve.Nodes
                             ' The copy is split at cusp nodes. The original piece stays unchanged.
-                            If node.Type = CorelDRAW.cdrNodeType.cdrCuspNode Then nmode2.Add(node)
+                            If node.Type = CorelDRAW.cdrNodeType.cdrCuspNode Then cuspNodes.Add(node)
                         Next
-                        nmode2.BreakApart()
+                        cuspNodes.BreakApart()
 
                         If rbSel.Checked AndAlso chk_Farbe.Checked Then
                             If Not isFountain Then
@@ -245,7 +245,7 @@ Partial Public Class frmMain
                         End If
                         ' A two-node curve gets a middle node before run8.
                         If shape.Curve.Nodes.Count = 2 Then shape.Curve.SubPaths(1).AddNodeAt(0.5, CorelDRAW.cdrSegmentOffsetType.cdrAbsoluteSegmentOffset)
-                        run8(shape, ColMin, tL, selectedShape)
+                        run8(shape, moduleSpacing, moduleWidth, selectedShape)
                         ' The temporary copy is removed after placement.
                         shape.Delete()
                     Next
@@ -261,11 +261,11 @@ Partial Public Class frmMain
 
 
                     If theshape2.Curve.Nodes.Count = 2 Then theshape2.Curve.SubPaths(1).AddNodeAt(0.5, CorelDRAW.cdrSegmentOffsetType.cdrAbsoluteSegmentOffset)
-                    run8(theshape2, ColMin, tL, selectedShape)
+                    run8(theshape2, moduleSpacing, moduleWidth, selectedShape)
                 End If
             Next
         End If
-        redraw = False
+        blendRunning = False
         If Not selB Is Nothing Then
             ' Cut pieces are deleted unless chk_del or chk_Langer is checked. Otherwise they are
             ' sent to the back.
@@ -315,7 +315,7 @@ Err1:
     ''' 1.414, so 4.243 is returned.
     ''' </summary>
     Private Function Lange(ByVal ax1 As Double, ByVal ay1 As Double, ByVal ax2 As Double, ByVal ay2 As Double, ByVal ax3 As Double, ByVal ay3 As Double) As Double
-        Dim minim As Integer
+        Dim pass As Integer
         Dim tmp As Double
         Dim L(3) As Double
         L(0) = Math.Sqrt((Math.Pow((ax2 + ax3 - ax1), 2)) + (Math.Pow((ay2 + ay3 - ay1), 2)))
@@ -323,7 +323,7 @@ Err1:
         L(2) = Math.Sqrt((Math.Pow((ax2 + ax3 - ax1), 2)) + (Math.Pow((ay2 - ay1), 2)))
         L(3) = Math.Sqrt((Math.Pow((ax2 - ax1), 2)) + (Math.Pow((ay2 - ay1), 2)))
         ' Bubble passes sort L ascending, so L(3) ends as the largest distance.
-        For minim = 0 To 3
+        For pass = 0 To 3
             For n As Integer = 0 To 2
                 If L(n) > L(n + 1) Then
                     tmp = L(n)
