@@ -167,19 +167,19 @@ Final:
             GoTo Final
         End If
         Dim crvCopy As CorelDRAW.Curve
-        Dim numnodes() As Boolean
+        Dim reverseSubPath() As Boolean
         ' The upper bound equals the subpath count, so the 1-based subpath indexes fit.
-        ReDim numnodes(tmpShape.Curve.SubPaths.Count)
+        ReDim reverseSubPath(tmpShape.Curve.SubPaths.Count)
         ' Several selected nodes on one subpath set the same flag, so each subpath is reversed at
         ' most once.
         For Each SelectedNode As CorelDRAW.Node In crvSelNodeRange
-            numnodes(SelectedNode.SubPath.Index) = True
+            reverseSubPath(SelectedNode.SubPath.Index) = True
         Next
         ' Flags are read from the live node selection before any edit. The reversal is done on a
         ' copy and written back in one CopyAssign.
         crvCopy = tmpShape.Curve.GetCopy
         For Each tmpSubpath As CorelDRAW.SubPath In crvCopy.SubPaths
-            If numnodes(tmpSubpath.Index) = True Then
+            If reverseSubPath(tmpSubpath.Index) = True Then
                 tmpSubpath.ReverseDirection()
             End If
         Next
@@ -263,7 +263,7 @@ Final:
         objApp.ActiveDocument.Unit = ldk
         Me.NumericUpDown1.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(ReadKFR(xmlDoc.DocumentElement.Item("RadRast").InnerText)), cdrUnit.cdrMillimeter), 3))
         Me.NumericUpDown2.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(ReadKFR(xmlDoc.DocumentElement.Item("PodhVal").InnerText)), cdrUnit.cdrMillimeter), 3))
-        Me.NumericUpDown9.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(ReadKFR(xmlDoc.DocumentElement.Item("тираж").InnerText).ToString), cdrUnit.cdrMillimeter), 3))
+        Me.NumericUpDown9.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(ReadKFR(xmlDoc.DocumentElement.Item("тираж").InnerText)), cdrUnit.cdrMillimeter), 3))
         ' Ud_lin holds "True" or "False" as written by Button7.
         Me.CheckBox2.Checked = CBool(xmlDoc.DocumentElement.Item("Ud_lin").InnerText)
 
@@ -292,9 +292,9 @@ Final:
             Return
         End If
 
-        Dim ry As Double
+        Dim contourOffset As Double
         objApp.ActiveDocument.BeginCommandGroup("Маркировка лотков")
-        ry = Convert.ToDouble(Me.NumericUpDown1.Value)
+        contourOffset = Convert.ToDouble(Me.NumericUpDown1.Value)
         Dim tmpShape As CorelDRAW.Shape
         tmpShape = objApp.ActiveShape
         tmpShape.ConvertToCurves()
@@ -309,7 +309,7 @@ Final:
         Dim tmpShapeRange As CorelDRAW.ShapeRange
         ' The track runs inside the outline at half the spin value; 10 gives a contour 5 units
         ' inside.
-        tmpShapeRange = tmpShape.CreateContour(cdrContourDirection.cdrContourInside, ry / 2, 1, cdrFountainFillBlendType.cdrDirectFountainFillBlend).Separate
+        tmpShapeRange = tmpShape.CreateContour(cdrContourDirection.cdrContourInside, contourOffset / 2, 1, cdrFountainFillBlendType.cdrDirectFountainFillBlend).Separate
         ' Adding the separated shapes and removing the original leaves the contour as ActiveShape.
         tmpShapeRange.AddToSelection()
         tmpShape.RemoveFromSelection()
@@ -364,7 +364,7 @@ Final:
         objApp.ActiveDocument.BeginCommandGroup("mark node")
         objApp.Optimization = True
         Dim tmpShape1 As CorelDRAW.Shape
-        Dim dllS, rFT, rY0, rYi, Width_s As Double
+        Dim thumbWidth, thumbHeight, rY0, rYi, Width_s As Double
         Dim scurve As CorelDRAW.Curve
         Dim tmpShape2 As CorelDRAW.Shape
         Dim tmp_ind, ind_sp, ind_shape, all_shapes As Integer
@@ -432,13 +432,13 @@ Final:
                     If tmpShape1.Curve.SubPaths(ind_sp).Segments(tmp_ind).EndNode.Type = cdrNodeType.cdrCuspNode Then
                         ind_shape += 1
                         ryellow.RGBAssign(255, 100, 0)
-                        rRegular(xi + rY0, yi - (Podhv + xi_text * 8) * ind_sp, Podhv, ryellow)
+                        DrawTick(xi + rY0, yi - (Podhv + xi_text * 8) * ind_sp, Podhv, ryellow)
                         tmpShape2 = objApp.ActiveLayer.CreateArtisticText(xi + rY0, yi - xi_text - (Podhv + xi_text * 8) * ind_sp, Math.Round(rY0, 3) & " " & lbl_1, Size:=12, Alignment:=cdrAlignment.cdrCenterAlignment)
                         tmpShape2.SetRotationCenter(xi + rY0, yi - xi_text - (Podhv + xi_text * 8) * ind_sp)
                         tmpShape2.Rotate(90)
                         ryellow.RGBAssign(255, 255, 255)
                         rblack.RGBAssign(0, 0, 0)
-                        rRegular(xi + rY0, yi - xi_text / 2 - (Podhv + xi_text * 8) * ind_sp, diametr_point, ind_shape, ryellow, rblack)
+                        DrawNumberedCircle(xi + rY0, yi - xi_text / 2 - (Podhv + xi_text * 8) * ind_sp, diametr_point, ind_shape, ryellow, rblack)
                     End If
                     ' And binds tighter than Or, so this reads as (smooth end, line, next not
                     ' line) Or (smooth end, not line, next line): a smooth node where a straight
@@ -452,13 +452,13 @@ Final:
                     tmpShape1.Curve.SubPaths(ind_sp).Segments(tmp_ind).Next.Type = cdrSegmentType.cdrLineSegment Then
                         ind_shape += 1
                         ryellow.RGBAssign(0, 150, 50)
-                        rRegular(xi + rY0, yi - (Podhv + xi_text * 8) * ind_sp, Podhv, ryellow)
+                        DrawTick(xi + rY0, yi - (Podhv + xi_text * 8) * ind_sp, Podhv, ryellow)
                         tmpShape2 = objApp.ActiveLayer.CreateArtisticText(xi + rY0, yi - xi_text - (Podhv + xi_text * 8) * ind_sp, Math.Round(rY0, 3) & " " & lbl_1, Size:=12, Alignment:=cdrAlignment.cdrCenterAlignment)
                         tmpShape2.SetRotationCenter(xi + rY0, yi - xi_text - (Podhv + xi_text * 8) * ind_sp)
                         tmpShape2.Rotate(90)
                         ryellow.RGBAssign(255, 255, 255)
                         rblack.RGBAssign(0, 0, 0)
-                        rRegular(xi + rY0, yi - xi_text / 2 - (Podhv + xi_text * 8) * ind_sp, diametr_point, ind_shape, ryellow, rblack)
+                        DrawNumberedCircle(xi + rY0, yi - xi_text / 2 - (Podhv + xi_text * 8) * ind_sp, diametr_point, ind_shape, ryellow, rblack)
                     End If
                 End If
             Next
@@ -470,14 +470,14 @@ Final:
             tmzShape3.Rotate(90)
             ryellow.RGBAssign(255, 255, 255)
             rblack.RGBAssign(0, 0, 0)
-            rRegular(xi, yi - xi_text / 2 - (Podhv + xi_text * 8) * ind_sp, diametr_point, 0, ryellow, rblack)
+            DrawNumberedCircle(xi, yi - xi_text / 2 - (Podhv + xi_text * 8) * ind_sp, diametr_point, 0, ryellow, rblack)
 
             tmzShape3 = objApp.ActiveLayer.CreateArtisticText(xi + rY0, yi - xi_text - (Podhv + xi_text * 8) * ind_sp, Math.Round(rY0, 3) & " " & lbl_1, Size:=12, Alignment:=cdrAlignment.cdrCenterAlignment)
             tmzShape3.SetRotationCenter(xi + rY0, yi - xi_text - (Podhv + xi_text * 8) * ind_sp)
             tmzShape3.Rotate(90)
             ryellow.RGBAssign(255, 255, 255)
             rblack.RGBAssign(0, 0, 0)
-            rRegular(xi + rY0, yi - xi_text / 2 - (Podhv + xi_text * 8) * ind_sp, diametr_point, 0, ryellow, rblack)
+            DrawNumberedCircle(xi + rY0, yi - xi_text / 2 - (Podhv + xi_text * 8) * ind_sp, diametr_point, 0, ryellow, rblack)
 
             If Me.CheckBox2.Checked = True And Width_s > 0 Then
                 Dim tm_s As CorelDRAW.Shape
@@ -508,9 +508,9 @@ Final:
             ' thumbnail therefore ends 2 times xi_text left of the strip start, on the row's base
             ' line.
             objApp.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrBottomRight
-            tmpShape2.GetSize(dllS, rFT)
+            tmpShape2.GetSize(thumbWidth, thumbHeight)
 
-            tmpShape2.SetSize(dllS * podhvOdsh, rFT * podhvOdsh)
+            tmpShape2.SetSize(thumbWidth * podhvOdsh, thumbHeight * podhvOdsh)
             tmpShape2.SetPosition(xi - xi_text * 2, yi - (Podhv + xi_text * 8) * ind_sp)
             objApp.Optimization = True
 
@@ -523,7 +523,7 @@ Final:
 
             ryellow.RGBAssign(255, 255, 255)
             rblack.RGBAssign(0, 0, 0)
-            rRegular(rY0, rYi, diametr_point, 0, ryellow, rblack)
+            DrawNumberedCircle(rY0, rYi, diametr_point, 0, ryellow, rblack)
             ' Numbering restarts at 0 so the thumbnail circles carry the same numbers as the strip
             ' marks. This holds only while both loops test the same two conditions.
             ind_shape = 0
@@ -536,7 +536,7 @@ Final:
                         ryellow.RGBAssign(255, 100, 0)
                         rblack.RGBAssign(255, 255, 255)
                         ind_shape += 1
-                        rRegular(rY0, rYi, diametr_point, ind_shape, ryellow, rblack)
+                        DrawNumberedCircle(rY0, rYi, diametr_point, ind_shape, ryellow, rblack)
                     End If
                     If Not tmpShape2.Curve.SubPaths(1).Segments(tmp_ind).EndNode.Type = cdrNodeType.cdrCuspNode And _
                     tmpShape2.Curve.SubPaths(1).Segments(tmp_ind).Type = cdrSegmentType.cdrLineSegment And _
@@ -549,7 +549,7 @@ Final:
                         ryellow.RGBAssign(0, 150, 50)
                         rblack.RGBAssign(255, 255, 255)
                         ind_shape += 1
-                        rRegular(rY0, rYi, diametr_point, ind_shape, ryellow, rblack)
+                        DrawNumberedCircle(rY0, rYi, diametr_point, ind_shape, ryellow, rblack)
                     End If
                 End If
 
@@ -606,37 +606,37 @@ Final:
     End Sub
 
     ''' <summary>
-    ''' Draws a circle of radius RRad centred on the point, with RColor as its centred label text.
-    ''' RText fills the circle and RTtext fills the text.
+    ''' Draws a circle of the given radius centred on the point, with label as its centred text.
+    ''' fillColor fills the circle and textColor fills the text.
     ''' </summary>
-    Private Sub rRegular(ByVal RY0 As Double, ByVal RYi As Double, ByVal RRad As Double, ByVal RColor As String, ByVal RText As CorelDRAW.Color, ByVal RTtext As CorelDRAW.Color)
+    Private Sub DrawNumberedCircle(ByVal x As Double, ByVal y As Double, ByVal radius As Double, ByVal label As String, ByVal fillColor As CorelDRAW.Color, ByVal textColor As CorelDRAW.Color)
         Dim crc1 As CorelDRAW.Shape
-        crc1 = objApp.ActiveLayer.CreateEllipse2(RY0, RYi, RRad)
-        crc1.Fill.ApplyUniformFill(RText)
+        crc1 = objApp.ActiveLayer.CreateEllipse2(x, y, radius)
+        crc1.Fill.ApplyUniformFill(fillColor)
         Dim crc2 As CorelDRAW.Shape
-        crc2 = objApp.ActiveLayer.CreateArtisticText(RY0 + RRad / 2, RYi, RColor, Size:=14, Bold:=cdrTriState.cdrTrue, Alignment:=cdrAlignment.cdrMixedAlignment)
+        crc2 = objApp.ActiveLayer.CreateArtisticText(x + radius / 2, y, label, Size:=14, Bold:=cdrTriState.cdrTrue, Alignment:=cdrAlignment.cdrMixedAlignment)
         crc2.AlignToShape(cdrAlignType.cdrAlignHCenter Or cdrAlignType.cdrAlignVCenter, crc1, cdrTextAlignOrigin.cdrTextAlignLastBaseline)
-        crc2.Fill.ApplyUniformFill(RTtext)
+        crc2.Fill.ApplyUniformFill(textColor)
     End Sub
 
     ''' <summary>
-    ''' Draws a vertical tick RRad long upward from the point in colour RText. It also sets the
+    ''' Draws a vertical tick length long upward from the point in tickColor. It also sets the
     ''' document unit to ldk and the reference point to bottom-left.
     ''' </summary>
-    Private Sub rRegular(ByVal RY0 As Double, ByVal RYi As Double, ByVal RRad As Double, ByVal RText As CorelDRAW.Color)
+    Private Sub DrawTick(ByVal x As Double, ByVal y As Double, ByVal length As Double, ByVal tickColor As CorelDRAW.Color)
         objApp.ActiveDocument.Unit = ldk
         objApp.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrBottomLeft
-        Dim tmp_shape13 As Shape
-        tmp_shape13 = objApp.ActiveLayer.CreateLineSegment(RY0, RYi, RY0, RYi + RRad)
-        tmp_shape13.Outline.Color.RGBAssign(255, 100, 0)
-        tmp_shape13.Outline.Color = RText
+        Dim tick As Shape
+        tick = objApp.ActiveLayer.CreateLineSegment(x, y, x, y + length)
+        tick.Outline.Color.RGBAssign(255, 100, 0)
+        tick.Outline.Color = tickColor
     End Sub
 
 
     ''' <summary>
     ''' This handles CheckBox2: the run length is editable only while the box is checked.
     ''' </summary>
-    Private Sub NumericUpDown9_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
+    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
         If Me.CheckBox2.Checked = True Then
             Me.NumericUpDown9.Enabled = True
         Else
