@@ -36,7 +36,7 @@ Public Class frmCount
         Me.ListView1.Columns.Add("Name", 80, HorizontalAlignment.Center)
         Me.ListView1.Columns.Add("Angle", 20, HorizontalAlignment.Center)
         Me.ListView1.Columns.Add("Color", 70, HorizontalAlignment.Center)
-        Me.ListView1.Columns.Add("Divider Size = " & hlptext & Chr(34), 100, HorizontalAlignment.Center)
+        Me.ListView1.Columns.Add("Divider Size = " & dividerSize & Chr(34), 100, HorizontalAlignment.Center)
         Me.ListView1.Columns.Add("Length", 50, HorizontalAlignment.Center)
         Me.ListView1.Columns.Add("Weight", 50, HorizontalAlignment.Center)
         Me.ListView1.Columns.Add("Qty", 50, HorizontalAlignment.Center)
@@ -45,17 +45,17 @@ Public Class frmCount
 
         Dim LedName As String
         Dim SubName As String
-        Dim a1, a2, ang, color, A3, A4, splitname As String
+        Dim LedColor, LedWeight, ang, color, LedLength, A4, splitname As String
         Dim tmp_shp_R As CorelDRAW.ShapeRange
-        Dim SubString As String
+        Dim ChainNo As String
 
         Dim cSum As Double
-        Dim mlen, mWeight, q, q1, q2 As Double
+        Dim mlen, mWeight, groupLength, totalWeight, groupWeight As Double
 
         cSum = 0.0#
-        q1 = 0.0#
-        q2 = 0.0#
-        q = 0.0#
+        totalWeight = 0.0#
+        groupWeight = 0.0#
+        groupLength = 0.0#
         mlen = 0.0#
 
         Me.Cursor = Cursors.WaitCursor
@@ -66,22 +66,22 @@ Public Class frmCount
             ' weight and 5 the length. A name with fewer than six fields raises an error and jumps
             ' to err.
             SubName = Split(LedName, ",")(1)
-            SubString = Split(LedName, ",")(2)  ' gets the chain #
-            a1 = Split(LedName, ",")(3)
-            a2 = af(Trim(Split(LedName, ",")(4)))
-            A3 = af(Trim(Split(LedName, ",")(5)))
+            ChainNo = Split(LedName, ",")(2)  ' gets the chain #
+            LedColor = Split(LedName, ",")(3)
+            LedWeight = af(Trim(Split(LedName, ",")(4)))
+            LedLength = af(Trim(Split(LedName, ",")(5)))
             ' The wildcard pattern follows the same field order as the name, so the three values
             ' must stay in that order.
-            tmp_shp_R = theAPP.ActiveSelection.Shapes.FindShapes("PP Contour,*" & SubName & "," & SubString & "," & a1 & ",*")
+            tmp_shp_R = theAPP.ActiveSelection.Shapes.FindShapes("PP Contour,*" & SubName & "," & ChainNo & "," & LedColor & ",*")
             cSum = cSum + tmp_shp_R.Shapes.Count
             ' Group weight is the per-LED weight times the count, e.g. 2.5 × 4 = 10. The running
             ' sum is what Label4 shows.
-            q2 = a2 * tmp_shp_R.Shapes.Count
-            q1 = q1 + q2
+            groupWeight = LedWeight * tmp_shp_R.Shapes.Count
+            totalWeight = totalWeight + groupWeight
 
             ' Group length is built the same way, e.g. 1.2 × 4 = 4.8.
-            q = A3 * tmp_shp_R.Shapes.Count
-            mlen = mlen + q
+            groupLength = LedLength * tmp_shp_R.Shapes.Count
+            mlen = mlen + groupLength
 
             ' Items.Item(itr) assumes the list starts empty, so row itr is the item just added.
             Me.ListView1.Items.Add((itr + 1))
@@ -96,16 +96,16 @@ Public Class frmCount
                 ' Row style must be off, or the sub-item back color is ignored. Both branches add
                 ' a sub-item, so later columns keep their indexes; the export and the row click
                 ' read SubItems(3) and (4).
-                Me.ListView1.Items.Item(itr).SubItems(2).BackColor = findcol(a1)
+                Me.ListView1.Items.Item(itr).SubItems(2).BackColor = findcol(LedColor)
             End If
 
-            Me.ListView1.Items.Item(itr).SubItems.Add(a1)
-            Me.ListView1.Items.Item(itr).SubItems.Add(SubString)
-            Me.ListView1.Items.Item(itr).SubItems.Add(A3)
-            Me.ListView1.Items.Item(itr).SubItems.Add(a2)
+            Me.ListView1.Items.Item(itr).SubItems.Add(LedColor)
+            Me.ListView1.Items.Item(itr).SubItems.Add(ChainNo)
+            Me.ListView1.Items.Item(itr).SubItems.Add(LedLength)
+            Me.ListView1.Items.Item(itr).SubItems.Add(LedWeight)
             Me.ListView1.Items.Item(itr).SubItems.Add(tmp_shp_R.Shapes.Count.ToString)
-            Me.ListView1.Items.Item(itr).SubItems.Add(q.ToString)
-            Me.ListView1.Items.Item(itr).SubItems.Add(q2.ToString)
+            Me.ListView1.Items.Item(itr).SubItems.Add(groupLength.ToString)
+            Me.ListView1.Items.Item(itr).SubItems.Add(groupWeight.ToString)
 
             tmp_shp_R.RemoveFromSelection()
 
@@ -115,7 +115,7 @@ Public Class frmCount
 
 
         Label2.Text = cSum
-        Label4.Text = q1
+        Label4.Text = totalWeight
         Label6.Text = mlen
 
 ' Reached on success, on an empty result and on any error, so optimization and events are always
@@ -219,13 +219,13 @@ err:
 
         For i = 0 To count - 1
             If Me.ListView1.Items.Item(i).Selected Then
-                Dim ShpName As String, ShpAng As String, ShpChn As String
+                Dim ShpName As String, ShpColor As String, ShpChn As String
                 ShpName = Me.ListView1.Items.Item(i).SubItems(1).Text
-                ShpAng = Me.ListView1.Items.Item(i).SubItems(3).Text
+                ShpColor = Me.ListView1.Items.Item(i).SubItems(3).Text
                 ShpChn = Me.ListView1.Items.Item(i).SubItems(4).Text
                 ' This uses the same pattern as the report loop, but searches all_in, since the
                 ' live selection was emptied while the report was built.
-                Dim temp_Shp As CorelDRAW.ShapeRange = all_in.Shapes.FindShapes("PP Contour,*" & ShpName & "," & ShpChn & "," & ShpAng & ",*")
+                Dim temp_Shp As CorelDRAW.ShapeRange = all_in.Shapes.FindShapes("PP Contour,*" & ShpName & "," & ShpChn & "," & ShpColor & ",*")
                 temp_Shp.CreateSelection()
             End If
         Next
@@ -233,5 +233,5 @@ err:
     End Sub
 
     ''' <summary>The divider size shown in the column header; nothing sets it.</summary>
-    Dim hlptext As String
+    Dim dividerSize As String
 End Class
