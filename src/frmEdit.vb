@@ -5,16 +5,16 @@ Public Class frmEdit
     ''' </summary>
     Dim _path As String = Environ("appdata") + "\LEDTool6\templates.xml"
     Dim txtCell As TextBox
-    Const t1 As String = "offsets in the working unit"
+    Const offsetsNote As String = "offsets in the working unit"
 
     ''' <summary>
     ''' Fills the template list from the first child of the root element, in document order, so a
     ''' list index equals the child node index used by the grid and save code.
     ''' </summary>
-    Private Sub Load1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim n As Xml.XmlNode
         Try
-            Label3.Text = t1
+            Label3.Text = offsetsNote
             myXML.Load(_path)
             Dim b As String
             'FOND COLOR
@@ -112,15 +112,15 @@ Public Class frmEdit
                 AnArg = Split(mystring1, "#")
                 Dim xxx As Integer
                 xxx = AnArg.Length()
-                Dim al, ah, at, ap As String
+                Dim hOffset, vOffset, at, ap As String
                 Dim arg() As String
                 Dim x As Integer
                 For x = 0 To xxx - 1
-                    al = Split(mystring1, "#")(x)
-                    ah = Split(mystring2, "#")(x)
+                    hOffset = Split(mystring1, "#")(x)
+                    vOffset = Split(mystring2, "#")(x)
                     at = Split(myThick, "#")(x)
                     ap = Split(mystring4, "#")(x)
-                    arg = New String() {CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(_Def(al)), CorelDRAW.cdrUnit.cdrMillimeter), 3)), CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(_Def(ah)), CorelDRAW.cdrUnit.cdrMillimeter), 3)), _Def(at), _Def(ap)}
+                    arg = New String() {CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(_Def(hOffset)), CorelDRAW.cdrUnit.cdrMillimeter), 3)), CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(_Def(vOffset)), CorelDRAW.cdrUnit.cdrMillimeter), 3)), _Def(at), _Def(ap)}
                     DataGridView1.Rows.Add(arg)
                 Next x
             End If
@@ -157,12 +157,12 @@ Public Class frmEdit
         Me.Close()
     End Sub
     ''' <summary>
-    ''' Load1 clears the list, which resets the selection, so it reloads template 0 even if already
-    ''' chosen; restoring t then reloads the previous template from the file.
+    ''' frmEdit_Load clears the list, which resets the selection, so it reloads template 0 even if
+    ''' already chosen; restoring t then reloads the previous template from the file.
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim t As Integer = ComboBox1.SelectedIndex
-        Load1(AcceptButton, e)
+        frmEdit_Load(AcceptButton, e)
         ComboBox1.SelectedIndex = t
     End Sub
 
@@ -319,15 +319,15 @@ Public Class frmEdit
     ''' </summary>
     Private Sub DataGridView1_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles DataGridView1.EditingControlShowing
         txtCell = e.Control()
-        RemoveHandler txtCell.KeyPress, AddressOf DataGridView1_KeyPress
-        AddHandler txtCell.KeyPress, AddressOf DataGridView1_KeyPress
+        RemoveHandler txtCell.KeyPress, AddressOf txtCell_KeyPress
+        AddHandler txtCell.KeyPress, AddressOf txtCell_KeyPress
 
     End Sub
 
     ''' <summary>
     ''' Every key typed in any column passes through _KpNum.
     ''' </summary>
-    Private Sub DataGridView1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtCell_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         If DataGridView1.CurrentCell.ColumnIndex >= 0 Then
             _KpNum(txtCell, e)
 
