@@ -62,13 +62,13 @@ Public Class frmMatrBit
     End Sub
 
 #Region "Form"
-    Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
+    Private Sub frmMatrBit_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
         ' mm1 and mm2 hold the cursor offset inside the form at mouse down. The move handler keeps
         ' that offset so the form follows the cursor.
         mm1 = Control.MousePosition.X - Me.Location.X
         mm2 = Control.MousePosition.Y - Me.Location.Y
     End Sub
-    Private Sub Form1_MouseMove1(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
+    Private Sub frmMatrBit_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Then
             StPos = Control.MousePosition
             StPos.X = StPos.X - mm1
@@ -98,7 +98,7 @@ Public Class frmMatrBit
         ResizeBitMap = myImg
     End Function
 
-    Private Sub frmPhotoCard_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmMatrBit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             If CorelApp.ActiveShape Is Nothing Then
                 MsgBox(R.GetString(80), MsgBoxStyle.Exclamation)
@@ -184,7 +184,7 @@ Public Class frmMatrBit
 #End Region
 
 #Region "Mouse"
-    Private Sub Form1_MouseMove2(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox9.MouseHover
+    Private Sub PictureBox9_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox9.MouseHover
         If SelTool Or Bautoline Then
             Me.Cursor = Cursors.Cross
         End If
@@ -569,7 +569,7 @@ ResetTools:
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         ' Re-runs the whole load, re-reading the selection and re-exporting at the current colour
         ' count; earlier preview edits are replaced.
-        frmPhotoCard_Load(Me.AcceptButton, AcceptButton)
+        frmMatrBit_Load(Me.AcceptButton, AcceptButton)
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
@@ -1054,7 +1054,7 @@ OutMy:
         MyPress(NumericUpDown3, e)
     End Sub
 
-    Private Sub nud_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NumericUpDown4.KeyPress
+    Private Sub NumericUpDown4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NumericUpDown4.KeyPress
         MyPress(NumericUpDown4, e)
     End Sub
 
@@ -1096,14 +1096,14 @@ OutMy:
         Bautoline = True
     End Sub
 
-    Private Sub Eraser_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox4.CheckedChanged
+    Private Sub CheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox4.CheckedChanged
 
         If CheckBox4.Checked Then CheckBox2.Checked = False
         If CheckBox4.Checked Then BEndUp = True Else BEndUp = False
 
     End Sub
 
-    Private Sub PictureBox5_Click1(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
+    Private Sub CheckBox2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
         If CheckBox2.Checked Then CheckBox4.Checked = False
 
         If CheckBox2.Checked Then Begerase = True Else Begerase = False
@@ -1116,7 +1116,7 @@ OutMy:
     ''' shows it on Button16. Timer2 stops Timer1 once GetAsyncKeyState reports the left mouse
     ''' button (virtual key 1), which fixes the colour that was clicked.
     ''' </summary>
-    Private Sub Rescale(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
+    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         Timer2.Start()
         Timer1.Start()
     End Sub
