@@ -6,7 +6,7 @@ Public Class frmMatrBit
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Colour taken by the screen sampler; the Begerase brush paints with it.
+    ''' Colour taken by the screen sampler; the brush (BrushOn) paints with it.
     ''' </summary>
     Dim BkCol As System.Drawing.Color
     Dim myUnits As cdrUnit
@@ -47,10 +47,10 @@ Public Class frmMatrBit
     ''' When True, the next PictureBox9 paint rebuilds the preview from PictureBox1 through the
     ''' colour matrix.
     ''' </summary>
-    Dim BnotMekt As Boolean = False
-    Dim BEndUp As Boolean = False
-    Dim Begerase As Boolean = False
-    Dim Bautoline As Boolean = False
+    Dim RebuildPreview As Boolean = False
+    Dim EraserOn As Boolean = False
+    Dim BrushOn As Boolean = False
+    Dim KnifeOn As Boolean = False
     Dim prevPoint As Point? = Nothing
     Dim Bdeltax, BdeltaY As Double
 
@@ -185,7 +185,7 @@ Public Class frmMatrBit
 
 #Region "Mouse"
     Private Sub PictureBox9_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox9.MouseHover
-        If SelTool Or Bautoline Then
+        If SelTool Or KnifeOn Then
             Me.Cursor = Cursors.Cross
         End If
     End Sub
@@ -227,7 +227,7 @@ Public Class frmMatrBit
 
 
         'Begin Eraser
-        If Bautoline Then
+        If KnifeOn Then
             ' Knife mode runs four passes that work inward from each edge: rows left to right,
             ' then right to left, then columns top to bottom, then bottom to top. Each pass steps
             ' over pixels already equal to BkIm and erases matching pixels until the first one
@@ -300,7 +300,7 @@ Public Class frmMatrBit
 
 ResetTools:
         SelTool = False
-        Bautoline = False
+        KnifeOn = False
         CorelApp.Optimization = False
     End Sub
 
@@ -308,7 +308,7 @@ ResetTools:
         Dim dx, dy As Integer
         Dim brushSize As Integer
         Dim eraseBrush, paintBrush As SolidBrush
-        If Not BEndUp And Not Begerase Then
+        If Not EraserOn And Not BrushOn Then
             If e.Button = Windows.Forms.MouseButtons.Left Then
                 dx = Bpoint.X - e.X
                 dy = Bpoint.Y - e.Y
@@ -316,18 +316,18 @@ ResetTools:
                 ' Subtracting the read value therefore adds the current scroll to the drag delta.
                 Panel1.AutoScrollPosition = New Point(dx - Panel1.AutoScrollPosition.X, dy - Panel1.AutoScrollPosition.Y)
             End If
-        ElseIf (BEndUp Or Begerase) AndAlso prevPoint.HasValue Then
-            ' Brush strokes draw straight into PictureBox9.Image. BEndUp paints BkIm, which the
-            ' fill treats as empty, and Begerase paints BkCol from the screen sampler.
+        ElseIf (EraserOn Or BrushOn) AndAlso prevPoint.HasValue Then
+            ' Brush strokes draw straight into PictureBox9.Image. EraserOn paints BkIm, which the
+            ' fill treats as empty, and BrushOn paints BkCol from the screen sampler.
             Using g As Graphics = Graphics.FromImage(PictureBox9.Image)
                 brushSize = TrackBar5.Value
-                If BEndUp Then
+                If EraserOn Then
                     eraseBrush = New SolidBrush(BkIm)
                     ' The disc is centred on the cursor: size 6 at (50,50) starts at (47,47).
                     g.FillEllipse(eraseBrush, CInt(e.X - brushSize / 2), CInt(e.Y - brushSize / 2), brushSize, brushSize)
                     eraseBrush.Dispose()
                 End If
-                If Begerase Then
+                If BrushOn Then
                     paintBrush = New SolidBrush(BkCol)
                     g.FillEllipse(paintBrush, CInt(e.X - brushSize / 2), CInt(e.Y - brushSize / 2), brushSize, brushSize)
                     paintBrush.Dispose()
@@ -493,7 +493,7 @@ ResetTools:
         PictureBox1.Invalidate()
         PictureBox9.Invalidate()
 
-        BnotMekt = True
+        RebuildPreview = True
 
     End Sub
 
@@ -502,9 +502,9 @@ ResetTools:
 
         If Not PictureBox1.Image Is Nothing Then
 
-            ' The preview is rebuilt only when a control has set BnotMekt; ordinary repaints leave
+            ' The preview is rebuilt only when a control has set RebuildPreview; ordinary repaints leave
             ' the image as it is.
-            If BnotMekt Then
+            If RebuildPreview Then
 
                 ' r, g and b are luminance weights for a saturation matrix.
                 Dim r, g, b, trackR, trackG, trackB As Single
@@ -550,7 +550,7 @@ ResetTools:
                 AttA.SetColorMatrix(mm)
                 gr_.DrawImage(PictureBox1.Image, rect, 0, 0, wdth, hght, GraphicsUnit.Pixel, AttA)
                 PictureBox1.Refresh()
-                ' Assigning the image triggers another paint. BnotMekt is cleared below, so that
+                ' Assigning the image triggers another paint. RebuildPreview is cleared below, so that
                 ' paint does not rebuild again.
                 PictureBox9.Image = NewImg
                 gr_.Dispose()
@@ -558,7 +558,7 @@ ResetTools:
             End If
 
         End If
-        BnotMekt = False
+        RebuildPreview = False
 
     End Sub
 
@@ -573,7 +573,7 @@ ResetTools:
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        BEndUp = False
+        EraserOn = False
         SelTool = True
     End Sub
 
@@ -937,13 +937,13 @@ OutMy:
     End Sub
 
     Private Sub TrackBar3_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar3.Scroll
-        BnotMekt = True
+        RebuildPreview = True
         ToolTip1.SetToolTip(Me.TrackBar3, Me.TrackBar3.Value)
         PictureBox9.Invalidate()
     End Sub
 
     Private Sub TrackBar4_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar4.Scroll
-        BnotMekt = True
+        RebuildPreview = True
         ToolTip1.SetToolTip(Me.TrackBar4, Me.TrackBar4.Value)
         PictureBox9.Invalidate()
     End Sub
@@ -1012,7 +1012,7 @@ OutMy:
 
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         TrackBar4.Value = 0
-        BnotMekt = True
+        RebuildPreview = True
         PictureBox9.Invalidate()
     End Sub
 
@@ -1033,7 +1033,7 @@ OutMy:
 #Region "Rescale"
 
     Private Sub TrackBar2_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar2.Scroll
-        BnotMekt = True
+        RebuildPreview = True
         ToolTip1.SetToolTip(Me.TrackBar2, Me.TrackBar2.Value)
         PictureBox9.Invalidate()
     End Sub
@@ -1060,19 +1060,19 @@ OutMy:
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         TrackBar2.Value = 0
-        BnotMekt = True
+        RebuildPreview = True
         PictureBox9.Invalidate()
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         TrackBar3.Value = 100
-        BnotMekt = True
+        RebuildPreview = True
         PictureBox9.Invalidate()
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         TrackBar4.Value = 100
-        BnotMekt = True
+        RebuildPreview = True
         PictureBox9.Invalidate()
     End Sub
 
@@ -1092,21 +1092,21 @@ OutMy:
     End Sub
 
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
-        BEndUp = False
-        Bautoline = True
+        EraserOn = False
+        KnifeOn = True
     End Sub
 
     Private Sub CheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox4.CheckedChanged
 
         If CheckBox4.Checked Then CheckBox2.Checked = False
-        If CheckBox4.Checked Then BEndUp = True Else BEndUp = False
+        If CheckBox4.Checked Then EraserOn = True Else EraserOn = False
 
     End Sub
 
     Private Sub CheckBox2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
         If CheckBox2.Checked Then CheckBox4.Checked = False
 
-        If CheckBox2.Checked Then Begerase = True Else Begerase = False
+        If CheckBox2.Checked Then BrushOn = True Else BrushOn = False
 
     End Sub
 
