@@ -211,8 +211,8 @@ Public Class frmMatrBit
             Bcol = bm.GetPixel(e.X, e.Y)
             sensit = TrackBar1.Value
             Dim mycol As System.Drawing.Color
-            For y As Integer = 0 To CInt(bm.Height - 1) Step 1
-                For x As Integer = 0 To CInt(bm.Width - 1) Step 1
+            For y As Integer = 0 To bm.Height - 1
+                For x As Integer = 0 To bm.Width - 1
                     mycol = bm.GetPixel(x, y)
                     ' Widening to Long keeps the channel differences signed. The root is rounded
                     ' to a whole number before the compare.
@@ -238,8 +238,8 @@ Public Class frmMatrBit
             Bcol = bm3.GetPixel(e.X, e.Y)
             sensit = TrackBar1.Value
 
-            For y As Integer = 0 To bm3.Height - 1 Step 1
-                For x As Integer = 0 To bm3.Width - 1 Step 1
+            For y As Integer = 0 To bm3.Height - 1
+                For x As Integer = 0 To bm3.Width - 1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
                         Continue For
@@ -252,7 +252,7 @@ Public Class frmMatrBit
                 Next x
             Next y
 
-            For y As Integer = 0 To bm3.Height - 1 Step 1
+            For y As Integer = 0 To bm3.Height - 1
                 For x As Integer = bm3.Width - 1 To 0 Step -1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
@@ -267,8 +267,8 @@ Public Class frmMatrBit
             Next y
 
 
-            For x As Integer = 0 To bm3.Width - 1 Step 1
-                For y As Integer = 0 To bm3.Height - 1 Step 1
+            For x As Integer = 0 To bm3.Width - 1
+                For y As Integer = 0 To bm3.Height - 1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
                         Continue For
@@ -281,7 +281,7 @@ Public Class frmMatrBit
                 Next y
             Next x
 
-            For x As Integer = 0 To bm3.Width - 1 Step +1
+            For x As Integer = 0 To bm3.Width - 1
                 For y As Integer = bm3.Height - 1 To 0 Step -1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
