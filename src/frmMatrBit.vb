@@ -35,8 +35,8 @@ Public Class frmMatrBit
     Dim brst As Boolean = False
     Dim Bpoint As New Point
     Dim PrP As Integer = 0
-    Dim f As New Form
-    Dim p As New System.Windows.Forms.ProgressBar
+    Dim progressWindow As New Form
+    Dim rowProgress As New System.Windows.Forms.ProgressBar
     ''' <summary>
     ''' Element size in the ruler unit; the grid pitch is this plus the gap.
     ''' </summary>
@@ -717,7 +717,7 @@ ResetTools:
 
         Me.Cursor = Cursors.WaitCursor
         showProg(TpOffs, R.GetString(85))
-        p.Value = 0
+        rowProgress.Value = 0
 
         MinSize = CDbl(NumericUpDown4.Value)
         PXI = 0
@@ -850,7 +850,7 @@ ResetTools:
             Next PrHor
 
             ' Progress advances once per finished row.
-            p.Value = PRND
+            rowProgress.Value = PRND
 
         Next PRND
 
@@ -865,9 +865,9 @@ OutMy:
             CorelApp.ActiveDocument.EndCommandGroup()
         End If
 
-        p.Value = 0
+        rowProgress.Value = 0
 
-        f.Hide()
+        progressWindow.Hide()
 
         Me.Cursor = Cursors.Default
         CorelApp.Clipboard.Clear()
@@ -884,7 +884,7 @@ OutMy:
 
     Public Sub showProg(ByVal maxpr As Integer, ByVal title As String)
 
-        With f
+        With progressWindow
             .Width = 300
             .FormBorderStyle = Windows.Forms.FormBorderStyle.FixedToolWindow
             .Height = 65
@@ -894,7 +894,7 @@ OutMy:
             .Show()
         End With
 
-        With p
+        With rowProgress
             .Visible = True
             .Width = 270
             .Left = 10
@@ -903,7 +903,7 @@ OutMy:
             .Maximum = maxpr
         End With
 
-        f.Controls.Add(p)
+        progressWindow.Controls.Add(rowProgress)
 
     End Sub
 #End Region
