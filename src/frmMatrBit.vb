@@ -42,7 +42,7 @@ Public Class frmMatrBit
     ''' </summary>
     Dim BwBnt, BhBnt As Single
     Dim StPos As New Point
-    Dim mm1, mm2 As Integer
+    Dim grabX, grabY As Integer
     ''' <summary>
     ''' When True, the next PictureBox9 paint rebuilds the preview from PictureBox1 through the
     ''' colour matrix.
@@ -63,16 +63,16 @@ Public Class frmMatrBit
 
 #Region "Form"
     Private Sub frmMatrBit_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
-        ' mm1 and mm2 hold the cursor offset inside the form at mouse down. The move handler keeps
+        ' grabX and grabY hold the cursor offset inside the form at mouse down. The move handler keeps
         ' that offset so the form follows the cursor.
-        mm1 = Control.MousePosition.X - Me.Location.X
-        mm2 = Control.MousePosition.Y - Me.Location.Y
+        grabX = Control.MousePosition.X - Me.Location.X
+        grabY = Control.MousePosition.Y - Me.Location.Y
     End Sub
     Private Sub frmMatrBit_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Then
             StPos = Control.MousePosition
-            StPos.X = StPos.X - mm1
-            StPos.Y = StPos.Y - mm2
+            StPos.X = StPos.X - grabX
+            StPos.Y = StPos.Y - grabY
             Me.Location = StPos
         End If
     End Sub
