@@ -155,7 +155,7 @@ Public Class frmMatrBit
 
             CorelApp.ActiveDocument.Unit = myUnits
 
-            ' The range is made the active selection because the export in SelToLevel0 takes
+            ' The range is made the active selection because the export in ExportSelection takes
             ' cdrSelection.
             SR = CorelApp.ActiveSelectionRange
             SR.CreateSelection()
@@ -168,7 +168,7 @@ Public Class frmMatrBit
             RasterWidth = 210
             RasterHeight = YM * RasterWidth / XM
 
-            SelToLevel0()
+            ExportSelection()
             Me.Visible = True
             SelTool = False
             ComboBox1.Items.Clear()
@@ -364,7 +364,7 @@ ResetTools:
     ''' and picking a class twice in a row makes the other classes more likely. The final UCase
     ''' leaves only digits and capital letters.
     ''' </summary>
-    Private Function GenerateCode30() As String
+    Private Function RandomFileName() As String
         Randomize()
         Dim StrLen As Integer = 6 ' Length of string
         Dim LastClass As Integer 'Store the last class selected 
@@ -389,7 +389,7 @@ ResetTools:
             BVariance2 = 2
             RNDChr = 97 + CInt(Rnd() * 25) ' Letter "a-z"
         End If
-        GenerateCode30 = CStr(Chr(RNDChr))
+        RandomFileName = CStr(Chr(RNDChr))
 
         'Succeeding characters
         For I = 2 To StrLen Step 1
@@ -438,10 +438,10 @@ ResetTools:
                 LastClass = 3 ' Just the flag of the previous class
                 RNDChr = 97 + CInt(Rnd() * 25)
             End If
-            GenerateCode30 = GenerateCode30 & CStr(Chr(RNDChr))
+            RandomFileName = RandomFileName & CStr(Chr(RNDChr))
         Next
 
-        GenerateCode30 = UCase(GenerateCode30)
+        RandomFileName = UCase(RandomFileName)
 
     End Function
 
@@ -452,10 +452,10 @@ ResetTools:
     ''' regions come out as single palette colours, which the exact BkIm match and the distance
     ''' tools depend on.
     ''' </summary>
-    Private Sub SelToLevel0()
-        Dim sr As ExportFilter
+    Private Sub ExportSelection()
+        Dim exporter As ExportFilter
         Dim optSpt As StructPaletteOptions
-        Dim MyClassName As String = Dat & "\" & GenerateCode30() & ".bmp"
+        Dim bmpPath As String = Dat & "\" & RandomFileName() & ".bmp"
 
         optSpt = CorelApp.CreateStructPaletteOptions
         Dim dummy As Bitmap
@@ -466,14 +466,14 @@ ResetTools:
             .Smoothing = 0
         End With
 
-        sr = CorelApp.ActiveDocument.ExportBitmap(MyClassName, cdrFilter.cdrBMP, cdrExportRange.cdrSelection, cdrImageType.cdrPalettedImage, RasterWidth, RasterHeight, 96, 96, cdrAntiAliasingType.cdrNoAntiAliasing, False, False, False, False, cdrCompressionType.cdrCompressionNone, optSpt, Nothing)
-        sr.Finish()
+        exporter = CorelApp.ActiveDocument.ExportBitmap(bmpPath, cdrFilter.cdrBMP, cdrExportRange.cdrSelection, cdrImageType.cdrPalettedImage, RasterWidth, RasterHeight, 96, 96, cdrAntiAliasingType.cdrNoAntiAliasing, False, False, False, False, cdrCompressionType.cdrCompressionNone, optSpt, Nothing)
+        exporter.Finish()
 
         ' A copy of the export is kept, so the file is released and removed.
-        Using exported As New System.Drawing.Bitmap(MyClassName)
+        Using exported As New System.Drawing.Bitmap(bmpPath)
             dummy = New System.Drawing.Bitmap(exported)
         End Using
-        IO.File.Delete(MyClassName)
+        IO.File.Delete(bmpPath)
 
         ' BkIm is the value that marks a pixel as empty for the tools and for Button3.
         BkIm = Panel1.BackColor
