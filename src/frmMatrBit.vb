@@ -24,7 +24,7 @@ Public Class frmMatrBit
     Dim Dat As String = (Environ("APPDATA") & "\Bellario\MatrBox")
     Dim SelTool As Boolean
     Dim B_Sh As Shape
-    Dim BisFigure As Boolean
+    Dim ElementPicked As Boolean
     ''' <summary>
     ''' Element size in millimetres, read in Button1.
     ''' </summary>
@@ -392,7 +392,7 @@ ResetTools:
         RandomFileName = CStr(Chr(RNDChr))
 
         'Succeeding characters
-        For I = 2 To StrLen Step 1
+        For I = 2 To StrLen
             A = Rnd() * (BVariance1 + BVariance2 + BVariance3)
             If A < CInt(BVariance1) Then
                 If LastClass = 1 Then
@@ -603,7 +603,7 @@ ResetTools:
             BwBnt = CorelApp.ActiveDocument.ToUnits(Bwpj, cdrUnit.cdrMillimeter)
             BhBnt = CorelApp.ActiveDocument.ToUnits(Bhpj, cdrUnit.cdrMillimeter)
             Label4.Text = CStr(Math.Round(BwBnt, 3)) & "" & MF & "" & CStr(Math.Round(BhBnt, 3)) & "" & MF
-            BisFigure = True
+            ElementPicked = True
             ' A fountain fill sets brst, so Button3 colours only the start colour.
             If B_Sh.Fill.Type = cdrFillType.cdrFountainFill Then
                 brst = True
@@ -629,7 +629,7 @@ ResetTools:
 
         CorelApp.ActiveDocument.Unit = myUnits
 
-        If BisFigure = False Then
+        If ElementPicked = False Then
             MsgBox(R.GetString(12), MsgBoxStyle.Information)
             Exit Sub
         End If
