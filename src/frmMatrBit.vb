@@ -6,7 +6,7 @@ Public Class frmMatrBit
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Colour taken by the screen sampler; the Begerase brush paints with it.
+    ''' Colour taken by the screen sampler; the brush (BrushOn) paints with it.
     ''' </summary>
     Dim BkCol As System.Drawing.Color
     Dim myUnits As cdrUnit
@@ -24,7 +24,7 @@ Public Class frmMatrBit
     Dim Dat As String = (Environ("APPDATA") & "\Bellario\MatrBox")
     Dim SelTool As Boolean
     Dim B_Sh As Shape
-    Dim BisFigure As Boolean
+    Dim ElementPicked As Boolean
     ''' <summary>
     ''' Element size in millimetres, read in Button1.
     ''' </summary>
@@ -35,22 +35,22 @@ Public Class frmMatrBit
     Dim brst As Boolean = False
     Dim Bpoint As New Point
     Dim PrP As Integer = 0
-    Dim f As New Form
-    Dim p As New System.Windows.Forms.ProgressBar
+    Dim progressWindow As New Form
+    Dim rowProgress As New System.Windows.Forms.ProgressBar
     ''' <summary>
     ''' Element size in the ruler unit; the grid pitch is this plus the gap.
     ''' </summary>
     Dim BwBnt, BhBnt As Single
     Dim StPos As New Point
-    Dim mm1, mm2 As Integer
+    Dim grabX, grabY As Integer
     ''' <summary>
     ''' When True, the next PictureBox9 paint rebuilds the preview from PictureBox1 through the
     ''' colour matrix.
     ''' </summary>
-    Dim BnotMekt As Boolean = False
-    Dim BEndUp As Boolean = False
-    Dim Begerase As Boolean = False
-    Dim Bautoline As Boolean = False
+    Dim RebuildPreview As Boolean = False
+    Dim EraserOn As Boolean = False
+    Dim BrushOn As Boolean = False
+    Dim KnifeOn As Boolean = False
     Dim prevPoint As Point? = Nothing
     Dim Bdeltax, BdeltaY As Double
 
@@ -62,17 +62,17 @@ Public Class frmMatrBit
     End Sub
 
 #Region "Form"
-    Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
-        ' mm1 and mm2 hold the cursor offset inside the form at mouse down. The move handler keeps
+    Private Sub frmMatrBit_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
+        ' grabX and grabY hold the cursor offset inside the form at mouse down. The move handler keeps
         ' that offset so the form follows the cursor.
-        mm1 = Control.MousePosition.X - Me.Location.X
-        mm2 = Control.MousePosition.Y - Me.Location.Y
+        grabX = Control.MousePosition.X - Me.Location.X
+        grabY = Control.MousePosition.Y - Me.Location.Y
     End Sub
-    Private Sub Form1_MouseMove1(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
+    Private Sub frmMatrBit_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Then
             StPos = Control.MousePosition
-            StPos.X = StPos.X - mm1
-            StPos.Y = StPos.Y - mm2
+            StPos.X = StPos.X - grabX
+            StPos.Y = StPos.Y - grabY
             Me.Location = StPos
         End If
     End Sub
@@ -98,7 +98,7 @@ Public Class frmMatrBit
         ResizeBitMap = myImg
     End Function
 
-    Private Sub frmPhotoCard_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmMatrBit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             If CorelApp.ActiveShape Is Nothing Then
                 MsgBox(R.GetString(80), MsgBoxStyle.Exclamation)
@@ -155,7 +155,7 @@ Public Class frmMatrBit
 
             CorelApp.ActiveDocument.Unit = myUnits
 
-            ' The range is made the active selection because the export in SelToLevel0 takes
+            ' The range is made the active selection because the export in ExportSelection takes
             ' cdrSelection.
             SR = CorelApp.ActiveSelectionRange
             SR.CreateSelection()
@@ -168,7 +168,7 @@ Public Class frmMatrBit
             RasterWidth = 210
             RasterHeight = YM * RasterWidth / XM
 
-            SelToLevel0()
+            ExportSelection()
             Me.Visible = True
             SelTool = False
             ComboBox1.Items.Clear()
@@ -184,8 +184,8 @@ Public Class frmMatrBit
 #End Region
 
 #Region "Mouse"
-    Private Sub Form1_MouseMove2(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox9.MouseHover
-        If SelTool Or Bautoline Then
+    Private Sub PictureBox9_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox9.MouseHover
+        If SelTool Or KnifeOn Then
             Me.Cursor = Cursors.Cross
         End If
     End Sub
@@ -211,8 +211,8 @@ Public Class frmMatrBit
             Bcol = bm.GetPixel(e.X, e.Y)
             sensit = TrackBar1.Value
             Dim mycol As System.Drawing.Color
-            For y As Integer = 0 To CInt(bm.Height - 1) Step 1
-                For x As Integer = 0 To CInt(bm.Width - 1) Step 1
+            For y As Integer = 0 To bm.Height - 1
+                For x As Integer = 0 To bm.Width - 1
                     mycol = bm.GetPixel(x, y)
                     ' Widening to Long keeps the channel differences signed. The root is rounded
                     ' to a whole number before the compare.
@@ -227,7 +227,7 @@ Public Class frmMatrBit
 
 
         'Begin Eraser
-        If Bautoline Then
+        If KnifeOn Then
             ' Knife mode runs four passes that work inward from each edge: rows left to right,
             ' then right to left, then columns top to bottom, then bottom to top. Each pass steps
             ' over pixels already equal to BkIm and erases matching pixels until the first one
@@ -238,8 +238,8 @@ Public Class frmMatrBit
             Bcol = bm3.GetPixel(e.X, e.Y)
             sensit = TrackBar1.Value
 
-            For y As Integer = 0 To bm3.Height - 1 Step 1
-                For x As Integer = 0 To bm3.Width - 1 Step 1
+            For y As Integer = 0 To bm3.Height - 1
+                For x As Integer = 0 To bm3.Width - 1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
                         Continue For
@@ -252,7 +252,7 @@ Public Class frmMatrBit
                 Next x
             Next y
 
-            For y As Integer = 0 To bm3.Height - 1 Step 1
+            For y As Integer = 0 To bm3.Height - 1
                 For x As Integer = bm3.Width - 1 To 0 Step -1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
@@ -267,8 +267,8 @@ Public Class frmMatrBit
             Next y
 
 
-            For x As Integer = 0 To bm3.Width - 1 Step 1
-                For y As Integer = 0 To bm3.Height - 1 Step 1
+            For x As Integer = 0 To bm3.Width - 1
+                For y As Integer = 0 To bm3.Height - 1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
                         Continue For
@@ -281,7 +281,7 @@ Public Class frmMatrBit
                 Next y
             Next x
 
-            For x As Integer = 0 To bm3.Width - 1 Step +1
+            For x As Integer = 0 To bm3.Width - 1
                 For y As Integer = bm3.Height - 1 To 0 Step -1
                     getcolor = bm3.GetPixel(x, y)
                     If getcolor.R = BkIm.R And getcolor.G = BkIm.G And getcolor.B = BkIm.B Then
@@ -300,7 +300,7 @@ Public Class frmMatrBit
 
 ResetTools:
         SelTool = False
-        Bautoline = False
+        KnifeOn = False
         CorelApp.Optimization = False
     End Sub
 
@@ -308,7 +308,7 @@ ResetTools:
         Dim dx, dy As Integer
         Dim brushSize As Integer
         Dim eraseBrush, paintBrush As SolidBrush
-        If Not BEndUp And Not Begerase Then
+        If Not EraserOn And Not BrushOn Then
             If e.Button = Windows.Forms.MouseButtons.Left Then
                 dx = Bpoint.X - e.X
                 dy = Bpoint.Y - e.Y
@@ -316,18 +316,18 @@ ResetTools:
                 ' Subtracting the read value therefore adds the current scroll to the drag delta.
                 Panel1.AutoScrollPosition = New Point(dx - Panel1.AutoScrollPosition.X, dy - Panel1.AutoScrollPosition.Y)
             End If
-        ElseIf (BEndUp Or Begerase) AndAlso prevPoint.HasValue Then
-            ' Brush strokes draw straight into PictureBox9.Image. BEndUp paints BkIm, which the
-            ' fill treats as empty, and Begerase paints BkCol from the screen sampler.
+        ElseIf (EraserOn Or BrushOn) AndAlso prevPoint.HasValue Then
+            ' Brush strokes draw straight into PictureBox9.Image. EraserOn paints BkIm, which the
+            ' fill treats as empty, and BrushOn paints BkCol from the screen sampler.
             Using g As Graphics = Graphics.FromImage(PictureBox9.Image)
                 brushSize = TrackBar5.Value
-                If BEndUp Then
+                If EraserOn Then
                     eraseBrush = New SolidBrush(BkIm)
                     ' The disc is centred on the cursor: size 6 at (50,50) starts at (47,47).
                     g.FillEllipse(eraseBrush, CInt(e.X - brushSize / 2), CInt(e.Y - brushSize / 2), brushSize, brushSize)
                     eraseBrush.Dispose()
                 End If
-                If Begerase Then
+                If BrushOn Then
                     paintBrush = New SolidBrush(BkCol)
                     g.FillEllipse(paintBrush, CInt(e.X - brushSize / 2), CInt(e.Y - brushSize / 2), brushSize, brushSize)
                     paintBrush.Dispose()
@@ -364,7 +364,7 @@ ResetTools:
     ''' and picking a class twice in a row makes the other classes more likely. The final UCase
     ''' leaves only digits and capital letters.
     ''' </summary>
-    Private Function GenerateCode30() As String
+    Private Function RandomFileName() As String
         Randomize()
         Dim StrLen As Integer = 6 ' Length of string
         Dim LastClass As Integer 'Store the last class selected 
@@ -389,10 +389,10 @@ ResetTools:
             BVariance2 = 2
             RNDChr = 97 + CInt(Rnd() * 25) ' Letter "a-z"
         End If
-        GenerateCode30 = CStr(Chr(RNDChr))
+        RandomFileName = CStr(Chr(RNDChr))
 
         'Succeeding characters
-        For I = 2 To StrLen Step 1
+        For I = 2 To StrLen
             A = Rnd() * (BVariance1 + BVariance2 + BVariance3)
             If A < CInt(BVariance1) Then
                 If LastClass = 1 Then
@@ -438,10 +438,10 @@ ResetTools:
                 LastClass = 3 ' Just the flag of the previous class
                 RNDChr = 97 + CInt(Rnd() * 25)
             End If
-            GenerateCode30 = GenerateCode30 & CStr(Chr(RNDChr))
+            RandomFileName = RandomFileName & CStr(Chr(RNDChr))
         Next
 
-        GenerateCode30 = UCase(GenerateCode30)
+        RandomFileName = UCase(RandomFileName)
 
     End Function
 
@@ -452,10 +452,10 @@ ResetTools:
     ''' regions come out as single palette colours, which the exact BkIm match and the distance
     ''' tools depend on.
     ''' </summary>
-    Private Sub SelToLevel0()
-        Dim sr As ExportFilter
+    Private Sub ExportSelection()
+        Dim exporter As ExportFilter
         Dim optSpt As StructPaletteOptions
-        Dim MyClassName As String = Dat & "\" & GenerateCode30() & ".bmp"
+        Dim bmpPath As String = Dat & "\" & RandomFileName() & ".bmp"
 
         optSpt = CorelApp.CreateStructPaletteOptions
         Dim dummy As Bitmap
@@ -466,14 +466,14 @@ ResetTools:
             .Smoothing = 0
         End With
 
-        sr = CorelApp.ActiveDocument.ExportBitmap(MyClassName, cdrFilter.cdrBMP, cdrExportRange.cdrSelection, cdrImageType.cdrPalettedImage, RasterWidth, RasterHeight, 96, 96, cdrAntiAliasingType.cdrNoAntiAliasing, False, False, False, False, cdrCompressionType.cdrCompressionNone, optSpt, Nothing)
-        sr.Finish()
+        exporter = CorelApp.ActiveDocument.ExportBitmap(bmpPath, cdrFilter.cdrBMP, cdrExportRange.cdrSelection, cdrImageType.cdrPalettedImage, RasterWidth, RasterHeight, 96, 96, cdrAntiAliasingType.cdrNoAntiAliasing, False, False, False, False, cdrCompressionType.cdrCompressionNone, optSpt, Nothing)
+        exporter.Finish()
 
         ' A copy of the export is kept, so the file is released and removed.
-        Using exported As New System.Drawing.Bitmap(MyClassName)
+        Using exported As New System.Drawing.Bitmap(bmpPath)
             dummy = New System.Drawing.Bitmap(exported)
         End Using
-        IO.File.Delete(MyClassName)
+        IO.File.Delete(bmpPath)
 
         ' BkIm is the value that marks a pixel as empty for the tools and for Button3.
         BkIm = Panel1.BackColor
@@ -493,7 +493,7 @@ ResetTools:
         PictureBox1.Invalidate()
         PictureBox9.Invalidate()
 
-        BnotMekt = True
+        RebuildPreview = True
 
     End Sub
 
@@ -502,9 +502,9 @@ ResetTools:
 
         If Not PictureBox1.Image Is Nothing Then
 
-            ' The preview is rebuilt only when a control has set BnotMekt; ordinary repaints leave
+            ' The preview is rebuilt only when a control has set RebuildPreview; ordinary repaints leave
             ' the image as it is.
-            If BnotMekt Then
+            If RebuildPreview Then
 
                 ' r, g and b are luminance weights for a saturation matrix.
                 Dim r, g, b, trackR, trackG, trackB As Single
@@ -550,7 +550,7 @@ ResetTools:
                 AttA.SetColorMatrix(mm)
                 gr_.DrawImage(PictureBox1.Image, rect, 0, 0, wdth, hght, GraphicsUnit.Pixel, AttA)
                 PictureBox1.Refresh()
-                ' Assigning the image triggers another paint. BnotMekt is cleared below, so that
+                ' Assigning the image triggers another paint. RebuildPreview is cleared below, so that
                 ' paint does not rebuild again.
                 PictureBox9.Image = NewImg
                 gr_.Dispose()
@@ -558,7 +558,7 @@ ResetTools:
             End If
 
         End If
-        BnotMekt = False
+        RebuildPreview = False
 
     End Sub
 
@@ -569,11 +569,11 @@ ResetTools:
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         ' Re-runs the whole load, re-reading the selection and re-exporting at the current colour
         ' count; earlier preview edits are replaced.
-        frmPhotoCard_Load(Me.AcceptButton, AcceptButton)
+        frmMatrBit_Load(Me.AcceptButton, AcceptButton)
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        BEndUp = False
+        EraserOn = False
         SelTool = True
     End Sub
 
@@ -603,7 +603,7 @@ ResetTools:
             BwBnt = CorelApp.ActiveDocument.ToUnits(Bwpj, cdrUnit.cdrMillimeter)
             BhBnt = CorelApp.ActiveDocument.ToUnits(Bhpj, cdrUnit.cdrMillimeter)
             Label4.Text = CStr(Math.Round(BwBnt, 3)) & "" & MF & "" & CStr(Math.Round(BhBnt, 3)) & "" & MF
-            BisFigure = True
+            ElementPicked = True
             ' A fountain fill sets brst, so Button3 colours only the start colour.
             If B_Sh.Fill.Type = cdrFillType.cdrFountainFill Then
                 brst = True
@@ -629,7 +629,7 @@ ResetTools:
 
         CorelApp.ActiveDocument.Unit = myUnits
 
-        If BisFigure = False Then
+        If ElementPicked = False Then
             MsgBox(R.GetString(12), MsgBoxStyle.Information)
             Exit Sub
         End If
@@ -717,7 +717,7 @@ ResetTools:
 
         Me.Cursor = Cursors.WaitCursor
         showProg(TpOffs, R.GetString(85))
-        p.Value = 0
+        rowProgress.Value = 0
 
         MinSize = CDbl(NumericUpDown4.Value)
         PXI = 0
@@ -850,7 +850,7 @@ ResetTools:
             Next PrHor
 
             ' Progress advances once per finished row.
-            p.Value = PRND
+            rowProgress.Value = PRND
 
         Next PRND
 
@@ -865,9 +865,9 @@ OutMy:
             CorelApp.ActiveDocument.EndCommandGroup()
         End If
 
-        p.Value = 0
+        rowProgress.Value = 0
 
-        f.Hide()
+        progressWindow.Hide()
 
         Me.Cursor = Cursors.Default
         CorelApp.Clipboard.Clear()
@@ -884,7 +884,7 @@ OutMy:
 
     Public Sub showProg(ByVal maxpr As Integer, ByVal title As String)
 
-        With f
+        With progressWindow
             .Width = 300
             .FormBorderStyle = Windows.Forms.FormBorderStyle.FixedToolWindow
             .Height = 65
@@ -894,7 +894,7 @@ OutMy:
             .Show()
         End With
 
-        With p
+        With rowProgress
             .Visible = True
             .Width = 270
             .Left = 10
@@ -903,7 +903,7 @@ OutMy:
             .Maximum = maxpr
         End With
 
-        f.Controls.Add(p)
+        progressWindow.Controls.Add(rowProgress)
 
     End Sub
 #End Region
@@ -937,13 +937,13 @@ OutMy:
     End Sub
 
     Private Sub TrackBar3_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar3.Scroll
-        BnotMekt = True
+        RebuildPreview = True
         ToolTip1.SetToolTip(Me.TrackBar3, Me.TrackBar3.Value)
         PictureBox9.Invalidate()
     End Sub
 
     Private Sub TrackBar4_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar4.Scroll
-        BnotMekt = True
+        RebuildPreview = True
         ToolTip1.SetToolTip(Me.TrackBar4, Me.TrackBar4.Value)
         PictureBox9.Invalidate()
     End Sub
@@ -1012,7 +1012,7 @@ OutMy:
 
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         TrackBar4.Value = 0
-        BnotMekt = True
+        RebuildPreview = True
         PictureBox9.Invalidate()
     End Sub
 
@@ -1033,7 +1033,7 @@ OutMy:
 #Region "Rescale"
 
     Private Sub TrackBar2_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar2.Scroll
-        BnotMekt = True
+        RebuildPreview = True
         ToolTip1.SetToolTip(Me.TrackBar2, Me.TrackBar2.Value)
         PictureBox9.Invalidate()
     End Sub
@@ -1054,25 +1054,25 @@ OutMy:
         MyPress(NumericUpDown3, e)
     End Sub
 
-    Private Sub nud_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NumericUpDown4.KeyPress
+    Private Sub NumericUpDown4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NumericUpDown4.KeyPress
         MyPress(NumericUpDown4, e)
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         TrackBar2.Value = 0
-        BnotMekt = True
+        RebuildPreview = True
         PictureBox9.Invalidate()
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         TrackBar3.Value = 100
-        BnotMekt = True
+        RebuildPreview = True
         PictureBox9.Invalidate()
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         TrackBar4.Value = 100
-        BnotMekt = True
+        RebuildPreview = True
         PictureBox9.Invalidate()
     End Sub
 
@@ -1092,21 +1092,21 @@ OutMy:
     End Sub
 
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
-        BEndUp = False
-        Bautoline = True
+        EraserOn = False
+        KnifeOn = True
     End Sub
 
-    Private Sub Eraser_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox4.CheckedChanged
+    Private Sub CheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox4.CheckedChanged
 
         If CheckBox4.Checked Then CheckBox2.Checked = False
-        If CheckBox4.Checked Then BEndUp = True Else BEndUp = False
+        If CheckBox4.Checked Then EraserOn = True Else EraserOn = False
 
     End Sub
 
-    Private Sub PictureBox5_Click1(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
+    Private Sub CheckBox2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
         If CheckBox2.Checked Then CheckBox4.Checked = False
 
-        If CheckBox2.Checked Then Begerase = True Else Begerase = False
+        If CheckBox2.Checked Then BrushOn = True Else BrushOn = False
 
     End Sub
 
@@ -1116,7 +1116,7 @@ OutMy:
     ''' shows it on Button16. Timer2 stops Timer1 once GetAsyncKeyState reports the left mouse
     ''' button (virtual key 1), which fixes the colour that was clicked.
     ''' </summary>
-    Private Sub Rescale(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
+    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         Timer2.Start()
         Timer1.Start()
     End Sub
