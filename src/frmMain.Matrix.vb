@@ -6,7 +6,7 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
     Private ov As ProgressBar
-    Private pg As Boolean
+    Private copyDeleted As Boolean
 
 #Region "LEDMatrix"
     ''' <summary>
@@ -195,12 +195,12 @@ Partial Public Class frmMain
                             If chkSampleColor.Checked Then
                                 ph(ledCopy, areaLeft + ledWidth / 2 + offsetX + (ledWidth + columnSpacing) * column, areaBottom + offsetY + ledHeight / 2 + (ledHeight + rowSpacing) * row)
                             End If
-                            ' pg is cleared after each placed copy, so it only affects the copy
+                            ' copyDeleted is cleared after each placed copy, so it only affects the copy
                             ' just made.
-                            If angle <> 0 And Not pg Then
+                            If angle <> 0 And Not copyDeleted Then
                                 rotatedRange.Add(ledCopy)
                             End If
-                            If Not pg AndAlso chkCustomLed.Checked AndAlso chkKeepColor.Checked Then
+                            If Not copyDeleted AndAlso chkCustomLed.Checked AndAlso chkKeepColor.Checked Then
                                 If Not isFountain Then
                                     ledCopy.Fill.ApplyUniformFill(fillColor)
                                 Else
@@ -210,7 +210,7 @@ Partial Public Class frmMain
                                     ledCopy.Fill.Fountain.StartColor.RGBAssign(fillColor.RGBRed, fillColor.RGBGreen, fillColor.RGBBlue)
                                 End If
                             End If
-                            pg = False
+                            copyDeleted = False
                             a.z.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrBottomLeft
                         End If
                         If cboLayout.SelectedIndex = 1 Then
@@ -225,10 +225,10 @@ Partial Public Class frmMain
                                 If chkSampleColor.Checked Then
                                     ph(ledCopy, areaLeft + rowShift + ledWidth / 2 + offsetX + (ledWidth + columnSpacing) * column, areaBottom + offsetY + ledHeight / 2 + (ledHeight + rowSpacing - rowOverlap) * row)
                                 End If
-                                If angle <> 0 And Not pg Then
+                                If angle <> 0 And Not copyDeleted Then
                                     rotatedRange.Add(ledCopy)
                                 End If
-                                If Not pg AndAlso chkCustomLed.Checked AndAlso chkKeepColor.Checked Then
+                                If Not copyDeleted AndAlso chkCustomLed.Checked AndAlso chkKeepColor.Checked Then
                                     If Not isFountain Then
                                         ledCopy.Fill.ApplyUniformFill(fillColor)
                                     Else
@@ -236,7 +236,7 @@ Partial Public Class frmMain
                                         ledCopy.Fill.Fountain.StartColor.RGBAssign(fillColor.RGBRed, fillColor.RGBGreen, fillColor.RGBBlue)
                                     End If
                                 End If
-                                pg = False
+                                copyDeleted = False
                                 a.z.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrBottomLeft
                             End If
                         End If
@@ -276,14 +276,14 @@ Exit_UndoLedMatrix:
 
     ''' <summary>
     ''' Gives the copy the colour of the topmost filled shape under (x, y) other than itself; with none there the copy is
-    ''' deleted and pg set, so the caller skips it.
+    ''' deleted and copyDeleted set, so the caller skips it.
     ''' </summary>
     Private Sub ph(ByVal copy As Shape, ByVal x As Double, ByVal y As Double)
         Dim under As ShapeRange = a.z.ActivePage.SelectShapesAtPoint(x, y, False, 0).Shapes
         For i As Integer = under.Count To 1 Step -1
             If under(i) IsNot copy AndAlso under(i).Fill.Type = cdrFillType.cdrUniformFill Then copy.Fill.ApplyUniformFill(under(i).Fill.UniformColor) : Exit Sub
         Next
-        copy.Delete() : pg = True
+        copy.Delete() : copyDeleted = True
     End Sub
 
 End Class
