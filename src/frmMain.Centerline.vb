@@ -6,7 +6,7 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub St(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCenterline.Click
+    Private Sub CreateCenterline(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCenterline.Click
 
         Dim lngButton As Long
 
@@ -107,7 +107,7 @@ Partial Public Class frmMain
             Dim shRangeCenterInner As ShapeRange
 
 
-            shRangeCenterInner = shpDuplicate.CreateContour(0, dblGastCntrOffset, 1, 0, Nothing, Nothing, Nothing, 0, 0, 2, 4, 0.0).Separate()
+            shRangeCenterInner = shpDuplicate.CreateContour(cdrContourDirection.cdrContourInside, dblGastCntrOffset, 1, cdrFountainFillBlendType.cdrDirectFountainFillBlend, Nothing, Nothing, Nothing, 0, 0, cdrContourEndCapType.cdrContourSquareCap, cdrContourCornerType.cdrContourCornerMiteredOffsetBevel, 0.0).Separate()
 
             If shRangeCenterInner Is Nothing Then
                 MsgBox(h.bn(-1908637031))
@@ -145,7 +145,7 @@ Partial Public Class frmMain
             Dim dbl_Height As Double
             Dim dblShapeWidth As Double
             Dim dblShapeHeight As Double
-            Dim bolDiameterFill As Boolean
+            Dim isFountain As Boolean
 
             shRangeInner = a.z.ActiveShape
             If chkOuterSolid.Checked = False Then
@@ -154,14 +154,14 @@ Partial Public Class frmMain
                 shRangeGroup = a.z.ActiveShape
             Else
                 MsgBox(h.bn(-1908636392), MsgBoxStyle.Information + MsgBoxStyle.SystemModal)
-                Dim blnRet1 As Boolean = False
-                Dim dblxX As Double
-                Dim dblyY As Double
-                blnRet1 = a.z.ActiveDocument.GetUserClick(dblxX, dblyY, lngButton, 10, False, cdrCursorShape.cdrCursorSmallcrosshair)
-                If blnRet1 = False Then GoTo LabelErrorB
+                Dim clicked As Boolean = False
+                Dim clickX As Double
+                Dim clickY As Double
+                clicked = a.z.ActiveDocument.GetUserClick(clickX, clickY, lngButton, 10, False, cdrCursorShape.cdrCursorSmallcrosshair)
+                If clicked = False Then GoTo LabelErrorB
 
                 Dim shRangeGroup1 As Shape
-                shRangeGroup1 = a.z.ActivePage.SelectShapesAtPoint(dblxX, dblyY, False, -1)
+                shRangeGroup1 = a.z.ActivePage.SelectShapesAtPoint(clickX, clickY, False, -1)
 
                 If a.z.ActiveShape Is Nothing Then
                     MsgBox(h.bn(-1908636392), MsgBoxStyle.Critical + MsgBoxStyle.SystemModal)
@@ -191,16 +191,16 @@ Partial Public Class frmMain
 
             ' With a fountain fill, only the start colour is replaced by the outer colour.
             If shRangeGroup.Fill.Type = cdrFillType.cdrFountainFill Then
-                bolDiameterFill = True
+                isFountain = True
             Else
-                bolDiameterFill = False
+                isFountain = False
             End If
 
             If chkOuterOff.Checked = False Then
 
                 If chkOuterSolid.Checked = True Then
                     If chkOutlineSize.Checked = True Then
-                        If bolDiameterFill = False Then
+                        If isFountain = False Then
                             shRangeGroup.Fill.ApplyUniformFill(ccOuterColor)
                         Else
                             ' The colour is converted to RGB so the red, green and blue parts can
@@ -246,7 +246,7 @@ Partial Public Class frmMain
 
                     If chkOuterSolid.Checked = True Then
                         If chkOutlineSize.Checked = True Then
-                            If bolDiameterFill = False Then
+                            If isFountain = False Then
                                 shRangeGroup.Fill.ApplyUniformFill(ccOuterColor)
                             Else
                                 ccOuterColor.ConvertToRGB()
@@ -300,7 +300,7 @@ LabelErrorB:
 
 
     End Sub
-    Private Sub St1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCntrUndo.Click
+    Private Sub UndoCenterline(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCntrUndo.Click
         On Error GoTo LabelError
         a.z.Optimization = True
         a.z.ActiveDocument.Undo()
@@ -440,7 +440,7 @@ LabelError:
         a.z.ActiveWindow.Refresh()
     End Sub
 
-    Private Sub St2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReport.Click
+    Private Sub ShowLedReport(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReport.Click
 
         If a.z.ActiveShape Is Nothing Then
             MsgBox(h.bn(-1908627258), MsgBoxStyle.Exclamation)
@@ -472,7 +472,7 @@ LabelError:
         Me.WindowState = Windows.Forms.FormWindowState.Normal
 
     End Sub
-    Private Sub St3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOperator.Click
+    Private Sub ShowOperatorWindow(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOperator.Click
 
         frmOperator.Show()
 
@@ -490,12 +490,12 @@ LabelError:
         frmOperator.Top = myY + dbl2 + 25
 
     End Sub
-    Private Sub St4(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
+    Private Sub ShowAboutBox(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
         Call About.ShowDialog()
         About = Nothing
 
     End Sub
-    Private Sub St5(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTechno.Click
+    Private Sub ShowTechnoWindow(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTechno.Click
         frmTechno.Show()
 
         Dim dbl6 As Long
@@ -510,7 +510,7 @@ LabelError:
         frmTechno.Top = myY + dbl2 + 25
 
     End Sub
-    Private Sub St6(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTools.Click
+    Private Sub ShowToolsWindow(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTools.Click
         frmTools.Show()
 
         Dim dbl6 As Long
@@ -525,7 +525,7 @@ LabelError:
         frmTools.Top = myY + dbl2 + 25
 
     End Sub
-    Private Sub SaveWrap3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SameColorToolStripMenuItem.Click
+    Private Sub SelectSameColor(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SameColorToolStripMenuItem.Click
 
         Dim lngShift As Long
         On Error GoTo LabelError
@@ -550,10 +550,10 @@ LabelError:
 
         shpReserve = a.z.ActiveSelectionRange
 
-        Dim bblVectorial As Boolean
+        Dim clicked As Boolean
 
-        bblVectorial = a.z.ActiveDocument.GetUserClick(dblX, dblY, lngShift, 10, False, cdrCursorShape.cdrCursorEyeDrop)
-        If bblVectorial = False Then GoTo LabelError
+        clicked = a.z.ActiveDocument.GetUserClick(dblX, dblY, lngShift, 10, False, cdrCursorShape.cdrCursorEyeDrop)
+        If clicked = False Then GoTo LabelError
 
         a.z.Optimization = True
         Me.Cursor = Cursors.WaitCursor
