@@ -6,23 +6,23 @@ Imports System.Security.Permissions
 Imports System.Management
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
-    Dim ot, pc As Boolean
+    Dim ot, outlineRunning As Boolean
     Private Sub btnGenerar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGenerar.Click
         Dim i As Integer
-        ' Any COM error jumps to L1, and the checks below use it too. The temporary combined path
+        ' Any COM error jumps to Cleanup, and the checks below use it too. The temporary combined path
         ' is therefore deleted and Stopped runs on every exit.
-        On Error GoTo L1
+        On Error GoTo Cleanup
         If a.z.ActiveShape Is Nothing Then
             MsgBox(h.bn(-1908636491), MsgBoxStyle.Exclamation)
-            GoTo L1
+            GoTo Cleanup
         End If
-        If a.z.ActiveShape.Type = 7 Then
+        If a.z.ActiveShape.Type = cdrShapeType.cdrGroupShape Then
             MsgBox(h.bn(-1908636458), MsgBoxStyle.Exclamation)
-            GoTo L1
+            GoTo Cleanup
         End If
-        If a.z.ActiveShape.Type = 5 Then
+        If a.z.ActiveShape.Type = cdrShapeType.cdrBitmapShape Then
             MsgBox(h.bn(-1908636467), MsgBoxStyle.Exclamation)
-            GoTo L1
+            GoTo Cleanup
         End If
         '(NodeDistance > "The distance between 2 nodes, in Units
         '(SegmentsRepetitions > Number of times the offset is repeated
@@ -40,9 +40,9 @@ Partial Public Class frmMain
         a.z.ActiveDocument.BeginCommandGroup(h.bn(-1908636182))
         ' Optimization is turned off again at NoUndo in btnCancelar_Click.
         a.z.Optimization = True
-        pc = True
-        Dim rr As Integer
-        Dim rs As Integer
+        outlineRunning = True
+        Dim firstIndex As Integer
+        Dim secondIndex As Integer
         Dim oneShapeCount As Integer
         Dim olpath As Shape
         If a.z.ActiveSelection.Shapes.Count = 1 Then
@@ -59,16 +59,16 @@ Partial Public Class frmMain
                 For Each myNode In rn
                     oneShapeCount = oneShapeCount + 1
                     If oneShapeCount = 1 Then
-                        rr = myNode.AbsoluteIndex
+                        firstIndex = myNode.AbsoluteIndex
                     End If
                     If oneShapeCount = 2 Then
-                        rs = myNode.AbsoluteIndex
+                        secondIndex = myNode.AbsoluteIndex
                     End If
-                    ' This sits inside the node loop. On the first node rs is still 0, so the
-                    ' range is empty. On the second it copies segments rr to rs-1, so nodes 3 and
+                    ' This sits inside the node loop. On the first node secondIndex is still 0, so the
+                    ' range is empty. On the second it copies segments firstIndex to secondIndex-1, so nodes 3 and
                     ' 7 give segments 3, 4, 5 and 6. If the second index is not above the first,
                     ' nothing is copied.
-                    For i = rr To rs - 1
+                    For i = firstIndex To secondIndex - 1
                         myACurve = olpath.Curve.Segments(i).GetCopy
                         myACopy = a.z.ActiveLayer.CreateCurve(myACurve)
                         myACopy.Selected = False
@@ -76,41 +76,41 @@ Partial Public Class frmMain
                     Next
                 Next
                 shprTemp.CreateSelection()
-                Dim thestasicpath As Shape
-                thestasicpath = a.z.ActiveSelection.Combine()
-                Dim closed As Boolean
-                closed = True
+                Dim joinedPath As Shape
+                joinedPath = a.z.ActiveSelection.Combine()
+                Dim keepJoining As Boolean
+                keepJoining = True
                 Dim ni, nj As Node
-                Dim shapeclosed As Boolean
+                Dim connected As Boolean
                 Dim subp As SubPath
                 ' Each pass connects the end of the first open subpath to the start of the next
                 ' open one. The loop stops when a pass finds fewer than two open subpaths.
-                Do While closed
+                Do While keepJoining
                     ni = Nothing
                     nj = Nothing
-                    shapeclosed = False
-                    For Each subp In thestasicpath.Curve.SubPaths
+                    connected = False
+                    For Each subp In joinedPath.Curve.SubPaths
                         If subp.Closed = False Then
                             If nj Is Nothing Then
                                 ni = subp.StartNode
                                 nj = subp.EndNode
                             Else
                                 nj.ConnectWith(subp.StartNode)
-                                shapeclosed = True
+                                connected = True
                                 Exit For
                             End If
                         End If
                     Next
-                    If shapeclosed = False Then
-                        closed = False
+                    If connected = False Then
+                        keepJoining = False
                     End If
                 Loop
-                ' This name marks the joined path so the cleanup at L1 can find and delete it.
+                ' This name marks the joined path so the code at Cleanup can find and delete it.
                 a.z.ActiveShape.Name = h.bn(-1908637157)
             End If
         End If
-        Dim orlsr As ShapeRange 'Guarda los objetos seleccionados
-        orlsr = a.z.ActiveSelectionRange
+        Dim selectedShapes As ShapeRange 'Guarda los objetos seleccionados
+        selectedShapes = a.z.ActiveSelectionRange
         '
         ' Saved or modify path
         '
@@ -122,15 +122,15 @@ Partial Public Class frmMain
             MsgBox(h.bn(-1908636392), MsgBoxStyle.Information + MsgBoxStyle.SystemModal)
             Dim Continued As Boolean
             Dim xClick, yClick As Double
-            Dim GrabLEDToo6 As Long
+            Dim shiftState As Long
             Continued = False
-            Continued = a.z.ActiveDocument.GetUserClick(xClick, yClick, GrabLEDToo6, 10, False, 2)
-            If Continued = False Then GoTo L1
+            Continued = a.z.ActiveDocument.GetUserClick(xClick, yClick, shiftState, 10, False, cdrCursorShape.cdrCursorPick)
+            If Continued = False Then GoTo Cleanup
             Dim clickShape As Shape
             clickShape = a.z.ActivePage.SelectShapesAtPoint(xClick, yClick, False)
             If a.z.ActiveShape Is Nothing Then
                 MsgBox(h.bn(-1908636392), MsgBoxStyle.Exclamation + MsgBoxStyle.SystemModal)
-                GoTo L1
+                GoTo Cleanup
             End If
             ' Several shapes under the click are grouped so they act as one mark.
             If clickShape.Shapes.Count > 1 Then
@@ -154,7 +154,7 @@ Partial Public Class frmMain
         Dim isOrigFountain As Boolean
         Dim color1 As New CorelDRAW.Color
         ' For a fountain fill only the start colour is replaced; other fills get a uniform fill.
-        If olPath1.Fill.Type = 2 Then ' = FountainFill
+        If olPath1.Fill.Type = cdrFillType.cdrFountainFill Then
             isOrigFountain = True
         Else
             isOrigFountain = False
@@ -162,15 +162,15 @@ Partial Public Class frmMain
         Dim shp As Shape
         Dim shapeIndex As Integer
         ' The selection is walked from last to first.
-        For shapeIndex = orlsr.Shapes.Count To 1 Step -1
-            shp = orlsr.Shapes.Item(shapeIndex)
+        For shapeIndex = selectedShapes.Shapes.Count To 1 Step -1
+            shp = selectedShapes.Shapes.Item(shapeIndex)
             If (modFinal.Checked) Then
                 If modOut.Checked Then
-                    If shp.Fill.Type = 1 Then '= UniformFill
+                    If shp.Fill.Type = cdrFillType.cdrUniformFill Then
                         color1.CopyAssign(shp.Fill.UniformColor)
                     End If
                     ' An unfilled shape with an outline lends its outline colour instead.
-                    If shp.Fill.Type = 0 And shp.Outline.Type = 1 Then 'fillnone + outline=true
+                    If shp.Fill.Type = cdrFillType.cdrNoFill And shp.Outline.Type = cdrOutlineType.cdrOutline Then
                         color1.CopyAssign(shp.Outline.Color)
                     End If
                 End If
@@ -237,25 +237,25 @@ Partial Public Class frmMain
                 Dim cornerpar As cdrContourCornerType
                 ' Each list index maps to a corner type. Any other index leaves cornerpar at 0.
                 If combobox.SelectedIndex = 0 Then
-                    cornerpar = 3
+                    cornerpar = cdrContourCornerType.cdrContourCornerMitered
                 End If
                 If combobox.SelectedIndex = 1 Then
-                    cornerpar = 1
+                    cornerpar = cdrContourCornerType.cdrContourCornerRound
                 End If
                 If combobox.SelectedIndex = 2 Then
-                    cornerpar = 2
+                    cornerpar = cdrContourCornerType.cdrContourCornerBevel
                 End If
                 If combobox.SelectedIndex = 3 Then
-                    cornerpar = 5
+                    cornerpar = cdrContourCornerType.cdrContourCornerMiteredBevel
                 End If
                 Dim directionpar As cdrContourDirection
                 ' The sign of OffsetV only picks the contour direction; its magnitude is used in
                 ' the offset.
                 If OffsetV >= 0 Then
-                    directionpar = 0
+                    directionpar = cdrContourDirection.cdrContourInside
                 End If
                 If OffsetV < 0 Then
-                    directionpar = 1
+                    directionpar = cdrContourDirection.cdrContourOutside
                 End If
                 '
                 Dim shpr As ShapeRange
@@ -267,7 +267,7 @@ Partial Public Class frmMain
                     ' Offset = |OffsetV| + h/2 + (OffsetH + h) * repetition, with h the mark
                     ' height. For OffsetV 2, h 4 and OffsetH 1 the rings sit at 4, 9 and 14
                     ' document units.
-                    shpr = shp.CreateContour(directionpar, (Math.Abs(OffsetV) + (path_size_h / 2)) + ((OffsetH + path_size_h) * repetition), 1, , , , , , , 2, cornerpar, 15).Separate
+                    shpr = shp.CreateContour(directionpar, (Math.Abs(OffsetV) + (path_size_h / 2)) + ((OffsetH + path_size_h) * repetition), 1, , , , , , , cdrContourEndCapType.cdrContourSquareCap, cornerpar, 15).Separate
                     If Not shpr Is Nothing Then
                         shpr.AddToSelection()
                         shp.RemoveFromSelection()
@@ -332,15 +332,15 @@ Partial Public Class frmMain
                     End If
                 Next
             End If
-            orlsr.OrderToBack()
+            selectedShapes.OrderToBack()
         Next
         ' In this mode the mark came from pi() and is only a template, so it is deleted after use.
         If Not (modFinal.Checked) Then
             olPath1.Delete()
         End If
         ot = False
-        pc = False
-L1:
+        outlineRunning = False
+Cleanup:
         Dim shp2 As ShapeRange
         shp2 = a.z.ActiveDocument.ActivePage.Shapes.FindShapes(h.bn(-1908637157), cdrShapeType.cdrNoShape, True)
         If shp2.Count > 0 Then shp2.Delete()
