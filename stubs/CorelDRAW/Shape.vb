@@ -78,18 +78,18 @@ Namespace CorelDRAW
 
         ''' <summary>A new curve shape with the given paths and the style of this shape's first leaf, placed just above it.</summary>
         Friend Function NewCurveAbove(p As List(Of PPath)) As Shape
-            Dim st = Leaves().FirstOrDefault()
+            Dim firstLeaf = Leaves().FirstOrDefault()
             Dim s As New Shape(Doc, cdrShapeType.cdrCurveShape) With {.Paths = p}
-            If st IsNot Nothing Then s.CopyStyle(st)
+            If firstLeaf IsNot Nothing Then s.CopyStyle(firstLeaf)
             s.Container = Container
             Container.Insert(Container.IndexOf(Me) + 1, s)
             Return s
         End Function
 
-        Friend Sub CopyStyle(st As Shape)
-            FillType = st.FillType : FillRGB = CType(st.FillRGB.Clone(), Integer())
-            FStart = CType(st.FStart.Clone(), Integer()) : FEnd = CType(st.FEnd.Clone(), Integer())
-            OutlineOn = st.OutlineOn : OutlineRGB = CType(st.OutlineRGB.Clone(), Integer()) : OutlineWidth = st.OutlineWidth
+        Friend Sub CopyStyle(other As Shape)
+            FillType = other.FillType : FillRGB = CType(other.FillRGB.Clone(), Integer())
+            FStart = CType(other.FStart.Clone(), Integer()) : FEnd = CType(other.FEnd.Clone(), Integer())
+            OutlineOn = other.OutlineOn : OutlineRGB = CType(other.OutlineRGB.Clone(), Integer()) : OutlineWidth = other.OutlineWidth
         End Sub
 
         '--- geometry helpers (mm) -------------------------------------------------------------
@@ -108,9 +108,9 @@ Namespace CorelDRAW
         Private Shared ReadOnly RefFy As Double() = {0.5, 1, 1, 1, 0.5, 0, 0, 0, 0.5, 0.5}
 
         ''' <summary>The point of the bounding box named by a reference point, in mm.</summary>
-        Friend Function RefPoint(rp As cdrReferencePoint) As Double()
+        Friend Function RefPoint(referencePoint As cdrReferencePoint) As Double()
             Dim b = Bounds()
-            Return {b(0) + (b(2) - b(0)) * RefFx(rp), b(1) + (b(3) - b(1)) * RefFy(rp)}
+            Return {b(0) + (b(2) - b(0)) * RefFx(referencePoint), b(1) + (b(3) - b(1)) * RefFy(referencePoint)}
         End Function
 
         Friend Sub Transform(m As Affine)
@@ -127,11 +127,11 @@ Namespace CorelDRAW
             For Each k In Kids() : k.AddAngle(a) : Next
         End Sub
 
-        Private Function U(v As Double) As Double
+        Private Function ToMM(v As Double) As Double
             Return Doc.ToMM(v)
         End Function
 
-        Private Function F(v As Double) As Double
+        Private Function FromMM(v As Double) As Double
             Return Doc.FromMM(v)
         End Function
 
@@ -139,8 +139,8 @@ Namespace CorelDRAW
             Transform(Affine.Translate(dx, dy))
         End Sub
 
-        Private Sub ScaleMM(sx As Double, sy As Double, rp As cdrReferencePoint)
-            Dim a = RefPoint(rp)
+        Private Sub ScaleMM(sx As Double, sy As Double, referencePoint As cdrReferencePoint)
+            Dim a = RefPoint(referencePoint)
             Transform(Affine.Scale(sx, sy, a(0), a(1)))
         End Sub
 
@@ -213,7 +213,7 @@ Namespace CorelDRAW
 
         Public Sub GetBoundingBox(ByRef x As Double, ByRef y As Double, ByRef width As Double, ByRef height As Double, Optional useOutline As Boolean = False)
             Dim b = Bounds()
-            x = F(b(0)) : y = F(b(1)) : width = F(b(2) - b(0)) : height = F(b(3) - b(1))
+            x = FromMM(b(0)) : y = FromMM(b(1)) : width = FromMM(b(2) - b(0)) : height = FromMM(b(3) - b(1))
         End Sub
 
         Public Sub GetSize(ByRef width As Double, ByRef height As Double)
@@ -224,7 +224,7 @@ Namespace CorelDRAW
         Public Sub SetSize(Optional width As Double = 0, Optional height As Double = 0)
             Dim b = Bounds(), bw = b(2) - b(0), bh = b(3) - b(1)
             If width = 0 AndAlso height = 0 Then Return
-            Dim sx = If(bw = 0, 1, U(width) / bw), sy = If(bh = 0, 1, U(height) / bh)
+            Dim sx = If(bw = 0, 1, ToMM(width) / bw), sy = If(bh = 0, 1, ToMM(height) / bh)
             If height = 0 Then sy = sx
             If width = 0 Then sx = sy
             ScaleMM(sx, sy, Doc.ReferencePoint)
@@ -233,28 +233,28 @@ Namespace CorelDRAW
         Public Property SizeWidth As Double
             Get
                 Dim b = Bounds()
-                Return F(b(2) - b(0))
+                Return FromMM(b(2) - b(0))
             End Get
             Set(value As Double)
                 Dim b = Bounds()
-                If b(2) > b(0) Then ScaleMM(U(value) / (b(2) - b(0)), 1, Doc.ReferencePoint)
+                If b(2) > b(0) Then ScaleMM(ToMM(value) / (b(2) - b(0)), 1, Doc.ReferencePoint)
             End Set
         End Property
 
         Public Property SizeHeight As Double
             Get
                 Dim b = Bounds()
-                Return F(b(3) - b(1))
+                Return FromMM(b(3) - b(1))
             End Get
             Set(value As Double)
                 Dim b = Bounds()
-                If b(3) > b(1) Then ScaleMM(1, U(value) / (b(3) - b(1)), Doc.ReferencePoint)
+                If b(3) > b(1) Then ScaleMM(1, ToMM(value) / (b(3) - b(1)), Doc.ReferencePoint)
             End Set
         End Property
 
         Public Sub GetPosition(ByRef x As Double, ByRef y As Double)
             Dim p = RefPoint(Doc.ReferencePoint)
-            x = F(p(0)) : y = F(p(1))
+            x = FromMM(p(0)) : y = FromMM(p(1))
         End Sub
 
         Public Sub SetPosition(x As Double, y As Double)
@@ -263,60 +263,60 @@ Namespace CorelDRAW
 
         Public Sub SetPositionEx(referencePoint As cdrReferencePoint, x As Double, y As Double)
             Dim p = RefPoint(referencePoint)
-            MoveMM(U(x) - p(0), U(y) - p(1))
+            MoveMM(ToMM(x) - p(0), ToMM(y) - p(1))
         End Sub
 
         Public Property PositionX As Double
             Get
-                Return F(RefPoint(Doc.ReferencePoint)(0))
+                Return FromMM(RefPoint(Doc.ReferencePoint)(0))
             End Get
             Set(value As Double)
-                MoveMM(U(value) - RefPoint(Doc.ReferencePoint)(0), 0)
+                MoveMM(ToMM(value) - RefPoint(Doc.ReferencePoint)(0), 0)
             End Set
         End Property
 
         Public Property PositionY As Double
             Get
-                Return F(RefPoint(Doc.ReferencePoint)(1))
+                Return FromMM(RefPoint(Doc.ReferencePoint)(1))
             End Get
             Set(value As Double)
-                MoveMM(0, U(value) - RefPoint(Doc.ReferencePoint)(1))
+                MoveMM(0, ToMM(value) - RefPoint(Doc.ReferencePoint)(1))
             End Set
         End Property
 
         Public Property LeftX As Double
             Get
-                Return F(Bounds()(0))
+                Return FromMM(Bounds()(0))
             End Get
             Set(value As Double)
-                MoveMM(U(value) - Bounds()(0), 0)
+                MoveMM(ToMM(value) - Bounds()(0), 0)
             End Set
         End Property
 
         Public Property BottomY As Double
             Get
-                Return F(Bounds()(1))
+                Return FromMM(Bounds()(1))
             End Get
             Set(value As Double)
-                MoveMM(0, U(value) - Bounds()(1))
+                MoveMM(0, ToMM(value) - Bounds()(1))
             End Set
         End Property
 
         Public Property CenterX As Double
             Get
-                Return F(RefPoint(cdrReferencePoint.cdrCenter)(0))
+                Return FromMM(RefPoint(cdrReferencePoint.cdrCenter)(0))
             End Get
             Set(value As Double)
-                MoveMM(U(value) - RefPoint(cdrReferencePoint.cdrCenter)(0), 0)
+                MoveMM(ToMM(value) - RefPoint(cdrReferencePoint.cdrCenter)(0), 0)
             End Set
         End Property
 
         Public Property CenterY As Double
             Get
-                Return F(RefPoint(cdrReferencePoint.cdrCenter)(1))
+                Return FromMM(RefPoint(cdrReferencePoint.cdrCenter)(1))
             End Get
             Set(value As Double)
-                MoveMM(0, U(value) - RefPoint(cdrReferencePoint.cdrCenter)(1))
+                MoveMM(0, ToMM(value) - RefPoint(cdrReferencePoint.cdrCenter)(1))
             End Set
         End Property
 
@@ -325,21 +325,21 @@ Namespace CorelDRAW
         ''' <summary>The rotation centre: the bounding-box centre unless set; it moves with the shape.</summary>
         Public Property RotationCenterX As Double
             Get
-                Return F(If(HasRc, RcX, RefPoint(cdrReferencePoint.cdrCenter)(0)))
+                Return FromMM(If(HasRc, RcX, RefPoint(cdrReferencePoint.cdrCenter)(0)))
             End Get
             Set(value As Double)
                 If Not HasRc Then RcY = RefPoint(cdrReferencePoint.cdrCenter)(1)
-                HasRc = True : RcX = U(value)
+                HasRc = True : RcX = ToMM(value)
             End Set
         End Property
 
         Public Property RotationCenterY As Double
             Get
-                Return F(If(HasRc, RcY, RefPoint(cdrReferencePoint.cdrCenter)(1)))
+                Return FromMM(If(HasRc, RcY, RefPoint(cdrReferencePoint.cdrCenter)(1)))
             End Get
             Set(value As Double)
                 If Not HasRc Then RcX = RefPoint(cdrReferencePoint.cdrCenter)(0)
-                HasRc = True : RcY = U(value)
+                HasRc = True : RcY = ToMM(value)
             End Set
         End Property
 
@@ -349,7 +349,7 @@ Namespace CorelDRAW
         End Sub
 
         Public Sub RotateEx(angle As Double, centerX As Double, centerY As Double)
-            Transform(Affine.Rotate(angle, U(centerX), U(centerY)))
+            Transform(Affine.Rotate(angle, ToMM(centerX), ToMM(centerY)))
             AddAngle(angle)
         End Sub
 
@@ -370,14 +370,14 @@ Namespace CorelDRAW
         Public ReadOnly Property OriginalWidth As Double
             Get
                 Dim b = UnrotatedBounds()
-                Return F(b(2) - b(0))
+                Return FromMM(b(2) - b(0))
             End Get
         End Property
 
         Public ReadOnly Property OriginalHeight As Double
             Get
                 Dim b = UnrotatedBounds()
-                Return F(b(3) - b(1))
+                Return FromMM(b(3) - b(1))
             End Get
         End Property
 
@@ -445,7 +445,7 @@ Namespace CorelDRAW
             Dim c = Copy()
             c.Container = Container
             Container.Insert(Container.IndexOf(Me) + 1, c)
-            c.MoveMM(U(offsetX), U(offsetY))
+            c.MoveMM(ToMM(offsetX), ToMM(offsetY))
             Return c
         End Function
 
@@ -499,7 +499,7 @@ Namespace CorelDRAW
 
         ''' <summary>On the margin when an outlined leaf passes within the hot area of the point, else inside by even-odd over the flattened closed subpaths.</summary>
         Public Function IsOnShape(x As Double, y As Double, Optional hotArea As Double = -1) As cdrPositionOfPointOverShape
-            Dim px = U(x), py = U(y), hot = If(hotArea < 0, DefaultHotArea, U(hotArea))
+            Dim px = ToMM(x), py = ToMM(y), hot = If(hotArea < 0, DefaultHotArea, ToMM(hotArea))
             Dim res = cdrPositionOfPointOverShape.cdrOutsideShape
             For Each l In Leaves()
                 If l.OutlineOn AndAlso Geo.DistanceTo(l.Paths, px, py) <= hot Then Return cdrPositionOfPointOverShape.cdrOnMarginOfShape
@@ -527,7 +527,7 @@ Namespace CorelDRAW
                           If(cornerType = cdrContourCornerType.cdrContourCornerBevel, JoinType.Bevel, JoinType.Miter))
             Dim cap = If(endCapType = cdrContourEndCapType.cdrContourRoundCap, EndType.Round,
                          If(endCapType = cdrContourEndCapType.cdrContourSquareCap, EndType.Square, EndType.Butt))
-            Dim off = U(offset)
+            Dim off = ToMM(offset)
             Dim n = If(direction = cdrContourDirection.cdrContourToCenter AndAlso open.Count = 0 AndAlso off > 0, Integer.MaxValue, Math.Max(1, steps))
             Dim made As New List(Of Shape), above = Me
             For k = 1 To n
@@ -576,10 +576,9 @@ Namespace CorelDRAW
                         Dim pa = a(Math.Min(i, a.Count - 1)), pb = b(Math.Min(i, b.Count - 1))
                         Dim fa = pa.Flatten(), fb = pb.Flatten()
                         Dim fr = Geo.Fractions(fa).Union(Geo.Fractions(fb)).OrderBy(Function(v) v).ToList()
-                        Dim cnt = fr.Count
                         Dim ra = Geo.Resample(fa, fr), rb = Geo.Resample(fb, fr)
                         Dim q As New PPath With {.Closed = pa.Closed AndAlso pb.Closed}
-                        For j = 0 To cnt - If(q.Closed, 2, 1)
+                        For j = 0 To fr.Count - If(q.Closed, 2, 1)
                             q.Nodes.Add(New PNode(ra(j).x + t * (rb(j).x - ra(j).x), ra(j).y + t * (rb(j).y - ra(j).y)))
                         Next
                         p.Add(q)
@@ -624,7 +623,7 @@ Namespace CorelDRAW
         End Function
 
         Public Sub SetRotationCenter(x As Double, y As Double)
-            HasRc = True : RcX = U(x) : RcY = U(y)
+            HasRc = True : RcX = ToMM(x) : RcY = ToMM(y)
         End Sub
 
         ''' <summary>A locked shape keeps its place in the drawing; the flag is kept in the drawing file.</summary>
@@ -643,8 +642,8 @@ Namespace CorelDRAW
         Public Sub AlignToShape(type As cdrAlignType, target As Shape, Optional textAlignOrigin As cdrTextAlignOrigin = cdrTextAlignOrigin.cdrTextAlignBoundingBox)
             Dim b = Bounds(), t = target.Bounds()
             Dim h = CInt(type) And 3, v = CInt(type) And 12
-            Dim dx = If(h = 3, (t(0) + t(2) - b(0) - b(2)) / 2, If(h = 1, t(0) - b(0), If(h = 2, t(2) - b(2), 0)))
-            Dim dy = If(v = 12, (t(1) + t(3) - b(1) - b(3)) / 2, If(v = 4, t(3) - b(3), If(v = 8, t(1) - b(1), 0)))
+            Dim dx = If(h = cdrAlignType.cdrAlignHCenter, (t(0) + t(2) - b(0) - b(2)) / 2, If(h = cdrAlignType.cdrAlignLeft, t(0) - b(0), If(h = cdrAlignType.cdrAlignRight, t(2) - b(2), 0)))
+            Dim dy = If(v = cdrAlignType.cdrAlignVCenter, (t(1) + t(3) - b(1) - b(3)) / 2, If(v = cdrAlignType.cdrAlignTop, t(3) - b(3), If(v = cdrAlignType.cdrAlignBottom, t(1) - b(1), 0)))
             MoveMM(dx, dy)
         End Sub
 
@@ -657,7 +656,7 @@ Namespace CorelDRAW
         ''' <summary>The position of the given reference point of the bounding box.</summary>
         Public Sub GetPositionEx(referencePoint As cdrReferencePoint, ByRef x As Double, ByRef y As Double)
             Dim p = RefPoint(referencePoint)
-            x = F(p(0)) : y = F(p(1))
+            x = FromMM(p(0)) : y = FromMM(p(1))
         End Sub
 
         ''' <summary>The shape a bitmap was made from, and its fill painted into a picture (bitmap shapes only).</summary>
