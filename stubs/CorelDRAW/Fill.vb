@@ -19,8 +19,8 @@ Namespace CorelDRAW
             Return {R, G, B}
         End Function
 
-        Private Sub Assign(rr As Integer, gg As Integer, bb As Integer)
-            R = rr : G = gg : B = bb
+        Private Sub Assign(red As Integer, green As Integer, blue As Integer)
+            R = red : G = green : B = blue
             If Changed IsNot Nothing Then Changed(RGB())
         End Sub
 
