@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Issue 4: the window's setup on load, the hole / V-cut / lacing options and the template editor.</summary>
+''' <summary>The window's setup on load, the hole / V-cut / lacing options and the template editor.</summary>
 Public Class HoleOptionsTests
     Private Shared Sub Raise(ByVal target As Control, ByVal method As String, ByVal e As EventArgs)
         target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {e})
