@@ -25,9 +25,9 @@ Public Class PathSpacingTests
 
     ''' <summary>The user's node selection, which the drawing file carries (selected="1" on a node).</summary>
     Private Shared Sub SelectNode(ByVal n As CorelDRAW.Node)
-        Dim f = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        Dim p = GetType(CorelDRAW.Node).GetField("P", f).GetValue(n)
-        Dim node = p.Nodes(CInt(GetType(CorelDRAW.Node).GetField("I", f).GetValue(n)))
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim p = GetType(CorelDRAW.Node).GetField("P", flags).GetValue(n)
+        Dim node = p.Nodes(CInt(GetType(CorelDRAW.Node).GetField("I", flags).GetValue(n)))
         node.GetType().GetField("Selected").SetValue(node, True)
     End Sub
 

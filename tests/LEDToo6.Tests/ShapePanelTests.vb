@@ -68,7 +68,7 @@ Public Class ShapePanelTests
         Ui.NewDrawing()
         Ui.Do(Sub()
                   a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
-                  Dim rp = a.z.ActiveDocument.ReferencePoint
+                  Dim kept = a.z.ActiveDocument.ReferencePoint
                   a.z.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrCenter
                   Dim m1 = Rect(10, 10, 2, 2, "splice of no M1")
                   Dim m2 = Rect(30, 20, 2, 2, "splice of no M2")
@@ -78,7 +78,7 @@ Public Class ShapePanelTests
                   w.btnSpliceID.PerformClick()
                   Dim copies = a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name <> "module of no TPL").OrderBy(Function(s) s.Name).ToList()
                   Assert.Equal({"module of no M1", "module of no M2"}, copies.Select(Function(s) s.Name))
-                  a.z.ActiveDocument.ReferencePoint = rp
+                  a.z.ActiveDocument.ReferencePoint = kept
                   Assert.Equal(11, copies(0).CenterX, 6) : Assert.Equal(11, copies(0).CenterY, 6)
                   Assert.Equal(4, copies(0).SizeWidth, 6)
                   Assert.Equal(31, copies(1).CenterX, 6) : Assert.Equal(30, copies(1).RotationAngle, 6)
