@@ -14,9 +14,9 @@ Partial Public Class frmMain
     ''' wi scales both window widths used in changeForm.
     ''' </summary>
     Dim wi As Int16 = 3
-#Region "mergebitmap"
-Private Sub mbBitmap(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SameNameToolStripMenuItem.Click
-    Dim vnx As Long
+#Region "SelectSameName"
+Private Sub SelectSameName(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SameNameToolStripMenuItem.Click
+    Dim narrowestID As Long
     If exd.ActiveShape Is Nothing Then
         MsgBox(pt(755), MsgBoxStyle.Exclamation, Nothing)
     Else
@@ -38,23 +38,23 @@ Private Sub mbBitmap(ByVal sender As System.Object, ByVal e As System.EventArgs)
             prog.Value = 0
             Dim a As Int16 = 0
             ' Strict "<" keeps the first shape when widths tie. Widths of 1000000 or more are
-            ' never chosen, so vnx stays 0.
-            Dim aw As Single = 1000000
+            ' never chosen, so narrowestID stays 0.
+            Dim narrowestWidth As Single = 1000000
             For Each sh As CorelDRAW.Shape In objSel.Shapes
-                Dim ts As Single
-                Dim vn As Long
-                ts = sh.SizeWidth
-                vn = sh.StaticID
-                If ts < aw Then
-                    aw = ts
-                    vnx = vn
+                Dim shapeWidth As Single
+                Dim shapeID As Long
+                shapeWidth = sh.SizeWidth
+                shapeID = sh.StaticID
+                If shapeWidth < narrowestWidth Then
+                    narrowestWidth = shapeWidth
+                    narrowestID = shapeID
                 End If
                 prog.Value = 1
                 a = a + 1
             Next
             ' The narrowest shape under the click gives the name. Every shape in the stored
             ' selection with that name is then selected.
-            Dim shp As CorelDRAW.Shape = objSel.Shapes.FindShape(StaticID:=vnx)
+            Dim shp As CorelDRAW.Shape = objSel.Shapes.FindShape(StaticID:=narrowestID)
             If shp Is Nothing Then
                 MsgBox(pt(747), , Nothing)
             End If
@@ -68,8 +68,8 @@ Exit_zh:
     Stopped()
 End Sub
 #End Region
-#Region "mergebitmaporig"
-Private Sub mboBitmap(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SameSizeToolStripMenuItem.Click
+#Region "SelectSameSize"
+Private Sub SelectSameSize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SameSizeToolStripMenuItem.Click
     If exd.ActiveShape Is Nothing Then
         MsgBox(pt(755), MsgBoxStyle.Exclamation, Nothing)
     Else
@@ -78,34 +78,34 @@ Private Sub mboBitmap(ByVal sender As System.Object, ByVal e As System.EventArgs
         ' millimetres.
         exd.ActiveDocument.Unit = cdrUnit.cdrMillimeter
         Dim SelRange As CorelDRAW.ShapeRange = exd.ActiveSelectionRange
-        Dim osiX As Double, siY As Double
-        Dim osState As Integer
-        Dim Q As Boolean = exd.ActiveDocument.GetUserClick(osiX, siY, osState, 10, False, cdrCursorShape.cdrCursorICrop)
+        Dim clickX As Double, clickY As Double
+        Dim clickState As Integer
+        Dim Q As Boolean = exd.ActiveDocument.GetUserClick(clickX, clickY, clickState, 10, False, cdrCursorShape.cdrCursorICrop)
         If Q = False Then GoTo Exit_zh
         exd.Optimization = True
         Cursor = Cursors.WaitCursor
-        Dim objSel As CorelDRAW.Shape = exd.ActivePage.SelectShapesAtPoint(osiX, siY, False)
-        Dim ax, ay As Integer
+        Dim objSel As CorelDRAW.Shape = exd.ActivePage.SelectShapesAtPoint(clickX, clickY, False)
+        Dim ax, narrowestIndex As Integer
         ax = 0
-        ay = 0
+        narrowestIndex = 0
         Dim w As Double
         Dim temp As Double
         Dim h As Double
         If objSel.Shapes.Count > 1 Then
             Dim a As Int16 = 0
-            Dim aw As Double = 1000000
+            Dim narrowestWidth As Double = 1000000
             For ax = 1 To objSel.Shapes.Count
                 temp = objSel.Shapes.Item(ax).SizeWidth
-                If temp < aw Then
-                    aw = temp
-                    ay = ax
+                If temp < narrowestWidth Then
+                    narrowestWidth = temp
+                    narrowestIndex = ax
                 End If
                 prog.Value = 1
                 a = a + 1
             Next
-            ' If no width is below 1000000, ay stays 0. Item(0) then raises an error, and the
-            ' error jumps to Exit_zh.
-            Dim s As Shape = objSel.Shapes.Item(ay)
+            ' If no width is below 1000000, narrowestIndex stays 0. Item(0) then raises an error,
+            ' and the error jumps to Exit_zh.
+            Dim s As Shape = objSel.Shapes.Item(narrowestIndex)
             w = s.OriginalWidth
             h = s.OriginalHeight
         Else
@@ -182,8 +182,8 @@ Private Sub chShape4(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Try
 End Sub
 #End Region
-#Region "cancMainGB"
-Private Sub cancMainGB(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUserS.Click
+#Region "ShowUnitsPanel"
+Private Sub ShowUnitsPanel(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUserS.Click
     ' Only the units panel is shown, and only the user button is highlighted.
     gbShape1.Visible = False
     gbMainUnits.Visible = True
@@ -202,8 +202,8 @@ Private Sub cancMainGB(ByVal sender As System.Object, ByVal e As System.EventArg
     btnBitmS.UseVisualStyleBackColor = True
 End Sub
 #End Region
-#Region "temp desc"
-Private Sub mrBitmap4(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MatrixFillFromBitmapToolStripMenuItem.Click
+#Region "OpenMatrixFillFromBitmap"
+Private Sub OpenMatrixFillFromBitmap(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MatrixFillFromBitmapToolStripMenuItem.Click
     If exd.ActiveShape Is Nothing Then
         MsgBox(pt(755), MsgBoxStyle.Exclamation, Nothing)
         Exit Sub
@@ -230,8 +230,8 @@ Private Sub changeForm(ByVal sender As System.Object, ByVal e As System.EventArg
     End If
 End Sub
 #End Region
-#Region "chlShtr"
-Private Sub chlShtr(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chlSh.CheckedChanged
+#Region "chlSh_CheckedChanged"
+Private Sub chlSh_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chlSh.CheckedChanged
     If chlSh.Checked = True Then
         udShape(1).Enabled = True
         ' Ticking the box clears the menu check. Unticking it does not set the check again.
@@ -356,23 +356,23 @@ Exit_zh:
     End Sub
 #End Region
 
-#Region "spacing1"
-    Private Sub spacing1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MakeHorizontalSpacingEqualToolStripMenuItem.Click
+#Region "MakeHorizontalSpacingEqual"
+    Private Sub MakeHorizontalSpacingEqual(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MakeHorizontalSpacingEqualToolStripMenuItem.Click
         On Error GoTo Exit_zh
         If exd.ActiveShape Is Nothing Then
             MsgBox(pt(730), MsgBoxStyle.Exclamation, Nothing)
             Exit Sub
         End If
         Dim SR As CorelDRAW.ShapeRange = exd.ActiveSelectionRange
-        ' Selected shapes are spaced evenly by their left edges. spacing2 spaces them by their
-        ' right edges.
+        ' Selected shapes are spaced evenly by their left edges. MakeVerticalSpacingEqual spaces
+        ' them by their right edges.
         SR.Distribute(cdrDistributeType.cdrDistributeLeft, False)
 Exit_zh:
     End Sub
 #End Region
 
-#Region "spacing2"
-    Private Sub spacing2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MakeVerticalSpacingEqualToolStripMenuItem.Click
+#Region "MakeVerticalSpacingEqual"
+    Private Sub MakeVerticalSpacingEqual(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MakeVerticalSpacingEqualToolStripMenuItem.Click
         On Error GoTo Exit_zh
         If exd.ActiveShape Is Nothing Then
             MsgBox(pt(730), MsgBoxStyle.Exclamation, Nothing)
