@@ -9,7 +9,7 @@ Partial Public Class frmMain
     Private om As XmlDocument
     Private oo As String
 
-    Private Sub ConvertForCNCToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SelectUnderTheShapeToolStripMenuItem.Click
+    Private Sub SelectUnderTheShapeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SelectUnderTheShapeToolStripMenuItem.Click
         If MainApplication.ActiveShape Is Nothing Then
             MsgBox(apitxt(-1908636491), MsgBoxStyle.Exclamation)
         ElseIf MainApplication.ActiveSelection.Shapes.Count > 1 Then
@@ -117,14 +117,14 @@ Partial Public Class frmMain
                 End If
             End With
         End If
-' Reached on normal completion and after any error, so the helper shapes named at 88 are removed
+' Reached on normal completion and after any error, so the helper shapes named above are removed
 ' either way.
 Stopped:
         MainApplication.ActivePage.ActiveLayer.Shapes.FindShapes(apitxt(-1908636233), CorelDRAW.cdrShapeType.cdrNoShape, -1, Nothing).Delete()
         Stopped()
     End Sub
 
-    Private Sub CheckForUpdateToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CheckForUpdatesToolStripMenuItem.Click
+    Private Sub CheckForUpdatesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CheckForUpdatesToolStripMenuItem.Click
         ' Network or read errors end the handler without a message.
         On Error GoTo Stopped
 
@@ -166,8 +166,8 @@ Stopped:
     Private Sub SetAllSpeedToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SetAllSpeedToolStripMenuItem.Click
 
         Try
-            ' The file is reloaded on every click, so values saved by nudCarveSpeed4_ValueChanged
-            ' are picked up.
+            ' The file is reloaded on every click, so values saved by
+            ' LaserspeedTextBox2_ValueChanged are picked up.
             om.Load(oo)
             ' A missing element or a value outside the control's range raises an error. Fields
             ' already set keep their new values, and the rest are skipped.
@@ -193,7 +193,7 @@ Stopped:
         Dim MySeg As CorelDRAW.Segment
         Dim AngleOut As Double
         Dim Start_x, Start_y, End_x, End_y As Double
-        UserDoneSearching = ActDoc.GetUserClick(xOut, yOut, KeyCode, 100, False, CType(396, CorelDRAW.cdrCursorShape))
+        UserDoneSearching = ActDoc.GetUserClick(xOut, yOut, KeyCode, 100, False, CorelDRAW.cdrCursorShape.cdrCursorSmallcrosshair)
         If Not UserDoneSearching Then GoTo Err_GetSubPathSearchSpeedToolStripMenuItem_Click
         MySelection = MainApplication.ActiveDocument.ActivePage.SelectShapesAtPoint(xOut, yOut, False)
 
@@ -231,7 +231,7 @@ Err_GetSubPathSearchSpeedToolStripMenuItem_Click:
 
 
     Private Sub GetTextAngleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GetTextAngleToolStripMenuItem.Click
-        On Error GoTo Err_GetSubPathSearchSpeedToolStripMenuItem_Click
+        On Error GoTo Err_GetTextAngleToolStripMenuItem_Click
         Dim MySelection As CorelDRAW.Shape
         Dim CurrenShape As CorelDRAW.Shape
         Dim ActDoc As CorelDRAW.Document
@@ -243,8 +243,8 @@ Err_GetSubPathSearchSpeedToolStripMenuItem_Click:
         Dim MySeg As CorelDRAW.Segment
         Dim AngleOut As Double
         Dim Start_x, Start_y, End_x, End_y As Double
-        UserDoneSearching = ActDoc.GetUserClick(xOut, yOut, KeyCode, 100, False, CType(396, CorelDRAW.cdrCursorShape))
-        If Not UserDoneSearching Then GoTo Err_GetSubPathSearchSpeedToolStripMenuItem_Click
+        UserDoneSearching = ActDoc.GetUserClick(xOut, yOut, KeyCode, 100, False, CorelDRAW.cdrCursorShape.cdrCursorSmallcrosshair)
+        If Not UserDoneSearching Then GoTo Err_GetTextAngleToolStripMenuItem_Click
 
         MySelection = MainApplication.ActiveDocument.ActivePage.SelectShapesAtPoint(xOut, yOut, False)
 
@@ -264,7 +264,7 @@ Err_GetSubPathSearchSpeedToolStripMenuItem_Click:
                 Exit For
             End If
         Next
-Err_GetSubPathSearchSpeedToolStripMenuItem_Click:
+Err_GetTextAngleToolStripMenuItem_Click:
     End Sub
 
     Private Sub SetAllSpeedToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles SetAllSpeedToolStripMenuItem1.Click
@@ -327,7 +327,7 @@ Err_GetSubPathSearchSpeedToolStripMenuItem_Click:
 
     End Sub
 
-    Private Sub nudCarveSpeed4_ValueChanged(sender As Object, e As EventArgs) Handles LaserspeedTextBox2.ValueChanged, LaserpowerNumericUpDown7.ValueChanged
+    Private Sub LaserspeedTextBox2_ValueChanged(sender As Object, e As EventArgs) Handles LaserspeedTextBox2.ValueChanged, LaserpowerNumericUpDown7.ValueChanged
         Try
             ' Changes the unit of the whole active document, not only this conversion.
             MainApplication.ActiveDocument.Unit = CorelDRAW.cdrUnit.cdrMillimeter
