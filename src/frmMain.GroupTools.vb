@@ -43,8 +43,8 @@ Partial Public Class frmMain
             Dim oShapeFind As CorelDRAW.ShapeRange
             Dim oSaveShapeIntersect As CorelDRAW.Shape
             Dim oSaveShapeIntersectCross As CorelDRAW.CrossPoints
-            Dim oSelectRectangleSubPath As CorelDRAW.SubPath
-            Dim oSaveShapeSubPath As CorelDRAW.SubPath
+            Dim oSaveSubPath As CorelDRAW.SubPath
+            Dim oFillSubPath As CorelDRAW.SubPath
             For Each oTestShape In oTestRange.Shapes
                 oTestShape.GetSize(testW, testH)
                 oTestShape.GetPositionEx(CorelDRAW.cdrReferencePoint.cdrCenter, testX, testY)
@@ -93,9 +93,9 @@ Partial Public Class frmMain
 
                                 ' Any crossing between any pair of subpaths is enough to remove
                                 ' the test group.
-                                For Each oSaveShapeSubPath In oFillShape.Curve.SubPaths
-                                    For Each oSelectRectangleSubPath In oSaveShapeIntersect.Curve.SubPaths
-                                        oSaveShapeIntersectCross = oSaveShapeSubPath.GetIntersections(oSelectRectangleSubPath, cdrSegmentOffsetType.cdrAbsoluteSegmentOffset)
+                                For Each oFillSubPath In oFillShape.Curve.SubPaths
+                                    For Each oSaveSubPath In oSaveShapeIntersect.Curve.SubPaths
+                                        oSaveShapeIntersectCross = oFillSubPath.GetIntersections(oSaveSubPath, cdrSegmentOffsetType.cdrAbsoluteSegmentOffset)
                                         If oSaveShapeIntersectCross.Count > 0 Then
                                             oFillShape.Delete()
                                             oTestShape.Delete()
