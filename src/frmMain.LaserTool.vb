@@ -129,7 +129,7 @@ Stopped:
         On Error GoTo Stopped
 
 
-        Dim iRead, MyActVer, MyrawData As String
+        Dim upToDateMessage, MyActVer, MyrawData As String
         Dim MyMsg As String
         Dim MyWC As WebClient
 
@@ -140,7 +140,7 @@ Stopped:
         ' Requests go out directly, ignoring any system proxy.
         MyWC.Proxy = Nothing
 
-        iRead = apitxt(-1908637681)
+        upToDateMessage = apitxt(-1908637681)
         Dim sr As New StreamReader(MyWC.OpenRead(apitxt(-1908637658)))
         ' Only the first line of the response is read as the version.
         MyrawData = sr.ReadLine
@@ -153,7 +153,7 @@ Stopped:
             ' Plain string comparison: any difference, not only a newer version, offers the
             ' update.
             If MyrawData = MyActVer Then
-                MsgBox(iRead)
+                MsgBox(upToDateMessage)
             Else
                 If MsgBox(MyMsg, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then Process.Start(apitxt(-1908637562))
 
