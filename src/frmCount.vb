@@ -68,8 +68,8 @@ Public Class frmCount
             SubName = Split(LedName, ",")(1)
             ChainNo = Split(LedName, ",")(2)  ' gets the chain #
             LedColor = Split(LedName, ",")(3)
-            LedWeight = af(Trim(Split(LedName, ",")(4)))
-            LedLength = af(Trim(Split(LedName, ",")(5)))
+            LedWeight = FromStoredNumber(Trim(Split(LedName, ",")(4)))
+            LedLength = FromStoredNumber(Trim(Split(LedName, ",")(5)))
             ' The wildcard pattern follows the same field order as the name, so the three values
             ' must stay in that order.
             tmp_shp_R = theAPP.ActiveSelection.Shapes.FindShapes("PP Contour,*" & SubName & "," & ChainNo & "," & LedColor & ",*")

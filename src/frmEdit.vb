@@ -82,7 +82,7 @@ Public Class frmEdit
                     ap = Split(myPant, "#")(ia)
                     ' Only the offset is converted and rounded to 3 decimals; thickness and
                     ' Pantone are shown as stored.
-                    arg = New String() {CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(_Def(ar)), CorelDRAW.cdrUnit.cdrMillimeter), 3)), _Def(at), _Def(ap)}
+                    arg = New String() {CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(ar)), CorelDRAW.cdrUnit.cdrMillimeter), 3)), FromStoredNumber(at), FromStoredNumber(ap)}
                     DataGridView1.Rows.Add(arg)
                 Next ia
             End If
@@ -120,7 +120,7 @@ Public Class frmEdit
                     vOffset = Split(mystring2, "#")(x)
                     at = Split(myThick, "#")(x)
                     ap = Split(mystring4, "#")(x)
-                    arg = New String() {CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(_Def(hOffset)), CorelDRAW.cdrUnit.cdrMillimeter), 3)), CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(_Def(vOffset)), CorelDRAW.cdrUnit.cdrMillimeter), 3)), _Def(at), _Def(ap)}
+                    arg = New String() {CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(hOffset)), CorelDRAW.cdrUnit.cdrMillimeter), 3)), CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(vOffset)), CorelDRAW.cdrUnit.cdrMillimeter), 3)), FromStoredNumber(at), FromStoredNumber(ap)}
                     DataGridView1.Rows.Add(arg)
                 Next x
             End If
@@ -213,35 +213,35 @@ Public Class frmEdit
                 Next l
                 'aceasta e pentru sistemele 1 + 8
                 If ComboBox1.SelectedIndex = 0 Or ComboBox1.SelectedIndex = 7 Then
-                    ls = _Def(DataGridView1.Rows(0).Cells(0).Value.ToString)
+                    ls = FromStoredNumber(DataGridView1.Rows(0).Cells(0).Value.ToString)
                     If ls = String.Empty Then
                         ls = 0
                     End If
                     ' Example: 1 entered with inches as mUnitCustom is stored as 25.4.
-                    ls = (_ToString(CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(ls), mUnitCustom), 3))))
-                    lt = _ToString(DataGridView1.Rows(0).Cells(1).Value.ToString)
+                    ls = (ToStoredNumber(CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(ls), mUnitCustom), 3))))
+                    lt = ToStoredNumber(DataGridView1.Rows(0).Cells(1).Value.ToString)
                     If lt = String.Empty Then
                         lt = 0
                     End If
-                    lst = _ToString(DataGridView1.Rows(0).Cells(2).Value.ToString)
+                    lst = ToStoredNumber(DataGridView1.Rows(0).Cells(2).Value.ToString)
                     If lst = String.Empty Then
                         lst = 0
                     End If
                     ' Rows are joined in grid order with '#', giving strings like "0#2.5#5". Every
                     ' list gets one entry per row, which keeps them the same length for loading.
                     For j = 1 To DataGridView1.RowCount() - 2
-                        v1 = _Def(DataGridView1.Rows(j).Cells(0).Value.ToString)
-                        v1 = (_ToString(CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(v1), mUnitCustom), 3))))
+                        v1 = FromStoredNumber(DataGridView1.Rows(j).Cells(0).Value.ToString)
+                        v1 = (ToStoredNumber(CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(v1), mUnitCustom), 3))))
                         If v1 = String.Empty Then
                             v1 = 0
                         End If
                         ls = ls & "#" & v1
-                        v2 = (_ToString((DataGridView1.Rows(j).Cells(1).Value.ToString)))
+                        v2 = (ToStoredNumber((DataGridView1.Rows(j).Cells(1).Value.ToString)))
                         If v2 = String.Empty Then
                             v2 = 0
                         End If
                         lt = lt & "#" & v2
-                        v3 = (_ToString((DataGridView1.Rows(j).Cells(2).Value.ToString)))
+                        v3 = (ToStoredNumber((DataGridView1.Rows(j).Cells(2).Value.ToString)))
                         If v3 = String.Empty Then
                             v3 = 0
                         End If
@@ -260,21 +260,21 @@ Public Class frmEdit
                 If ComboBox1.SelectedIndex > 0 And ComboBox1.SelectedIndex < 7 Then
                     ' Both offset columns are converted back to millimetres; thickness and Pantone
                     ' are stored as entered.
-                    Dim ls1 As String = _Def(DataGridView1.Rows(0).Cells(0).Value.ToString)
-                    ls1 = (_ToString(CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(ls1), mUnitCustom), 3))))
-                    Dim ls2 As String = _Def(DataGridView1.Rows(0).Cells(1).Value.ToString)
-                    ls2 = _ToString(CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(ls2), mUnitCustom), 3)))
-                    Dim lt2 As String = _ToString(DataGridView1.Rows(0).Cells(2).Value.ToString)
+                    Dim ls1 As String = FromStoredNumber(DataGridView1.Rows(0).Cells(0).Value.ToString)
+                    ls1 = (ToStoredNumber(CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(ls1), mUnitCustom), 3))))
+                    Dim ls2 As String = FromStoredNumber(DataGridView1.Rows(0).Cells(1).Value.ToString)
+                    ls2 = ToStoredNumber(CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(ls2), mUnitCustom), 3)))
+                    Dim lt2 As String = ToStoredNumber(DataGridView1.Rows(0).Cells(2).Value.ToString)
                     Dim strTest As String = Strings.Right(lt2, 1)
                     If strTest = "#" Or strTest = ";" Then
                         lt2 = lt2.Substring(0, lt2.Length - 1)
                     End If
-                    Dim lp As String = _ToString(DataGridView1.Rows(0).Cells(3).Value.ToString)
+                    Dim lp As String = ToStoredNumber(DataGridView1.Rows(0).Cells(3).Value.ToString)
                     For j = 1 To DataGridView1.RowCount() - 2
-                        v1 = _Def(DataGridView1.Rows(j).Cells(0).Value.ToString)
-                        v1 = (_ToString(CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(v1), mUnitCustom), 3))))
-                        v2 = _Def(DataGridView1.Rows(j).Cells(1).Value.ToString)
-                        v2 = _ToString(CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(v2), mUnitCustom), 3)))
+                        v1 = FromStoredNumber(DataGridView1.Rows(j).Cells(0).Value.ToString)
+                        v1 = (ToStoredNumber(CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(v1), mUnitCustom), 3))))
+                        v2 = FromStoredNumber(DataGridView1.Rows(j).Cells(1).Value.ToString)
+                        v2 = ToStoredNumber(CStr(Math.Round(iApp.ActiveDocument.ToUnits(CDbl(v2), mUnitCustom), 3)))
                         If v1 = String.Empty Then
                             v1 = 0
                         End If
@@ -282,12 +282,12 @@ Public Class frmEdit
                             v2 = 0
                         End If
                         If Not DataGridView1.Rows(j).Cells(2).Value Is Nothing Then
-                            v5 = _ToString(DataGridView1.Rows(j).Cells(2).Value.ToString)
+                            v5 = ToStoredNumber(DataGridView1.Rows(j).Cells(2).Value.ToString)
                         Else
                             v5 = 0
                         End If
                         If Not DataGridView1.Rows(j).Cells(3).Value Is Nothing Then
-                            v6 = _ToString(DataGridView1.Rows(j).Cells(3).Value.ToString)
+                            v6 = ToStoredNumber(DataGridView1.Rows(j).Cells(3).Value.ToString)
                         Else
                             v6 = 0
                         End If
@@ -329,7 +329,7 @@ Public Class frmEdit
     ''' </summary>
     Private Sub txtCell_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         If DataGridView1.CurrentCell.ColumnIndex >= 0 Then
-            _KpNum(txtCell, e)
+            Rakam(txtCell, e)
 
         End If
     End Sub

@@ -16,21 +16,21 @@ Partial Public Class frmMain
     Private Sub ArcsStyleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ArcsStyleToolStripMenuItem.Click
         Dim radius As Double
         Dim shiftState As Long
-        If (a.z.ActiveShape Is Nothing) Then
+        If (a.CorelApp.ActiveShape Is Nothing) Then
             MsgBox(h.bn(-1908636491), MsgBoxStyle.Exclamation)
-        ElseIf (a.z.ActiveSelection.Shapes.Count > 1) Then
+        ElseIf (a.CorelApp.ActiveSelection.Shapes.Count > 1) Then
             MsgBox(h.bn(-1908637176), MsgBoxStyle.Exclamation)
         Else
-            If (a.z.ActiveShape.Type <> cdrShapeType.cdrCurveShape) Then a.z.ActiveShape.ConvertToCurves()
+            If (a.CorelApp.ActiveShape.Type <> cdrShapeType.cdrCurveShape) Then a.CorelApp.ActiveShape.ConvertToCurves()
             ' From here any failure jumps to StopError. The message-box branches above also
             ' fall through to Stopped().
             On Error GoTo StopError
-            a.z.Optimization = True
+            a.CorelApp.Optimization = True
             ' The spacing and gap values are read in this unit, and so are the sizes and
             ' positions below.
-            a.z.ActiveDocument.Unit = a.ab
-            a.z.ActiveDocument.BeginCommandGroup(h.bn(-1908637421))
-            a.z.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrCenter
+            a.CorelApp.ActiveDocument.Unit = a.UserUnit
+            a.CorelApp.ActiveDocument.BeginCommandGroup(h.bn(-1908637421))
+            a.CorelApp.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrCenter
             ' arcsRunning is cleared only on normal completion, so an error that jumps to StopError
             ' leaves it True.
             arcsRunning = True
@@ -42,7 +42,7 @@ Partial Public Class frmMain
             Dim gap As Double
             Dim pathRange, selRange As ShapeRange
             Dim arc As Shape = Nothing
-            baseShape = a.z.ActiveShape
+            baseShape = a.CorelApp.ActiveShape
             Dim dataShape, clipped As Shape
             Dim boxWidth, sizeX, boxX, centerX, boxY As Double
             baseShape.GetBoundingBox(boxX, boxY, boxWidth, boxHeight)
@@ -61,7 +61,7 @@ Partial Public Class frmMain
 
             If Not chkRotationCenter.Checked Then
                 clicked = False
-                clicked = a.z.ActiveDocument.GetUserClick(centerX, centerY, CInt(shiftState), 1000, False, cdrCursorShape.cdrCursorSmallcrosshair)
+                clicked = a.CorelApp.ActiveDocument.GetUserClick(centerX, centerY, CInt(shiftState), 1000, False, cdrCursorShape.cdrCursorSmallcrosshair)
                 If Not clicked Then GoTo StopError
             Else
                 centerX = baseShape.RotationCenterX
@@ -74,14 +74,14 @@ Partial Public Class frmMain
             isFountain = False
             If Not db.Checked Then
                 pi()
-                dataShape = a.z.ActiveShape
+                dataShape = a.CorelApp.ActiveShape
             Else
                 MsgBox(h.bn(-1908636392), MsgBoxStyle.OkOnly)
                 picked = False
-                picked = a.z.ActiveDocument.GetUserClick(pickX, pickY, CInt(shiftState), 10, False, cdrCursorShape.cdrCursorPick)
+                picked = a.CorelApp.ActiveDocument.GetUserClick(pickX, pickY, CInt(shiftState), 10, False, cdrCursorShape.cdrCursorPick)
                 If Not picked Then GoTo StopError
-                pickedShapes = a.z.ActivePage.SelectShapesAtPoint(pickX, pickY)
-                If (a.z.ActiveShape Is Nothing) Then
+                pickedShapes = a.CorelApp.ActivePage.SelectShapesAtPoint(pickX, pickY)
+                If (a.CorelApp.ActiveShape Is Nothing) Then
                     MsgBox(h.bn(-1908636392), MsgBoxStyle.OkOnly)
                     GoTo StopError
                 End If
@@ -89,7 +89,7 @@ Partial Public Class frmMain
                 If (pickedShapes.Shapes.Count > 1) Then
                     dataShape = pickedShapes.Group
                 Else
-                    dataShape = a.z.ActiveShape
+                    dataShape = a.CorelApp.ActiveShape
                 End If
                 If (Mid$(dataShape.Name, 1, 3) <> h.bn(-1908636360)) Then dataShape.Name = h.bn(-1908636378)
                 If (pickedShapes.Fill.Type = cdrFillType.cdrFountainFill) Then
@@ -113,7 +113,7 @@ Partial Public Class frmMain
                 End If
                 ' Start and end angle are both 90, so this is a full circle, and the next two
                 ' steps open it at that point.
-                arc = a.z.ActiveLayer.CreateEllipse2(centerX, centerY, radius, 0, 90, 90, False)
+                arc = a.CorelApp.ActiveLayer.CreateEllipse2(centerX, centerY, radius, 0, 90, 90, False)
                 arc.ConvertToCurves()
                 ' Opening the circle means the intersection gives back only the arc pieces
                 ' that lie inside the outline.
@@ -132,7 +132,7 @@ Partial Public Class frmMain
             ' also laid along it.
             If Not chkNoOutline.Checked Then baseShape.AddToSelection()
             deleteData = False
-            selRange = a.z.ActiveSelectionRange
+            selRange = a.CorelApp.ActiveSelectionRange
             ' The guides are sent behind so the placed modules sit on top of them.
             selRange.OrderToBack()
             'Position of Original Data Shape
@@ -162,7 +162,7 @@ Partial Public Class frmMain
                         If path.Closed Then ot = True
                         cuspNodes = New NodeRange
                         subCurve = path.GetCopy()
-                        tempCurve = a.z.ActiveLayer.CreateCurve(subCurve)
+                        tempCurve = a.CorelApp.ActiveLayer.CreateCurve(subCurve)
 
                         For Each pathNode In tempCurve.Curve.Nodes
                             If pathNode.Type = cdrNodeType.cdrCuspNode Then cuspNodes.Add(pathNode)
@@ -212,21 +212,21 @@ StopError:
     Private Sub SelectUnderTheOutlineToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectUnderTheOutlineToolStripMenuItem.Click
         Dim counter As Long
         On Error GoTo StopError
-        If (a.z.ActiveShape Is Nothing) Then
+        If (a.CorelApp.ActiveShape Is Nothing) Then
             MsgBox(h.bn(-1908636491), MsgBoxStyle.Exclamation)
-        ElseIf (a.z.ActiveSelection.Shapes.Count > 1) Then
+        ElseIf (a.CorelApp.ActiveSelection.Shapes.Count > 1) Then
             MsgBox(h.bn(-1908637176), MsgBoxStyle.Exclamation)
-        ElseIf (a.z.ActiveShape.Type = cdrShapeType.cdrBitmapShape) Then
+        ElseIf (a.CorelApp.ActiveShape.Type = cdrShapeType.cdrBitmapShape) Then
             MsgBox(h.bn(-1908636467), MsgBoxStyle.Exclamation)
         Else
-            a.z.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrBottomLeft
+            a.CorelApp.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrBottomLeft
             Dim boxHeight As Double
             Dim lineShape As Shape
             Dim areaShapes As Shape = Nothing
 
-            a.z.ActiveDocument.BeginCommandGroup(h.bn(-1908636730))
-            a.z.Optimization = True
-            lineShape = a.z.ActiveShape
+            a.CorelApp.ActiveDocument.BeginCommandGroup(h.bn(-1908636730))
+            a.CorelApp.Optimization = True
+            lineShape = a.CorelApp.ActiveShape
             lineShape.ConvertToCurves()
             If (lineShape.CanHaveOutline AndAlso lineShape.Outline.Type = cdrOutlineType.cdrOutline) Then
                 Dim boxWidth As Double
@@ -237,13 +237,13 @@ StopError:
                 lineShape.GetBoundingBox(boxX, boxY, boxWidth, boxHeight)
                 ' This selects every shape touching the line's bounding box, not only those
                 ' inside it.
-                areaShapes = a.z.ActiveDocument.ActivePage.SelectShapesFromRectangle(boxX, boxY + boxHeight, boxX + boxWidth, boxY, True)
+                areaShapes = a.CorelApp.ActiveDocument.ActivePage.SelectShapesFromRectangle(boxX, boxY + boxHeight, boxX + boxWidth, boxY, True)
                 Dim found As ShapeRange = areaShapes.Shapes.FindShapes(Nothing, cdrShapeType.cdrNoShape, True, h.bn(-1908636683))
                 If (found.Shapes.Count = 0) Then
                     MsgBox(h.bn(-1908636761), MsgBoxStyle.Exclamation)
                 Else
                     found.CreateSelection()
-                    a.z.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrCenter
+                    a.CorelApp.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrCenter
                     Me.Cursor = Cursors.WaitCursor
                     showProg(found.Shapes.Count, h.bn(-1908636537))
                     ov.Value = 0
@@ -296,32 +296,32 @@ StopError:
             End If
         End If
 StopError:
-        a.z.ActivePage.ActiveLayer.Shapes.FindShapes(h.bn(-1908636233), cdrShapeType.cdrNoShape, True, Nothing).Delete()
+        a.CorelApp.ActivePage.ActiveLayer.Shapes.FindShapes(h.bn(-1908636233), cdrShapeType.cdrNoShape, True, Nothing).Delete()
         Stopped()
     End Sub
 
     Private Sub btnArcsUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnArcsUndo.Click
         'undo
         On Error GoTo StopError
-        a.z.Optimization = True
-        a.z.ActiveDocument.Undo()
+        a.CorelApp.Optimization = True
+        a.CorelApp.ActiveDocument.Undo()
 StopError:
-        a.z.Optimization = False
+        a.CorelApp.Optimization = False
         ' This block runs after the undo whether or not it failed.
-        If a.z.Documents.Count > 0 Then
-            a.z.ActiveWindow.Refresh()
+        If a.CorelApp.Documents.Count > 0 Then
+            a.CorelApp.ActiveWindow.Refresh()
         End If
-        a.z.Application.Refresh()
-        a.z.Windows.Refresh()
+        a.CorelApp.Application.Refresh()
+        a.CorelApp.Windows.Refresh()
     End Sub
 
     Private Sub ArcsSpacing_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cw.ValueChanged, cz.ValueChanged
         Try
-            a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
-            ' ToUnits converts from the unit a.ab into the document unit, millimetres here, so
+            a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+            ' ToUnits converts from the unit a.UserUnit into the document unit, millimetres here, so
             ' the file always holds millimetres; for example 0.5 in becomes 12.7.
-            om.DocumentElement.Item(h.bn(-1908636647)).InnerText = a.ag(CStr(a.z.ActiveDocument.ToUnits(System.Convert.ToDouble(cw.Value), a.ab)))
-            om.DocumentElement.Item(h.bn(-1908636661)).InnerText = a.ag(CStr(a.z.ActiveDocument.ToUnits(System.Convert.ToDouble(cz.Value), a.ab)))
+            om.DocumentElement.Item(h.bn(-1908636647)).InnerText = ToStoredNumber(CStr(a.CorelApp.ActiveDocument.ToUnits(System.Convert.ToDouble(cw.Value), a.UserUnit)))
+            om.DocumentElement.Item(h.bn(-1908636661)).InnerText = ToStoredNumber(CStr(a.CorelApp.ActiveDocument.ToUnits(System.Convert.ToDouble(cz.Value), a.UserUnit)))
             om.Save(oo)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)

@@ -34,8 +34,8 @@ Partial Public Class frmMain
         On Error GoTo Err1
         '----- set the measurement unit 
         corelApp.Optimization = True
-        ' From here on, sizes, the 0.2 limit and the control values are read in mainValue units.
-        corelApp.ActiveDocument.Unit = mainValue
+        ' From here on, sizes, the 0.2 limit and the control values are read in UserUnit units.
+        corelApp.ActiveDocument.Unit = UserUnit
         ' Groups all changes into one command, so the undo handler reverses the whole run in one
         ' step.
         corelApp.ActiveDocument.BeginCommandGroup(strings.messText(22))
@@ -303,8 +303,8 @@ Err1:
             ' The spacing is in millimetres. It is converted to document units and rounded to 3
             ' decimals; the step count is a plain number. A missing element, unparsable text or an
             ' out-of-range value ends up in the catch and shows its message.
-            toNumRange.Value = Math.Round(corelApp.ActiveDocument.ToUnits(CDbl(FixNumber(doc.DocumentElement(strings.messText(85)).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3)
-            toNumStep.Value = CDbl(FixNumber(doc.DocumentElement(strings.messText(82)).InnerText))
+            toNumRange.Value = Math.Round(corelApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(doc.DocumentElement(strings.messText(85)).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            toNumStep.Value = CDbl(FromStoredNumber(doc.DocumentElement(strings.messText(82)).InnerText))
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
@@ -344,9 +344,6 @@ Err1:
         InstatiantiateObjectsAlongPath(path, spacing, width, element)
     End Sub
 
-    Private Function FixNumber(ByVal stored As String) As String
-        Return af(stored)
-    End Function
 
     ''' <summary>The hidden-string table the blend fill reads: each number gives its own key.</summary>
     Private NotInheritable Class strings

@@ -10,45 +10,45 @@ Partial Public Class frmMain
 
         Dim lngButton As Long
 
-        If a.z.ActiveShape Is Nothing Then
+        If a.CorelApp.ActiveShape Is Nothing Then
             MsgBox(h.bn(-1908636491), MsgBoxStyle.Exclamation)
             Stopped()
             Exit Sub
         End If
-        If a.z.ActiveSelection.Shapes.Count > 1 Then
+        If a.CorelApp.ActiveSelection.Shapes.Count > 1 Then
             MsgBox(h.bn(-1908637176), MsgBoxStyle.Exclamation)
             Stopped()
             Exit Sub
         End If
-        If a.z.ActiveShape.Type = cdrShapeType.cdrGroupShape Then
+        If a.CorelApp.ActiveShape.Type = cdrShapeType.cdrGroupShape Then
             MsgBox(h.bn(-1908637147), MsgBoxStyle.Exclamation)
             Stopped()
             Exit Sub
         End If
-        If a.z.ActiveShape.Type = cdrShapeType.cdrBitmapShape Then
+        If a.CorelApp.ActiveShape.Type = cdrShapeType.cdrBitmapShape Then
             MsgBox(h.bn(-1908636467), MsgBoxStyle.Exclamation)
             Stopped()
             Exit Sub
         End If
         ' Non-curve shapes are converted first, because Curve.Closed is only read from curves.
-        If a.z.ActiveShape.Type <> cdrShapeType.cdrCurveShape Then
-            a.z.ActiveShape.ConvertToCurves()
+        If a.CorelApp.ActiveShape.Type <> cdrShapeType.cdrCurveShape Then
+            a.CorelApp.ActiveShape.ConvertToCurves()
 
         End If
-        If a.z.ActiveShape.Curve.Closed = False Then
+        If a.CorelApp.ActiveShape.Curve.Closed = False Then
             MsgBox(h.bn(-1908637089), MsgBoxStyle.Exclamation)
             Stopped()
             Exit Sub
         End If
 
-        a.z.ActiveDocument.Unit = a.ab
+        a.CorelApp.ActiveDocument.Unit = a.UserUnit
 
         On Error GoTo LabelErrorB
 
-        a.z.Optimization = True
+        a.CorelApp.Optimization = True
 
 
-        a.z.ActiveDocument.BeginCommandGroup(h.bn(-1908637057))
+        a.CorelApp.ActiveDocument.BeginCommandGroup(h.bn(-1908637057))
 
 
         Dim ShpInnerFill As Shape
@@ -61,7 +61,7 @@ Partial Public Class frmMain
         Dim ccOuterColor As CorelDRAW.Color
 
 
-        shpReserved = a.z.ActiveShape
+        shpReserved = a.CorelApp.ActiveShape
         shpBorderInner = Nothing
 
         ' This overwrites txtCntrOffset before it is read a few lines below.
@@ -69,7 +69,7 @@ Partial Public Class frmMain
             FindCenterOffset()
         End If
 
-        a.z.ActiveDocument.Unit = a.ab
+        a.CorelApp.ActiveDocument.Unit = a.UserUnit
         dblGastChordOffset = Convert.ToDouble(txtOutline.Value)
         Dim dblGastCntrOffset As Double
         dblGastCntrOffset = Convert.ToDouble(txtCntrOffset.Value)
@@ -122,20 +122,20 @@ Partial Public Class frmMain
         End If
         ' This relies on the contour having been added to the selection above, or on the duplicate
         ' still being selected.
-        ShpInnerFill = a.z.ActiveShape    'Get shape after offset contour
+        ShpInnerFill = a.CorelApp.ActiveShape    'Get shape after offset contour
         ShpInnerFill.Outline.Type = cdrOutlineType.cdrNoOutline
-        ShpInnerFill.Fill.ApplyUniformFill(a.z.CreateRGBColor(0, 255, 0))
+        ShpInnerFill.Fill.ApplyUniformFill(a.CorelApp.CreateRGBColor(0, 255, 0))
 
         TraceInnerShape(ShpInnerFill)
 
-        a.z.Optimization = True
+        a.CorelApp.Optimization = True
 
 
-        a.z.ActiveDocument.Unit = a.ab
+        a.CorelApp.ActiveDocument.Unit = a.UserUnit
 
         Dim shRngInnerSize As Shape
         'Get shp range of interior shape
-        shRngInnerSize = a.z.ActiveShape
+        shRngInnerSize = a.CorelApp.ActiveShape
 
         If radInnerOpt.Checked = False Then
 
@@ -147,23 +147,23 @@ Partial Public Class frmMain
             Dim dblShapeHeight As Double
             Dim isFountain As Boolean
 
-            shRangeInner = a.z.ActiveShape
+            shRangeInner = a.CorelApp.ActiveShape
             If chkOuterSolid.Checked = False Then
                 Call pi()
 
-                shRangeGroup = a.z.ActiveShape
+                shRangeGroup = a.CorelApp.ActiveShape
             Else
                 MsgBox(h.bn(-1908636392), MsgBoxStyle.Information + MsgBoxStyle.SystemModal)
                 Dim clicked As Boolean = False
                 Dim clickX As Double
                 Dim clickY As Double
-                clicked = a.z.ActiveDocument.GetUserClick(clickX, clickY, lngButton, 10, False, cdrCursorShape.cdrCursorSmallcrosshair)
+                clicked = a.CorelApp.ActiveDocument.GetUserClick(clickX, clickY, lngButton, 10, False, cdrCursorShape.cdrCursorSmallcrosshair)
                 If clicked = False Then GoTo LabelErrorB
 
                 Dim shRangeGroup1 As Shape
-                shRangeGroup1 = a.z.ActivePage.SelectShapesAtPoint(clickX, clickY, False, -1)
+                shRangeGroup1 = a.CorelApp.ActivePage.SelectShapesAtPoint(clickX, clickY, False, -1)
 
-                If a.z.ActiveShape Is Nothing Then
+                If a.CorelApp.ActiveShape Is Nothing Then
                     MsgBox(h.bn(-1908636392), MsgBoxStyle.Critical + MsgBoxStyle.SystemModal)
                     GoTo LabelErrorB
                 End If
@@ -172,7 +172,7 @@ Partial Public Class frmMain
                 If shRangeGroup1.Shapes.Count > 1 Then
                     shRangeGroup = shRangeGroup1.Group()
                 Else
-                    shRangeGroup = a.z.ActiveShape
+                    shRangeGroup = a.CorelApp.ActiveShape
                 End If
                 ' Shapes whose name does not start with the marker prefix are given the marker
                 ' name.
@@ -183,7 +183,7 @@ Partial Public Class frmMain
 
             End If
 
-            a.z.ActiveDocument.Unit = a.ab
+            a.CorelApp.ActiveDocument.Unit = a.UserUnit
 
             shRangeGroup.GetSize(dbl_Width, dbl_Height)
             dblShapeWidth = dbl_Width
@@ -230,7 +230,7 @@ Partial Public Class frmMain
                     Dim crvCopy As Curve
                     crvCopy = sbpGet.GetCopy
                     Dim shRngCopy As Shape
-                    shRngCopy = a.z.ActiveLayer.CreateCurve(crvCopy)
+                    shRngCopy = a.CorelApp.ActiveLayer.CreateCurve(crvCopy)
                     Dim nd1 As Node
 
 
@@ -242,7 +242,7 @@ Partial Public Class frmMain
                     Next nd1
                     ' The copy is split at every cusp node.
                     ndRngBigLetter.BreakApart()
-                    a.z.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrCenter
+                    a.CorelApp.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrCenter
 
                     If chkOuterSolid.Checked = True Then
                         If chkOutlineSize.Checked = True Then
@@ -279,15 +279,15 @@ Partial Public Class frmMain
 ' Reached both normally and on error. It removes a bitmap left by a failed trace and any leftover
 ' marker-named duplicate.
 LabelErrorB:
-        If a.z.ActiveShape Is Nothing Then
+        If a.CorelApp.ActiveShape Is Nothing Then
 
         Else
-            If a.z.ActiveShape.Type = cdrShapeType.cdrBitmapShape Then
+            If a.CorelApp.ActiveShape.Type = cdrShapeType.cdrBitmapShape Then
 
-                a.z.ActiveShape.Delete()
+                a.CorelApp.ActiveShape.Delete()
             End If
-            If Not a.z.ActiveShape Is Nothing AndAlso a.z.ActiveShape.Name = h.bn(-1908637076) Then
-                a.z.ActiveShape.Delete()
+            If Not a.CorelApp.ActiveShape Is Nothing AndAlso a.CorelApp.ActiveShape.Name = h.bn(-1908637076) Then
+                a.CorelApp.ActiveShape.Delete()
             End If
         End If
 
@@ -302,25 +302,25 @@ LabelErrorB:
     End Sub
     Private Sub UndoCenterline(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCntrUndo.Click
         On Error GoTo LabelError
-        a.z.Optimization = True
-        a.z.ActiveDocument.Undo()
+        a.CorelApp.Optimization = True
+        a.CorelApp.ActiveDocument.Undo()
 ' Reached after the undo and on error alike, so Optimization is always switched back off before
 ' the refresh.
 LabelError:
-        a.z.Optimization = False
-        If a.z.Documents.Count > 0 Then
-            a.z.ActiveWindow.Refresh()
+        a.CorelApp.Optimization = False
+        If a.CorelApp.Documents.Count > 0 Then
+            a.CorelApp.ActiveWindow.Refresh()
         End If
-        a.z.Application.Refresh()
-        a.z.Windows.Refresh()
+        a.CorelApp.Application.Refresh()
+        a.CorelApp.Windows.Refresh()
 
     End Sub
     Private Sub FindCenterOffset()
 
         ' Millimetres are set here so that the 1 mm overshoot of the lines and the 3 mm margin
         ' below are measured in mm, whatever the document unit is.
-        a.z.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrBottomLeft
-        a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+        a.CorelApp.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrBottomLeft
+        a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
 
         Dim shpReserved As Shape
         Dim shpLineH As Shape
@@ -331,16 +331,16 @@ LabelError:
         Dim dblX, dblY, dblWidth, dblHeight As Double
         Dim fltLength, fltFindOffset, fltFindOffsetNext As Single
 
-        shpReserved = a.z.ActiveShape
+        shpReserved = a.CorelApp.ActiveShape
         shpReserved.GetBoundingBox(dblX, dblY, dblWidth, dblHeight, False)
 
         ' Each line runs 1 mm past the bounding box on both sides, so it crosses the whole shape
         ' at mid-height and at mid-width.
-        shpLineH = a.z.ActivePage.ActiveLayer.CreateLineSegment(dblX - 1, dblY + dblHeight / 2, dblX + dblWidth + 1, dblY + dblHeight / 2)
-        shpLineV = a.z.ActivePage.ActiveLayer.CreateLineSegment(dblX + dblWidth / 2, dblY + dblHeight + 1, dblX + dblWidth / 2, dblY - 1)
+        shpLineH = a.CorelApp.ActivePage.ActiveLayer.CreateLineSegment(dblX - 1, dblY + dblHeight / 2, dblX + dblWidth + 1, dblY + dblHeight / 2)
+        shpLineV = a.CorelApp.ActivePage.ActiveLayer.CreateLineSegment(dblX + dblWidth / 2, dblY + dblHeight + 1, dblX + dblWidth / 2, dblY - 1)
 
         shpLineH.AddToSelection()
-        shpLineRef = a.z.ActiveSelection.Combine()
+        shpLineRef = a.CorelApp.ActiveSelection.Combine()
         shpIntersected = shpLineRef.Intersect(shpReserved, False, True)
 
         ' The parts of the two centre lines that fall inside the shape become subpaths of the
@@ -362,10 +362,10 @@ LabelError:
 
         If fltFindOffsetNext <= 0 Then fltFindOffsetNext = 0
 
-        a.z.ActiveDocument.Unit = a.ab
+        a.CorelApp.ActiveDocument.Unit = a.UserUnit
 
         ' The offset is worked out in mm, then shown in the document unit set just above.
-        txtCntrOffset.Value = a.z.ActiveDocument.ToUnits(fltFindOffsetNext, cdrUnit.cdrMillimeter)
+        txtCntrOffset.Value = a.CorelApp.ActiveDocument.ToUnits(fltFindOffsetNext, cdrUnit.cdrMillimeter)
 
         shpReserved.CreateSelection()
 
@@ -376,9 +376,9 @@ LabelError:
         Dim intNumber As Integer
         intNumber = Convert.ToInt32(numConv.Value)
 
-        a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+        a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
 
-        shpReserved = a.z.ActiveShape
+        shpReserved = a.CorelApp.ActiveShape
         Dim sizX As Double
         Dim sizY As Double
         shpReserved.GetSize(sizX, sizY)
@@ -412,7 +412,7 @@ LabelError:
 
         ' Finish leaves the traced result as the active shape. If nothing was traced, only the
         ' temporary bitmap is removed.
-        shpTrace = a.z.ActiveShape
+        shpTrace = a.CorelApp.ActiveShape
 
         If shpTrace Is Nothing Then
 
@@ -425,24 +425,24 @@ LabelError:
             If shpTrace.Type = cdrShapeType.cdrGroupShape Then
                 shpTrace.UngroupAllEx()
 
-                a.z.ActiveSelection.Combine()
+                a.CorelApp.ActiveSelection.Combine()
 
             End If
 
-            shpTrace = a.z.ActiveShape
+            shpTrace = a.CorelApp.ActiveShape
 
             shpTrace.Curve.Nodes.All.Smoothen(intNumber)
 
         End If
 LabelError:
 
-        Call a.z.Application.Refresh()
-        a.z.ActiveWindow.Refresh()
+        Call a.CorelApp.Application.Refresh()
+        a.CorelApp.ActiveWindow.Refresh()
     End Sub
 
     Private Sub ShowLedReport(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReport.Click
 
-        If a.z.ActiveShape Is Nothing Then
+        If a.CorelApp.ActiveShape Is Nothing Then
             MsgBox(h.bn(-1908627258), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -451,7 +451,7 @@ LabelError:
         Dim shpFinal As ShapeRange
 
 
-        shpReserved = a.z.ActiveSelectionRange
+        shpReserved = a.CorelApp.ActiveSelectionRange
         shpFinal = shpReserved.Shapes.FindShapes(Nothing, cdrShapeType.cdrNoShape, True, h.bn(-1908627289))
 
 
@@ -529,7 +529,7 @@ LabelError:
 
         Dim lngShift As Long
         On Error GoTo LabelError
-        If a.z.ActiveShape Is Nothing Then
+        If a.CorelApp.ActiveShape Is Nothing Then
             MsgBox(h.bn(-1908637004), MsgBoxStyle.Exclamation)
             GoTo LabelError
         End If
@@ -546,19 +546,19 @@ LabelError:
 
         ' The selection is read before the click, because SelectShapesAtPoint replaces it. The
         ' colour search below runs over these earlier shapes.
-        shpIntersect = a.z.ActiveSelectionRange
+        shpIntersect = a.CorelApp.ActiveSelectionRange
 
-        shpReserve = a.z.ActiveSelectionRange
+        shpReserve = a.CorelApp.ActiveSelectionRange
 
         Dim clicked As Boolean
 
-        clicked = a.z.ActiveDocument.GetUserClick(dblX, dblY, lngShift, 10, False, cdrCursorShape.cdrCursorEyeDrop)
+        clicked = a.CorelApp.ActiveDocument.GetUserClick(dblX, dblY, lngShift, 10, False, cdrCursorShape.cdrCursorEyeDrop)
         If clicked = False Then GoTo LabelError
 
-        a.z.Optimization = True
+        a.CorelApp.Optimization = True
         Me.Cursor = Cursors.WaitCursor
 
-        shpDetr = a.z.ActivePage.SelectShapesAtPoint(dblX, dblY, False, -1)
+        shpDetr = a.CorelApp.ActivePage.SelectShapesAtPoint(dblX, dblY, False, -1)
 
         If shpDetr.Shapes.Count > 1 Then
             Dim sglWidth As Single

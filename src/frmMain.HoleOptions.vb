@@ -182,28 +182,28 @@ Partial Public Class frmMain
             cmbHoleClr.SelectedIndex = 0
 
             'load format values
-            STRETCHFACT = CDbl(s2s(XMLDOC.DocumentElement.Item(LCNGOFFSET).InnerText))
+            STRETCHFACT = CDbl(FromStoredNumber(XMLDOC.DocumentElement.Item(LCNGOFFSET).InnerText))
             ' XML spacing values are in millimetres. ToUnits converts them into the document unit
             ' set from MYUNIT above, so these lines must stay after that assignment. Example: with
             ' centimetres, 12.5 becomes 1.25 after rounding to 3 places.
-            txtXDistance2.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(s2s(XMLDOC.DocumentElement.Item(XDISTANCE).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
-            txtVCut.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(s2s(XMLDOC.DocumentElement.Item(XBORDER).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
-            txtHoleCenter.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(s2s(XMLDOC.DocumentElement.Item(YDISTANCE).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
-            txtXDistance4.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(s2s(XMLDOC.DocumentElement.Item(XDISTANCE).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
-            txtBorder2.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(s2s(XMLDOC.DocumentElement.Item(XBORDER).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
-            txtXHorzBorder.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(s2s(XMLDOC.DocumentElement.Item(YDISTANCE).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
-            txtXDistance3.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(s2s(XMLDOC.DocumentElement.Item(XDISTANCE).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
-            txtXDistance.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(s2s(XMLDOC.DocumentElement.Item(XBORDER).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
-            txtYDistance.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(s2s(XMLDOC.DocumentElement.Item(YDISTANCE).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
-            txtYDistance3.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(s2s(XMLDOC.DocumentElement.Item(YDISTANCE).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
-            txtBorder3.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(s2s(XMLDOC.DocumentElement.Item(XBORDER).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
+            txtXDistance2.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(XMLDOC.DocumentElement.Item(XDISTANCE).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
+            txtVCut.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(XMLDOC.DocumentElement.Item(XBORDER).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
+            txtHoleCenter.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(XMLDOC.DocumentElement.Item(YDISTANCE).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
+            txtXDistance4.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(XMLDOC.DocumentElement.Item(XDISTANCE).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
+            txtBorder2.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(XMLDOC.DocumentElement.Item(XBORDER).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
+            txtXHorzBorder.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(XMLDOC.DocumentElement.Item(YDISTANCE).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
+            txtXDistance3.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(XMLDOC.DocumentElement.Item(XDISTANCE).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
+            txtXDistance.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(XMLDOC.DocumentElement.Item(XBORDER).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
+            txtYDistance.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(XMLDOC.DocumentElement.Item(YDISTANCE).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
+            txtYDistance3.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(XMLDOC.DocumentElement.Item(YDISTANCE).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
+            txtBorder3.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(XMLDOC.DocumentElement.Item(XBORDER).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
             ' EPSH and EPSV are taken as plain numbers, with no unit conversion or rounding.
-            txtEpsH.Value = CDec(s2s(XMLDOC.DocumentElement.Item(EPSH).InnerText))
-            txtEpsV.Value = CDec(s2s(XMLDOC.DocumentElement.Item(EPSV).InnerText))
-            txtBorder6.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(s2s(XMLDOC.DocumentElement.Item(XBORDER).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
-            txtBorder5.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(s2s(XMLDOC.DocumentElement.Item(XBORDER).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
-            txtBorder4.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(s2s(XMLDOC.DocumentElement.Item(XBORDER).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
-            txtYDistance2.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(s2s(XMLDOC.DocumentElement.Item(YDISTANCE).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
+            txtEpsH.Value = CDec(FromStoredNumber(XMLDOC.DocumentElement.Item(EPSH).InnerText))
+            txtEpsV.Value = CDec(FromStoredNumber(XMLDOC.DocumentElement.Item(EPSV).InnerText))
+            txtBorder6.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(XMLDOC.DocumentElement.Item(XBORDER).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
+            txtBorder5.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(XMLDOC.DocumentElement.Item(XBORDER).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
+            txtBorder4.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(XMLDOC.DocumentElement.Item(XBORDER).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
+            txtYDistance2.Value = CDec(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(XMLDOC.DocumentElement.Item(YDISTANCE).InnerText)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
 
         Catch ex As Exception
             ' The form title is used as the message caption.
@@ -378,7 +378,7 @@ Partial Public Class frmMain
                 tcol = XMLDOC.DocumentElement.FirstChild.ChildNodes(lcol).Attributes.GetNamedItem(KEYSIZE).InnerText
                 TColourSplit = Split(tcol, ",")
                 For Each col In TColourSplit
-                    cmbHoleSize.Items.Add(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(s2s(col)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
+                    cmbHoleSize.Items.Add(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(col)), CorelDRAW.cdrUnit.cdrMillimeter), 3))
                 Next col
 
                 cmbHoleSize.SelectedIndex = 0
@@ -395,7 +395,7 @@ Partial Public Class frmMain
                 For Each col In TColourSplit
                     Dim wordx As String
                     wordx = Split(tcol, ",")(val)
-                    cmbHoleSize.Items.Add(CStr(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(s2s(col)), CorelDRAW.cdrUnit.cdrMillimeter), 3)) & "," & CStr(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(s2s(wordx)), CorelDRAW.cdrUnit.cdrMillimeter), 3)))
+                    cmbHoleSize.Items.Add(CStr(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(col)), CorelDRAW.cdrUnit.cdrMillimeter), 3)) & "," & CStr(Math.Round(CorelApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(wordx)), CorelDRAW.cdrUnit.cdrMillimeter), 3)))
                     val = val + 1
                 Next col
 
@@ -433,8 +433,8 @@ Partial Public Class frmMain
             entryWidth = Split(entryWidths, ",")(sizeIndex)
             entryHeights = XMLDOC.DocumentElement.FirstChild.ChildNodes(shapeIndex).Attributes.GetNamedItem(KEYENTRYHEIGHT).InnerText
             entryHeight = Split(entryHeights, ",")(sizeIndex)
-            txtEntryCutWidth.Text = s2s(entryWidth)
-            txtEntryCutHeight.Text = s2s(entryHeight)
+            txtEntryCutWidth.Text = FromStoredNumber(entryWidth)
+            txtEntryCutHeight.Text = FromStoredNumber(entryHeight)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try

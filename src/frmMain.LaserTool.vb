@@ -171,9 +171,9 @@ Stopped:
             om.Load(oo)
             ' A missing element or a value outside the control's range raises an error. Fields
             ' already set keep their new values, and the rest are skipped.
-            Me.LaserspeedTextBox10.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(apif(om.DocumentElement.Item(apitxt(-1908636653)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
-            Me.LaserspeedTextBox11.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(apif(om.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
-            Me.DecimalLineDistanceTextBox1.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(apif(om.DocumentElement.Item(apitxt(-1908636661)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            Me.LaserspeedTextBox10.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636653)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            Me.LaserspeedTextBox11.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            Me.DecimalLineDistanceTextBox1.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636661)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
@@ -270,9 +270,9 @@ Err_GetTextAngleToolStripMenuItem_Click:
     Private Sub SetAllSpeedToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles SetAllSpeedToolStripMenuItem1.Click
         Try
             om.Load(oo)
-            Me.GraviergeschwindigkeitNumericUpDown.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(apif(om.DocumentElement.Item(apitxt(-1908636653)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
-            Me.SchnittgeschwindigkeitNumericUpDown.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(apif(om.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
-            Me.ZeilenabstandNumericUpDown2.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(apif(om.DocumentElement.Item(apitxt(-1908636661)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            Me.GraviergeschwindigkeitNumericUpDown.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636653)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            Me.SchnittgeschwindigkeitNumericUpDown.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            Me.ZeilenabstandNumericUpDown2.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636661)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
@@ -281,9 +281,9 @@ Err_GetTextAngleToolStripMenuItem_Click:
     Private Sub SetAllSpeedToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles SetAllSpeedToolStripMenuItem2.Click
         Try
             om.Load(oo)
-            Me.LaserspeedTextBox102.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(apif(om.DocumentElement.Item(apitxt(-1908636653)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
-            Me.LaserspeedTextBox112.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(apif(om.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
-            Me.DecimalLineDistanceTextBox11.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(apif(om.DocumentElement.Item(apitxt(-1908636661)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            Me.LaserspeedTextBox102.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636653)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            Me.LaserspeedTextBox112.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            Me.DecimalLineDistanceTextBox11.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636661)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
@@ -292,9 +292,9 @@ Err_GetTextAngleToolStripMenuItem_Click:
     Private Sub SetAllSpeedToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles SetAllSpeedToolStripMenuItem3.Click
         Try
             om.Load(oo)
-            Me.LaserspeedTextBox0111.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(apif(om.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            Me.LaserspeedTextBox0111.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
             ' Power is stored without units, so it is not converted.
-            Me.LaserpowerNumericUpDown6.Value = apif(om.DocumentElement.Item(apitxt(-1908636614)).InnerText)
+            Me.LaserpowerNumericUpDown6.Value = FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636614)).InnerText)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
@@ -303,8 +303,8 @@ Err_GetTextAngleToolStripMenuItem_Click:
     Private Sub setAllSpeedToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles setAllSpeedToolStripMenuItem4.Click
         Try
             om.Load(oo)
-            Dim power As String = apif(om.DocumentElement.Item(apitxt(-1908636633)).InnerText)
-            Me.LaserspeedTextBox2.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(apif(om.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            Dim power As String = FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636633)).InnerText)
+            Me.LaserspeedTextBox2.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
             Me.LaserpowerNumericUpDown7.Value = power
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
@@ -331,7 +331,7 @@ Err_GetTextAngleToolStripMenuItem_Click:
         Try
             ' Changes the unit of the whole active document, not only this conversion.
             MainApplication.ActiveDocument.Unit = CorelDRAW.cdrUnit.cdrMillimeter
-            om.DocumentElement.Item(apitxt(-1908636647)).InnerText = apais(MainApplication.ActiveDocument.ToUnits(Convert.ToDouble(Me.LaserspeedTextBox2.Value), DefaultUnit))
+            om.DocumentElement.Item(apitxt(-1908636647)).InnerText = ToStoredNumber(MainApplication.ActiveDocument.ToUnits(Convert.ToDouble(Me.LaserspeedTextBox2.Value), DefaultUnit))
             om.DocumentElement.Item(apitxt(-1908636633)).InnerText = Me.LaserpowerNumericUpDown7.Value
             ' Saved on every value change, so each step of the spinner writes the file.
             om.Save(oo)
@@ -347,11 +347,5 @@ Err_GetTextAngleToolStripMenuItem_Click:
         Return h.bn(N)
     End Function
 
-    Private Function apif(ByVal s As String) As String
-        Return af(s)
-    End Function
 
-    Private Function apais(ByVal s As String) As String
-        Return ag(s)
-    End Function
 End Class

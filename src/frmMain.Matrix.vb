@@ -23,19 +23,19 @@ Partial Public Class frmMain
 
         ' Only a single ungrouped, non-bitmap active shape is accepted, because each target is
         ' converted to curves and tested for points inside it.
-        If a.z.ActiveShape Is Nothing Then
+        If a.CorelApp.ActiveShape Is Nothing Then
             MsgBox(h.bn(-1908636491), MsgBoxStyle.Exclamation)
-        ElseIf a.z.ActiveShape.Type = cdrShapeType.cdrGroupShape Then
+        ElseIf a.CorelApp.ActiveShape.Type = cdrShapeType.cdrGroupShape Then
             MsgBox(h.bn(-1908636458), MsgBoxStyle.Exclamation)
-        ElseIf a.z.ActiveShape.Type = cdrShapeType.cdrBitmapShape Then
+        ElseIf a.CorelApp.ActiveShape.Type = cdrShapeType.cdrBitmapShape Then
             MsgBox(h.bn(-1908636467), MsgBoxStyle.Exclamation)
         Else
-            a.z.ActiveDocument.Unit = a.ab
+            a.CorelApp.ActiveDocument.Unit = a.UserUnit
 
             ' The whole fill is one command group, so UndoLedMatrix can revert it with a single
             ' undo.
-            a.z.ActiveDocument.BeginCommandGroup(h.bn(-1908636167))
-            a.z.Optimization = True
+            a.CorelApp.ActiveDocument.BeginCommandGroup(h.bn(-1908636167))
+            a.CorelApp.Optimization = True
             chkOptimization.Checked = True
 
             Dim isFountain As Boolean
@@ -45,7 +45,7 @@ Partial Public Class frmMain
             Dim targetShape As Shape
             Dim contourOffset As Double, angle As Double
 
-            Dim selection As ShapeRange = a.z.ActiveSelectionRange
+            Dim selection As ShapeRange = a.CorelApp.ActiveSelectionRange
             ' The range keeps its shapes after deselection, so ActiveShape can then pick up the
             ' shapes made current one at a time below.
             selection.RemoveFromSelection()
@@ -70,21 +70,21 @@ Partial Public Class frmMain
             ' once all targets are filled. A custom LED picked by the user is kept.
             If chkCustomLed.Checked = False Then
                 pi()
-                ledShape = a.z.ActiveShape
+                ledShape = a.CorelApp.ActiveShape
             Else
                 MsgBox(h.bn(-1908636392), MsgBoxStyle.Information + MsgBoxStyle.SystemModal)
                 clicked = False
-                clicked = a.z.ActiveDocument.GetUserClick(clickX, clickY, shiftState, 10, False, cdrCursorShape.cdrCursorExtPick)
+                clicked = a.CorelApp.ActiveDocument.GetUserClick(clickX, clickY, shiftState, 10, False, cdrCursorShape.cdrCursorExtPick)
                 If clicked = False Then GoTo Exit_CreateLedMatrix
-                clickedShapes = a.z.ActivePage.SelectShapesAtPoint(clickX, clickY, False, -1)
-                If a.z.ActiveShape Is Nothing Then
+                clickedShapes = a.CorelApp.ActivePage.SelectShapesAtPoint(clickX, clickY, False, -1)
+                If a.CorelApp.ActiveShape Is Nothing Then
                     MsgBox(h.bn(-1908636392), MsgBoxStyle.Exclamation + MsgBoxStyle.SystemModal)
                     GoTo Exit_CreateLedMatrix
                 ElseIf clickedShapes.Shapes.Count > 1 Then
                     ' Several shapes under the click are grouped so they are copied as one LED.
                     ledShape = clickedShapes.Group()
                 Else
-                    ledShape = a.z.ActiveShape
+                    ledShape = a.CorelApp.ActiveShape
                 End If
                 If Mid$(ledShape.Name, 1, 3) <> h.bn(-1908636360) Then
                     ledShape.Name = h.bn(-1908636378)
@@ -133,8 +133,8 @@ Partial Public Class frmMain
 
                 Cursor = Cursors.WaitCursor
                 areaShape = Nothing
-                a.z.ActiveDocument.Unit = a.ab
-                a.z.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrBottomLeft
+                a.CorelApp.ActiveDocument.Unit = a.UserUnit
+                a.CorelApp.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrBottomLeft
 
                 ' A positive offset fills an inward contour, which is deleted after filling. At
                 ' zero the outline itself is the area.
@@ -143,11 +143,11 @@ Partial Public Class frmMain
 
                     contourRange.AddToSelection()
                     targetShape.RemoveFromSelection()
-                    areaShape = a.z.ActiveShape
+                    areaShape = a.CorelApp.ActiveShape
                 End If
                 If contourOffset = 0 Then
                     targetShape.CreateSelection()
-                    areaShape = a.z.ActiveShape
+                    areaShape = a.CorelApp.ActiveShape
                 End If
 
                 areaShape.GetBoundingBox(areaLeft, areaBottom, areaWidth, areaHeight, False)
@@ -187,7 +187,7 @@ Partial Public Class frmMain
                 ' tried.
                 For row = 0 To rowCount
                     For column = 0 To columnCount
-                        a.z.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrCenter
+                        a.CorelApp.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrCenter
 
                         If cboLayout.SelectedIndex = 0 AndAlso areaShape.Curve.IsOnCurve(areaLeft + ledWidth / 2 + offsetX + (ledWidth + columnSpacing) * column, areaBottom + offsetY + ledHeight / 2 + (ledHeight + rowSpacing) * row, -1) = cdrPositionOfPointOverShape.cdrInsideShape Then
                             ledCopy = ledShape.Duplicate()
@@ -211,7 +211,7 @@ Partial Public Class frmMain
                                 End If
                             End If
                             copyDeleted = False
-                            a.z.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrBottomLeft
+                            a.CorelApp.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrBottomLeft
                         End If
                         If cboLayout.SelectedIndex = 1 Then
                             If row Mod 2 = 0 Then
@@ -237,7 +237,7 @@ Partial Public Class frmMain
                                     End If
                                 End If
                                 copyDeleted = False
-                                a.z.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrBottomLeft
+                                a.CorelApp.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrBottomLeft
                             End If
                         End If
                     Next
@@ -264,13 +264,13 @@ Exit_CreateLedMatrix:
         On Error GoTo Exit_UndoLedMatrix
 
         ' Optimization is reset and every window refreshed afterwards, even when Undo fails.
-        a.z.Optimization = True
-        a.z.ActiveDocument.Undo()
+        a.CorelApp.Optimization = True
+        a.CorelApp.ActiveDocument.Undo()
 Exit_UndoLedMatrix:
-        a.z.Optimization = False
-        If a.z.Documents.Count > 0 Then a.z.ActiveWindow.Refresh()
-        a.z.Application.Refresh()
-        a.z.Windows.Refresh()
+        a.CorelApp.Optimization = False
+        If a.CorelApp.Documents.Count > 0 Then a.CorelApp.ActiveWindow.Refresh()
+        a.CorelApp.Application.Refresh()
+        a.CorelApp.Windows.Refresh()
     End Sub
 #End Region
 
@@ -279,7 +279,7 @@ Exit_UndoLedMatrix:
     ''' deleted and copyDeleted set, so the caller skips it.
     ''' </summary>
     Private Sub ph(ByVal copy As Shape, ByVal x As Double, ByVal y As Double)
-        Dim under As ShapeRange = a.z.ActivePage.SelectShapesAtPoint(x, y, False, 0).Shapes
+        Dim under As ShapeRange = a.CorelApp.ActivePage.SelectShapesAtPoint(x, y, False, 0).Shapes
         For i As Integer = under.Count To 1 Step -1
             If under(i) IsNot copy AndAlso under(i).Fill.Type = cdrFillType.cdrUniformFill Then copy.Fill.ApplyUniformFill(under(i).Fill.UniformColor) : Exit Sub
         Next

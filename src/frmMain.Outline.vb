@@ -12,22 +12,22 @@ Partial Public Class frmMain
         ' Any COM error jumps to Cleanup, and the checks below use it too. The temporary combined path
         ' is therefore deleted and Stopped runs on every exit.
         On Error GoTo Cleanup
-        If a.z.ActiveShape Is Nothing Then
+        If a.CorelApp.ActiveShape Is Nothing Then
             MsgBox(h.bn(-1908636491), MsgBoxStyle.Exclamation)
             GoTo Cleanup
         End If
-        If a.z.ActiveShape.Type = cdrShapeType.cdrGroupShape Then
+        If a.CorelApp.ActiveShape.Type = cdrShapeType.cdrGroupShape Then
             MsgBox(h.bn(-1908636458), MsgBoxStyle.Exclamation)
             GoTo Cleanup
         End If
-        If a.z.ActiveShape.Type = cdrShapeType.cdrBitmapShape Then
+        If a.CorelApp.ActiveShape.Type = cdrShapeType.cdrBitmapShape Then
             MsgBox(h.bn(-1908636467), MsgBoxStyle.Exclamation)
             GoTo Cleanup
         End If
         '(NodeDistance > "The distance between 2 nodes, in Units
         '(SegmentsRepetitions > Number of times the offset is repeated
-        a.z.ActiveDocument.Unit = a.ab
-        a.z.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrCenter
+        a.CorelApp.ActiveDocument.Unit = a.UserUnit
+        a.CorelApp.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrCenter
         Dim nodeDistance As Double
         Dim SegmentsRepetitions As Integer
         Dim OffsetV As Double
@@ -37,19 +37,19 @@ Partial Public Class frmMain
         OffsetH = TextBox3.Value
         SegmentsRepetitions = SpinButton1.Value
         ' Grouping the whole run lets one Undo in btnCancelar_Click revert it.
-        a.z.ActiveDocument.BeginCommandGroup(h.bn(-1908636182))
+        a.CorelApp.ActiveDocument.BeginCommandGroup(h.bn(-1908636182))
         ' Optimization is turned off again at NoUndo in btnCancelar_Click.
-        a.z.Optimization = True
+        a.CorelApp.Optimization = True
         outlineRunning = True
         Dim firstIndex As Integer
         Dim secondIndex As Integer
         Dim oneShapeCount As Integer
         Dim olpath As Shape
-        If a.z.ActiveSelection.Shapes.Count = 1 Then
-            olpath = a.z.ActiveShape
+        If a.CorelApp.ActiveSelection.Shapes.Count = 1 Then
+            olpath = a.CorelApp.ActiveShape
             olpath.ConvertToCurves()
             Dim rn As NodeRange
-            rn = a.z.ActiveShape.Curve.Selection
+            rn = a.CorelApp.ActiveShape.Curve.Selection
             If rn.Count = 2 Then
                 Dim myACopy As Shape
                 Dim myACurve As Curve
@@ -70,14 +70,14 @@ Partial Public Class frmMain
                     ' nothing is copied.
                     For i = firstIndex To secondIndex - 1
                         myACurve = olpath.Curve.Segments(i).GetCopy
-                        myACopy = a.z.ActiveLayer.CreateCurve(myACurve)
+                        myACopy = a.CorelApp.ActiveLayer.CreateCurve(myACurve)
                         myACopy.Selected = False
                         shprTemp.Add(myACopy)
                     Next
                 Next
                 shprTemp.CreateSelection()
                 Dim joinedPath As Shape
-                joinedPath = a.z.ActiveSelection.Combine()
+                joinedPath = a.CorelApp.ActiveSelection.Combine()
                 Dim keepJoining As Boolean
                 keepJoining = True
                 Dim ni, nj As Node
@@ -106,29 +106,29 @@ Partial Public Class frmMain
                     End If
                 Loop
                 ' This name marks the joined path so the code at Cleanup can find and delete it.
-                a.z.ActiveShape.Name = h.bn(-1908637157)
+                a.CorelApp.ActiveShape.Name = h.bn(-1908637157)
             End If
         End If
         Dim selectedShapes As ShapeRange 'Guarda los objetos seleccionados
-        selectedShapes = a.z.ActiveSelectionRange
+        selectedShapes = a.CorelApp.ActiveSelectionRange
         '
         ' Saved or modify path
         '
         Dim olPath1 As Shape
         If Not (modFinal.Checked) Then
             pi()
-            olPath1 = a.z.ActiveShape
+            olPath1 = a.CorelApp.ActiveShape
         Else
             MsgBox(h.bn(-1908636392), MsgBoxStyle.Information + MsgBoxStyle.SystemModal)
             Dim Continued As Boolean
             Dim xClick, yClick As Double
             Dim shiftState As Long
             Continued = False
-            Continued = a.z.ActiveDocument.GetUserClick(xClick, yClick, shiftState, 10, False, cdrCursorShape.cdrCursorPick)
+            Continued = a.CorelApp.ActiveDocument.GetUserClick(xClick, yClick, shiftState, 10, False, cdrCursorShape.cdrCursorPick)
             If Continued = False Then GoTo Cleanup
             Dim clickShape As Shape
-            clickShape = a.z.ActivePage.SelectShapesAtPoint(xClick, yClick, False)
-            If a.z.ActiveShape Is Nothing Then
+            clickShape = a.CorelApp.ActivePage.SelectShapesAtPoint(xClick, yClick, False)
+            If a.CorelApp.ActiveShape Is Nothing Then
                 MsgBox(h.bn(-1908636392), MsgBoxStyle.Exclamation + MsgBoxStyle.SystemModal)
                 GoTo Cleanup
             End If
@@ -136,7 +136,7 @@ Partial Public Class frmMain
             If clickShape.Shapes.Count > 1 Then
                 olPath1 = clickShape.Group
             Else
-                olPath1 = a.z.ActiveShape
+                olPath1 = a.CorelApp.ActiveShape
             End If
             ' Only the first three characters of the name are compared.
             If Mid(olPath1.Name, 1, 3) <> h.bn(-1908636360) Then
@@ -182,7 +182,7 @@ Partial Public Class frmMain
                     shp.Curve.Closed = True
                 End If
             End If
-            a.z.ActiveDocument.Unit = a.ab
+            a.CorelApp.ActiveDocument.Unit = a.UserUnit
             If modClosed.Checked Then
                 If modSelPoint.Checked Then
                     Dim mysp As SubPath
@@ -196,7 +196,7 @@ Partial Public Class frmMain
                         End If
                         nrr = New NodeRange
                         aCurve = mysp.GetCopy
-                        shpr1 = a.z.ActiveLayer.CreateCurve(aCurve)
+                        shpr1 = a.CorelApp.ActiveLayer.CreateCurve(aCurve)
                         ' The copy is split at every cusp node. Smooth nodes stay inside a piece.
                         For Each asn In shpr1.Curve.Nodes
                             If asn.Type = cdrNodeType.cdrCuspNode Then
@@ -272,14 +272,14 @@ Partial Public Class frmMain
                         shpr.AddToSelection()
                         shp.RemoveFromSelection()
                         ' Swapping the selection makes the new contour the active shape.
-                        offsetsh = a.z.ActiveShape
+                        offsetsh = a.CorelApp.ActiveShape
                         offsetsh.Curve.Nodes.All.Smoothen(5)
                         ' Multi-part contours are split so each part is handled as its own lpath.
                         If offsetsh.Curve.SubPaths.Count > 1 Then
                             offsetsh.BreakApart()
                         End If
                         Dim osr As ShapeRange
-                        osr = a.z.ActiveSelectionRange
+                        osr = a.CorelApp.ActiveSelectionRange
                         Dim lpath As Shape
                         For Each lpath In osr.Shapes
                             If modSelPoint.Checked Then
@@ -291,7 +291,7 @@ Partial Public Class frmMain
                                 For Each mysp In lpath.Curve.SubPaths
                                     nrr = New NodeRange
                                     aCurve = mysp.GetCopy
-                                    shpr1 = a.z.ActiveLayer.CreateCurve(aCurve)
+                                    shpr1 = a.CorelApp.ActiveLayer.CreateCurve(aCurve)
                                     For Each asn In shpr1.Curve.Nodes
                                         If asn.Type = cdrNodeType.cdrCuspNode Then
                                             nrr.Add(asn)
@@ -342,23 +342,23 @@ Partial Public Class frmMain
         outlineRunning = False
 Cleanup:
         Dim shp2 As ShapeRange
-        shp2 = a.z.ActiveDocument.ActivePage.Shapes.FindShapes(h.bn(-1908637157), cdrShapeType.cdrNoShape, True)
+        shp2 = a.CorelApp.ActiveDocument.ActivePage.Shapes.FindShapes(h.bn(-1908637157), cdrShapeType.cdrNoShape, True)
         If shp2.Count > 0 Then shp2.Delete()
         Stopped()
     End Sub
     Private Sub btnCancelar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancelar.Click
         ' If Undo raises an error, only the refresh steps run.
         On Error GoTo NoUndo
-        a.z.Optimization = True
-        a.z.ActiveDocument.Undo()
+        a.CorelApp.Optimization = True
+        a.CorelApp.ActiveDocument.Undo()
 NoUndo:
-        a.z.Optimization = False
+        a.CorelApp.Optimization = False
         ' The active window is refreshed here when a document is open.
-        If a.z.Documents.Count > 0 Then
-            a.z.ActiveWindow.Refresh()
+        If a.CorelApp.Documents.Count > 0 Then
+            a.CorelApp.ActiveWindow.Refresh()
         End If
-        a.z.Application.Refresh()
-        a.z.Windows.Refresh()
+        a.CorelApp.Application.Refresh()
+        a.CorelApp.Windows.Refresh()
     End Sub
 
 End Class

@@ -17,7 +17,7 @@ Partial Public Class frmMain
 #Region "SelectSameName"
 Private Sub SelectSameName(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SameNameToolStripMenuItem.Click
     Dim narrowestID As Long
-    If exd.ActiveShape Is Nothing Then
+    If CorelApp.ActiveShape Is Nothing Then
         MsgBox(pt(755), MsgBoxStyle.Exclamation, Nothing)
     Else
         On Error GoTo Exit_zh
@@ -25,14 +25,14 @@ Private Sub SelectSameName(ByVal sender As System.Object, ByVal e As System.Even
         Dim Q As Boolean
         ' The selection is stored before the click so the name search below covers what the user
         ' had selected.
-        Dim SelRange As CorelDRAW.ShapeRange = exd.ActiveSelectionRange
+        Dim SelRange As CorelDRAW.ShapeRange = CorelApp.ActiveSelectionRange
         Dim oX As Double, oY As Double
         Dim State As Integer
-        Q = exd.ActiveDocument.GetUserClick(oX, oY, State, 10, False, cdrCursorShape.cdrCursorICrop)
+        Q = CorelApp.ActiveDocument.GetUserClick(oX, oY, State, 10, False, cdrCursorShape.cdrCursorICrop)
         If Q = False Then GoTo Exit_zh
-        exd.Optimization = True
+        CorelApp.Optimization = True
         Cursor = Cursors.WaitCursor
-        Dim objSel As CorelDRAW.Shape = exd.ActivePage.SelectShapesAtPoint(oX, oY, False)
+        Dim objSel As CorelDRAW.Shape = CorelApp.ActivePage.SelectShapesAtPoint(oX, oY, False)
         If objSel.Shapes.Count > 1 Then
             showProg(objSel.Shapes.Count, pt(765))
             prog.Value = 0
@@ -70,21 +70,21 @@ End Sub
 #End Region
 #Region "SelectSameSize"
 Private Sub SelectSameSize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SameSizeToolStripMenuItem.Click
-    If exd.ActiveShape Is Nothing Then
+    If CorelApp.ActiveShape Is Nothing Then
         MsgBox(pt(755), MsgBoxStyle.Exclamation, Nothing)
     Else
         On Error GoTo Exit_zh
         ' Millimetres are set before the click, so the click point and all sizes below are read in
         ' millimetres.
-        exd.ActiveDocument.Unit = cdrUnit.cdrMillimeter
-        Dim SelRange As CorelDRAW.ShapeRange = exd.ActiveSelectionRange
+        CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+        Dim SelRange As CorelDRAW.ShapeRange = CorelApp.ActiveSelectionRange
         Dim clickX As Double, clickY As Double
         Dim clickState As Integer
-        Dim Q As Boolean = exd.ActiveDocument.GetUserClick(clickX, clickY, clickState, 10, False, cdrCursorShape.cdrCursorICrop)
+        Dim Q As Boolean = CorelApp.ActiveDocument.GetUserClick(clickX, clickY, clickState, 10, False, cdrCursorShape.cdrCursorICrop)
         If Q = False Then GoTo Exit_zh
-        exd.Optimization = True
+        CorelApp.Optimization = True
         Cursor = Cursors.WaitCursor
-        Dim objSel As CorelDRAW.Shape = exd.ActivePage.SelectShapesAtPoint(clickX, clickY, False)
+        Dim objSel As CorelDRAW.Shape = CorelApp.ActivePage.SelectShapesAtPoint(clickX, clickY, False)
         Dim ax, narrowestIndex As Integer
         ax = 0
         narrowestIndex = 0
@@ -132,8 +132,8 @@ Private Sub chShape1(ByVal sender As System.Object, ByVal e As System.EventArgs)
     Try
         ' With the document in millimetres, ToUnits reads each entered value as millimetres and
         ' converts it to unitName.
-        exd.ActiveDocument.Unit = cdrUnit.cdrMillimeter
-        bb.DocumentElement(pt(727)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(1).Value), unitName)))
+        CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+        bb.DocumentElement(pt(727)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(1).Value), unitName)))
         bb.DocumentElement(pt(751)).InnerText = CStr(udUnit(3).Value)
         ' Each change is written to the settings file at once, so the file always holds the last
         ' values entered.
@@ -146,10 +146,10 @@ End Sub
 #Region "chShape2"
 Private Sub chShape2(ByVal sender As System.Object, ByVal e As System.EventArgs)
     Try
-        exd.ActiveDocument.Unit = cdrUnit.cdrMillimeter
-        bb.DocumentElement(pt(720)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(3).Value), unitName)))
-        bb.DocumentElement(pt(729)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(5).Value), unitName)))
-        bb.DocumentElement(pt(727)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(0).Value), unitName)))
+        CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+        bb.DocumentElement(pt(720)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(3).Value), unitName)))
+        bb.DocumentElement(pt(729)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(5).Value), unitName)))
+        bb.DocumentElement(pt(727)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(0).Value), unitName)))
         bb.Save(bc)
     Catch ex As Exception
         MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
@@ -159,10 +159,10 @@ End Sub
 #Region "chShape3"
 Private Sub chShape3(ByVal sender As System.Object, ByVal e As System.EventArgs)
     Try
-        exd.ActiveDocument.Unit = cdrUnit.cdrMillimeter
-        bb.DocumentElement(pt(720)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(7).Value), unitName)))
-        bb.DocumentElement(pt(729)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(9).Value), unitName)))
-        bb.DocumentElement(pt(727)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(2).Value), unitName)))
+        CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+        bb.DocumentElement(pt(720)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(7).Value), unitName)))
+        bb.DocumentElement(pt(729)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(9).Value), unitName)))
+        bb.DocumentElement(pt(727)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(2).Value), unitName)))
         bb.Save(bc)
     Catch ex As Exception
         MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
@@ -172,10 +172,10 @@ End Sub
 #Region "chShape4"
 Private Sub chShape4(ByVal sender As System.Object, ByVal e As System.EventArgs)
     Try
-        exd.ActiveDocument.Unit = cdrUnit.cdrMillimeter
-        bb.DocumentElement(pt(720)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(11).Value), unitName)))
-        bb.DocumentElement(pt(729)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(13).Value), unitName)))
-        bb.DocumentElement(pt(727)).InnerText = unitConv(CStr(exd.ActiveDocument.ToUnits((nud1(4).Value), unitName)))
+        CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+        bb.DocumentElement(pt(720)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(11).Value), unitName)))
+        bb.DocumentElement(pt(729)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(13).Value), unitName)))
+        bb.DocumentElement(pt(727)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(4).Value), unitName)))
         bb.Save(bc)
     Catch ex As Exception
         MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
@@ -204,7 +204,7 @@ End Sub
 #End Region
 #Region "OpenMatrixFillFromBitmap"
 Private Sub OpenMatrixFillFromBitmap(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MatrixFillFromBitmapToolStripMenuItem.Click
-    If exd.ActiveShape Is Nothing Then
+    If CorelApp.ActiveShape Is Nothing Then
         MsgBox(pt(755), MsgBoxStyle.Exclamation, Nothing)
         Exit Sub
     End If
@@ -266,10 +266,10 @@ End Sub
 #Region "SNAPPLACE"
     Private Sub SpliceID(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSpliceID.Click
         On Error GoTo Exit_zh
-        If exd.ActiveShape Is Nothing Then
+        If CorelApp.ActiveShape Is Nothing Then
             MsgBox(pt(770), MsgBoxStyle.Exclamation, Nothing)
         Else
-            Dim Sel As CorelDRAW.ShapeRange = exd.ActiveSelectionRange
+            Dim Sel As CorelDRAW.ShapeRange = CorelApp.ActiveSelectionRange
             Dim OrigS As CorelDRAW.Shape
             Dim OrigN As CorelDRAW.Shape
             Dim DupS As CorelDRAW.Shape
@@ -279,14 +279,14 @@ End Sub
             If SpliceSR.Shapes.Count = 0 Then
                 MsgBox(pt(770), MsgBoxStyle.Exclamation, Nothing)
             Else
-                exd.ActiveDocument.BeginCommandGroup(pt(760))
-                exd.Optimization = True
+                CorelApp.ActiveDocument.BeginCommandGroup(pt(760))
+                CorelApp.Optimization = True
                 Cursor = Cursors.WaitCursor
                 showProg(SpliceSR.Shapes.Count, pt(763))
                 prog.Value = 0
                 SetLayerVis()
                 ' The active shape is the template copied over each marker found in the selection.
-                OrigS = exd.ActiveShape
+                OrigS = CorelApp.ActiveShape
                 Cnt = 0
                 For Each s As Shape In SpliceSR.Shapes
                     OrigN = s
@@ -359,11 +359,11 @@ Exit_zh:
 #Region "MakeHorizontalSpacingEqual"
     Private Sub MakeHorizontalSpacingEqual(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MakeHorizontalSpacingEqualToolStripMenuItem.Click
         On Error GoTo Exit_zh
-        If exd.ActiveShape Is Nothing Then
+        If CorelApp.ActiveShape Is Nothing Then
             MsgBox(pt(730), MsgBoxStyle.Exclamation, Nothing)
             Exit Sub
         End If
-        Dim SR As CorelDRAW.ShapeRange = exd.ActiveSelectionRange
+        Dim SR As CorelDRAW.ShapeRange = CorelApp.ActiveSelectionRange
         ' Selected shapes are spaced evenly by their left edges. MakeVerticalSpacingEqual spaces
         ' them by their right edges.
         SR.Distribute(cdrDistributeType.cdrDistributeLeft, False)
@@ -374,11 +374,11 @@ Exit_zh:
 #Region "MakeVerticalSpacingEqual"
     Private Sub MakeVerticalSpacingEqual(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MakeVerticalSpacingEqualToolStripMenuItem.Click
         On Error GoTo Exit_zh
-        If exd.ActiveShape Is Nothing Then
+        If CorelApp.ActiveShape Is Nothing Then
             MsgBox(pt(730), MsgBoxStyle.Exclamation, Nothing)
             Exit Sub
         End If
-        Dim SR As CorelDRAW.ShapeRange = exd.ActiveSelectionRange
+        Dim SR As CorelDRAW.ShapeRange = CorelApp.ActiveSelectionRange
         SR.Distribute(cdrDistributeType.cdrDistributeRight, False)
 Exit_zh:
     End Sub
@@ -404,10 +404,6 @@ Exit_zh:
         Return "pt" & N
     End Function
 
-    ''' <summary>The stored-number writer (a.ag).</summary>
-    Private Function unitConv(ByVal value As String) As String
-        Return ag(value)
-    End Function
 
     ''' <summary>The registration check (a.yj).</summary>
     Private Function checkForSuc() As Boolean
@@ -416,9 +412,9 @@ Exit_zh:
 
     ''' <summary>Makes every layer of the page visible and editable.</summary>
     Private Sub SetLayerVis()
-        For i As Integer = 1 To exd.ActivePage.Layers.Count
-            exd.ActivePage.Layers(i).Visible = True
-            exd.ActivePage.Layers(i).Editable = True
+        For i As Integer = 1 To CorelApp.ActivePage.Layers.Count
+            CorelApp.ActivePage.Layers(i).Visible = True
+            CorelApp.ActivePage.Layers(i).Editable = True
         Next
     End Sub
 

@@ -500,13 +500,7 @@ L0:
         Return h.bn(N)
     End Function
 
-    Private Function FromStoredNumber(ByVal s As String) As String
-        Return af(s)
-    End Function
 
-    Private Function ToStoredNumber(ByVal s As String) As String
-        Return ag(s)
-    End Function
 
     Private Sub SetObjectSpiroShape()
         pi()

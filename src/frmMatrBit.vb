@@ -151,7 +151,7 @@ Public Class frmMatrBit
             ' Boxorder is read as millimetres and converted into the ruler unit, rounded to the
             ' control's three decimals. A value outside the control's range throws, and the Catch
             ' then skips the rest of the setup, including the raster export.
-            Me.NumericUpDown4.Value = Math.Round(CorelApp.ActiveDocument.ToUnits(ConvertUnits(xdoc.DocumentElement.Item("Boxorder").InnerText), cdrUnit.cdrMillimeter), 3)
+            Me.NumericUpDown4.Value = Math.Round(CorelApp.ActiveDocument.ToUnits(FromStoredNumber(xdoc.DocumentElement.Item("Boxorder").InnerText), cdrUnit.cdrMillimeter), 3)
 
             CorelApp.ActiveDocument.Unit = myUnits
 
@@ -1043,19 +1043,19 @@ OutMy:
 
 #Region "Svetofilters"
     Private Sub NumericUpDown1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NumericUpDown1.KeyPress
-        MyPress(NumericUpDown1, e)
+        Rakam(NumericUpDown1, e)
     End Sub
 
     Private Sub NumericUpDown2_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NumericUpDown2.KeyPress
-        MyPress(NumericUpDown2, e)
+        Rakam(NumericUpDown2, e)
     End Sub
 
     Private Sub NumericUpDown3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NumericUpDown3.KeyPress
-        MyPress(NumericUpDown3, e)
+        Rakam(NumericUpDown3, e)
     End Sub
 
     Private Sub NumericUpDown4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NumericUpDown4.KeyPress
-        MyPress(NumericUpDown4, e)
+        Rakam(NumericUpDown4, e)
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
@@ -1145,20 +1145,12 @@ OutMy:
         prevPoint = e.Location
     End Sub
 
-    ''' <summary>The stored-number reader (a.af).</summary>
-    Private Function ConvertUnits(ByVal stored As String) As String
-        Return af(stored)
-    End Function
 
     ''' <summary>The registration check (a.yj).</summary>
     Private Function IsRegistered() As Boolean
         Return yj()
     End Function
 
-    ''' <summary>The key filter (a.Rakam).</summary>
-    Private Sub MyPress(ByVal box As Control, ByVal e As KeyPressEventArgs)
-        Rakam(box, e)
-    End Sub
 
     ''' <summary>The window's hidden strings: a stable key made from the number.</summary>
     Private NotInheritable Class R

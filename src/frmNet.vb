@@ -200,7 +200,7 @@ Final:
     End Sub
 
     ''' <summary>
-    ''' The ruler's horizontal unit sets the label, the spin step and ldk. Any other unit falls back
+    ''' The ruler's horizontal unit sets the label, the spin step and UserUnit. Any other unit falls back
     ''' to millimetres.
     ''' </summary>
     Private Sub frmNet_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -211,37 +211,37 @@ Final:
                 lbl_1 = "мм."
                 incr = CDec(1)
                 incrSm = 0.025
-                ldk = cdrUnit.cdrMillimeter
+                UserUnit = cdrUnit.cdrMillimeter
             Case cdrUnit.cdrCentimeter
                 lbl_1 = " см."
                 incr = CDec(0.1)
                 incrSm = 0.003
-                ldk = cdrUnit.cdrCentimeter
+                UserUnit = cdrUnit.cdrCentimeter
             Case cdrUnit.cdrMeter
                 lbl_1 = " м."
                 incr = CDec(0.001)
                 incrSm = 0.001
-                ldk = cdrUnit.cdrMeter
+                UserUnit = cdrUnit.cdrMeter
             Case cdrUnit.cdrInch
                 lbl_1 = " дюйм."
                 incr = CDec(0.04)
                 incrSm = 0.001
-                ldk = cdrUnit.cdrInch
+                UserUnit = cdrUnit.cdrInch
             Case cdrUnit.cdrFoot
                 lbl_1 = " фут."
                 incr = CDec(0.004)
                 incrSm = 0.001
-                ldk = cdrUnit.cdrFoot
+                UserUnit = cdrUnit.cdrFoot
             Case cdrUnit.cdrYard
                 lbl_1 = " пт."
                 incr = CDec(0.001)
                 incrSm = 0.001
-                ldk = cdrUnit.cdrYard
+                UserUnit = cdrUnit.cdrYard
             Case Else
                 lbl_1 = "мм."
                 incr = CDec(1)
                 incrSm = 0.025
-                ldk = cdrUnit.cdrMillimeter
+                UserUnit = cdrUnit.cdrMillimeter
         End Select
         Me.Label2.Text = lbl_1
         Me.Label3.Text = lbl_1
@@ -257,13 +257,13 @@ Final:
         tempStyle = xmlDoc.DocumentElement.Item("Bac_color").InnerText
         Me.BackColor = System.Drawing.Color.FromName(tempStyle)
 
-        ' The file holds millimetres. ToUnits converts them into ldk, set as the document unit,
+        ' The file holds millimetres. ToUnits converts them into UserUnit, set as the document unit,
         ' rounded to the three decimals the boxes show; 25.4 in an inch document gives 1.000. A
         ' value above a box's Maximum (100 for this one, 1000 for the others) throws.
-        objApp.ActiveDocument.Unit = ldk
-        Me.NumericUpDown1.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(ReadKFR(xmlDoc.DocumentElement.Item("RadRast").InnerText)), cdrUnit.cdrMillimeter), 3))
-        Me.NumericUpDown2.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(ReadKFR(xmlDoc.DocumentElement.Item("PodhVal").InnerText)), cdrUnit.cdrMillimeter), 3))
-        Me.NumericUpDown9.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(ReadKFR(xmlDoc.DocumentElement.Item("тираж").InnerText)), cdrUnit.cdrMillimeter), 3))
+        objApp.ActiveDocument.Unit = UserUnit
+        Me.NumericUpDown1.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(xmlDoc.DocumentElement.Item("RadRast").InnerText)), cdrUnit.cdrMillimeter), 3))
+        Me.NumericUpDown2.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(xmlDoc.DocumentElement.Item("PodhVal").InnerText)), cdrUnit.cdrMillimeter), 3))
+        Me.NumericUpDown9.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(xmlDoc.DocumentElement.Item("тираж").InnerText)), cdrUnit.cdrMillimeter), 3))
         ' Ud_lin holds "True" or "False" as written by Button7.
         Me.CheckBox2.Checked = CBool(xmlDoc.DocumentElement.Item("Ud_lin").InnerText)
 
@@ -282,7 +282,7 @@ Final:
         On Error Resume Next
         ' Spin values are in the ruler unit, so the document unit must match before the offset is
         ' used.
-        objApp.ActiveDocument.Unit = ldk
+        objApp.ActiveDocument.Unit = UserUnit
         If Me.NumericUpDown1.Value = 0 Then
             Return
         End If
@@ -300,11 +300,11 @@ Final:
         tmpShape.ConvertToCurves()
         tmpShape.Name = "Контур"
         If tmpShape.Outline.Type = cdrOutlineType.cdrNoOutline Then
-            ' The width is set in points, so the hairline is 0.25 pt whatever ldk is. The unit is
+            ' The width is set in points, so the hairline is 0.25 pt whatever UserUnit is. The unit is
             ' switched back before anything else is measured.
             objApp.ActiveDocument.Unit = cdrUnit.cdrPoint
             tmpShape.Outline.Width = 0.25
-            objApp.ActiveDocument.Unit = ldk
+            objApp.ActiveDocument.Unit = UserUnit
         End If
         Dim tmpShapeRange As CorelDRAW.ShapeRange
         ' The track runs inside the outline at half the spin value; 10 gives a contour 5 units
@@ -359,7 +359,7 @@ Final:
             Exit Sub
         End If
 
-        objApp.ActiveDocument.Unit = ldk
+        objApp.ActiveDocument.Unit = UserUnit
         On Error GoTo Final
         objApp.ActiveDocument.BeginCommandGroup("mark node")
         objApp.Optimization = True
@@ -400,7 +400,7 @@ Final:
         ' A height of 200 with a width of 20 gives 0.1, so a 150 by 80 subpath becomes 15 by 8.
         podhvOdsh = Podhv / height
         Dim xi_text As Double
-        ' Text offset and circle size are fixed 10 mm and 3 mm, converted into ldk.
+        ' Text offset and circle size are fixed 10 mm and 3 mm, converted into UserUnit.
         xi_text = objApp.ActiveDocument.ToUnits(10, cdrUnit.cdrMillimeter)
         diametr_point = objApp.ActiveDocument.ToUnits(3, cdrUnit.cdrMillimeter)
 
@@ -621,10 +621,10 @@ Final:
 
     ''' <summary>
     ''' Draws a vertical tick length long upward from the point in tickColor. It also sets the
-    ''' document unit to ldk and the reference point to bottom-left.
+    ''' document unit to UserUnit and the reference point to bottom-left.
     ''' </summary>
     Private Sub DrawTick(ByVal x As Double, ByVal y As Double, ByVal length As Double, ByVal tickColor As CorelDRAW.Color)
-        objApp.ActiveDocument.Unit = ldk
+        objApp.ActiveDocument.Unit = UserUnit
         objApp.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrBottomLeft
         Dim tick As Shape
         tick = objApp.ActiveLayer.CreateLineSegment(x, y, x, y + length)
@@ -658,16 +658,16 @@ Final:
     End Sub
 
     ''' <summary>
-    ''' The document unit is set to millimetres so ToUnits converts from ldk and the file always
+    ''' The document unit is set to millimetres so ToUnits converts from UserUnit and the file always
     ''' holds millimetres; 1 inch is saved as 25.4. The unit stays at millimetres afterwards, and
-    ''' Button1 and Button5 set ldk again before use.
+    ''' Button1 and Button5 set UserUnit again before use.
     ''' </summary>
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         Try
             objApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
-            xmlDoc.DocumentElement.Item("RadRast").InnerText = WriteKFR(CStr(objApp.ActiveDocument.ToUnits(CDbl(Me.NumericUpDown1.Value), ldk)))
-            xmlDoc.DocumentElement.Item("PodhVal").InnerText = WriteKFR(CStr(objApp.ActiveDocument.ToUnits(CDbl(Me.NumericUpDown2.Value), ldk)))
-            xmlDoc.DocumentElement.Item("тираж").InnerText = WriteKFR(CStr(objApp.ActiveDocument.ToUnits(CDbl(Me.NumericUpDown9.Value), ldk)))
+            xmlDoc.DocumentElement.Item("RadRast").InnerText = ToStoredNumber(CStr(objApp.ActiveDocument.ToUnits(CDbl(Me.NumericUpDown1.Value), UserUnit)))
+            xmlDoc.DocumentElement.Item("PodhVal").InnerText = ToStoredNumber(CStr(objApp.ActiveDocument.ToUnits(CDbl(Me.NumericUpDown2.Value), UserUnit)))
+            xmlDoc.DocumentElement.Item("тираж").InnerText = ToStoredNumber(CStr(objApp.ActiveDocument.ToUnits(CDbl(Me.NumericUpDown9.Value), UserUnit)))
             xmlDoc.DocumentElement.Item("Ud_lin").InnerText = CStr(Me.CheckBox2.Checked)
             xmlDoc.Save(xmlfile)
         Catch ex As Exception
@@ -683,10 +683,10 @@ Final:
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         Try
             xmlDoc.Load(xmlfile)
-            objApp.ActiveDocument.Unit = ldk
-            Me.NumericUpDown1.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(ReadKFR(xmlDoc.DocumentElement.Item("RadRast").InnerText)), cdrUnit.cdrMillimeter), 3))
-            Me.NumericUpDown2.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(ReadKFR(xmlDoc.DocumentElement.Item("PodhVal").InnerText)), cdrUnit.cdrMillimeter), 3))
-            Me.NumericUpDown9.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(ReadKFR(xmlDoc.DocumentElement.Item("тираж").InnerText)), cdrUnit.cdrMillimeter), 3))
+            objApp.ActiveDocument.Unit = UserUnit
+            Me.NumericUpDown1.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(xmlDoc.DocumentElement.Item("RadRast").InnerText)), cdrUnit.cdrMillimeter), 3))
+            Me.NumericUpDown2.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(xmlDoc.DocumentElement.Item("PodhVal").InnerText)), cdrUnit.cdrMillimeter), 3))
+            Me.NumericUpDown9.Value = CDec(Math.Round(objApp.ActiveDocument.ToUnits(CDbl(FromStoredNumber(xmlDoc.DocumentElement.Item("тираж").InnerText)), cdrUnit.cdrMillimeter), 3))
             Me.CheckBox2.Checked = CBool(xmlDoc.DocumentElement.Item("Ud_lin").InnerText)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
@@ -697,11 +697,5 @@ Final:
     ''' <summary>The working unit's text, set in frmNet_Load.</summary>
     Private lbl_1 As String
 
-    Private Function ReadKFR(ByVal s As String) As String
-        Return af(s)
-    End Function
 
-    Private Function WriteKFR(ByVal s As String) As String
-        Return ag(s)
-    End Function
 End Class

@@ -4,13 +4,13 @@ Imports CorelDRAW
 
 Public Class ArcsTests
     Private Shared Function Modules() As List(Of CorelDRAW.Shape)
-        Return a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name.StartsWith("+Rd")).ToList()
+        Return a.CorelApp.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name.StartsWith("+Rd")).ToList()
     End Function
 
     ''' <summary>The boxes back at the shipped settings: each change of them writes the settings file.</summary>
     Private Shared Sub ShippedSettings(ByVal w As frmMain)
         Ui.Do(Sub()
-                  a.ab = cdrUnit.cdrMillimeter
+                  a.UserUnit = cdrUnit.cdrMillimeter
                   w.cw.Value = 20 : w.cz.Value = 0.08D
               End Sub)
     End Sub
@@ -25,7 +25,7 @@ Public Class ArcsTests
                   w.cmbShape.SelectedIndex = 0 : w.txtStdL.Text = "3"
                   w.chkRotationCenter.Checked = False : w.db.Checked = False : w.chkNoOutline.Checked = False : w.be.Checked = False : w.bj.Checked = False
                   w.cw.Value = 2 : w.cz.Value = 2
-                  a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 100)
+                  a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 100, 100)
                   ShapePanelTests.Click(50, 50)
                   w.ArcsStyleToolStripMenuItem.PerformClick()
               End Sub)
@@ -42,12 +42,12 @@ Public Class ArcsTests
         Assert.InRange(angles.Zip(angles.Skip(1).Concat({angles(0) + 360}), Function(p, q) q - p).Max(), 6, 13)
         Assert.True(leds.Where(onOutline).Count() > 40)
         ' The arcs are removed; the template module stays at the centre; only the square is left besides.
-        Assert.Equal(leds.Count + 1, a.z.ActiveLayer.Shapes.Count)
+        Assert.Equal(leds.Count + 1, a.CorelApp.ActiveLayer.Shapes.Count)
         Assert.Single(leds.Where(Function(s) radius(s) < 0.001))
         Assert.Empty(Ui.Messages)
         Ui.Do(Sub() w.btnArcsUndo.PerformClick())
-        Assert.Equal(1, a.z.ActiveLayer.Shapes.Count)
-        Assert.Equal(100, a.z.ActiveLayer.Shapes(1).SizeWidth, 3)
+        Assert.Equal(1, a.CorelApp.ActiveLayer.Shapes.Count)
+        Assert.Equal(100, a.CorelApp.ActiveLayer.Shapes(1).SizeWidth, 3)
         ShippedSettings(w)
         Ui.NewDrawing()
     End Sub
@@ -62,18 +62,18 @@ Public Class ArcsTests
         ' passes above the one at (30, 5), which lies inside its box.
         Ui.Do(Sub()
                   w.bd.Checked = True
-                  crossed.Add(a.z.ActiveLayer.CreateEllipse2(10, 5, 1.5))
-                  crossed.Add(a.z.ActiveLayer.CreateEllipse2(30, 15, 1.5))
-                  other = a.z.ActiveLayer.CreateEllipse2(30, 5, 1.5)
-                  Dim line = a.z.ActiveLayer.CreateLineSegment(0, 0, 40, 20)
+                  crossed.Add(a.CorelApp.ActiveLayer.CreateEllipse2(10, 5, 1.5))
+                  crossed.Add(a.CorelApp.ActiveLayer.CreateEllipse2(30, 15, 1.5))
+                  other = a.CorelApp.ActiveLayer.CreateEllipse2(30, 5, 1.5)
+                  Dim line = a.CorelApp.ActiveLayer.CreateLineSegment(0, 0, 40, 20)
                   line.Outline.Color.RGBAssign(255, 0, 0)
                   w.SelectUnderTheOutlineToolStripMenuItem.PerformClick()
                   w.bd.Checked = False
               End Sub)
-        Assert.Equal(crossed.Select(Function(s) s.StaticID).OrderBy(Function(i) i), a.z.ActiveSelectionRange.Shapes.Cast(Of CorelDRAW.Shape).Select(Function(s) s.StaticID).OrderBy(Function(i) i))
+        Assert.Equal(crossed.Select(Function(s) s.StaticID).OrderBy(Function(i) i), a.CorelApp.ActiveSelectionRange.Shapes.Cast(Of CorelDRAW.Shape).Select(Function(s) s.StaticID).OrderBy(Function(i) i))
         Assert.All(crossed, Sub(s) Assert.Equal({255, 0, 0}, {s.Fill.UniformColor.RGBRed, s.Fill.UniformColor.RGBGreen, s.Fill.UniformColor.RGBBlue}))
         Assert.NotEqual(cdrFillType.cdrUniformFill, other.Fill.Type)
-        Assert.Equal(3, a.z.ActiveLayer.Shapes.Count)
+        Assert.Equal(3, a.CorelApp.ActiveLayer.Shapes.Count)
         Assert.Empty(Ui.Messages)
         Ui.NewDrawing()
     End Sub
@@ -84,7 +84,7 @@ Public Class ArcsTests
         Dim file = Path.Combine(Ui.Folder, "CorelDRAW", "LEDTool.xml")
         Try
             Ui.Do(Sub()
-                      a.ab = cdrUnit.cdrInch
+                      a.UserUnit = cdrUnit.cdrInch
                       w.cw.Value = 0.5D : w.cz.Value = 0.25D
                   End Sub)
             Dim x As New XmlDocument
@@ -104,14 +104,14 @@ Public Class ArcsTests
         Ui.Do(Sub()
                   w.ArcsStyleToolStripMenuItem.PerformClick()
                   w.SelectUnderTheOutlineToolStripMenuItem.PerformClick()
-                  Dim r1 = a.z.ActiveLayer.CreateRectangle2(0, 0, 10, 10)
-                  a.z.ActiveLayer.CreateRectangle2(20, 0, 10, 10)
+                  Dim r1 = a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 10, 10)
+                  a.CorelApp.ActiveLayer.CreateRectangle2(20, 0, 10, 10)
                   r1.AddToSelection()
                   w.ArcsStyleToolStripMenuItem.PerformClick()
                   w.SelectUnderTheOutlineToolStripMenuItem.PerformClick()
               End Sub)
         Assert.Equal({"bn-1908636491", "bn-1908636491", "bn-1908637176", "bn-1908637176"}, Ui.Messages)
-        Assert.Equal(2, a.z.ActiveLayer.Shapes.Count)
+        Assert.Equal(2, a.CorelApp.ActiveLayer.Shapes.Count)
         Ui.NewDrawing()
     End Sub
 End Class

@@ -4,7 +4,7 @@ Imports CorelDRAW
 
 Public Class CenterlineTests
     Private Shared Function Shapes() As List(Of CorelDRAW.Shape)
-        Return a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).ToList()
+        Return a.CorelApp.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).ToList()
     End Function
 
     Private Shared Function Leds() As List(Of CorelDRAW.Shape)
@@ -12,7 +12,7 @@ Public Class CenterlineTests
     End Function
 
     Private Shared Sub Setup(ByVal w As frmMain, ByVal split As Boolean)
-        a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.ab = cdrUnit.cdrMillimeter
+        a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.UserUnit = cdrUnit.cdrMillimeter
         w.cmbShape.SelectedIndex = 0 : w.txtStdL.Text = "4"
         w.txtCntrOffset.Value = 5 : w.txtOutline.Value = 2 : w.chkOuterOff.Checked = split
     End Sub
@@ -23,7 +23,7 @@ Public Class CenterlineTests
         Ui.NewDrawing()
         Ui.Do(Sub()
                   Setup(w, False)
-                  a.z.ActiveLayer.CreateRectangle2(0, 0, 60, 30)
+                  a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 60, 30)
                   w.btnCenterline.PerformClick()
               End Sub)
         ' The trace of the 5 mm inner contour is the rectangle 5..55 x 5..25; the line itself and the template are gone.
@@ -34,7 +34,7 @@ Public Class CenterlineTests
         ' Each fill is one command group: undo takes back the second fill only, then the first.
         Dim first = Leds().Count
         Ui.Do(Sub()
-                  a.z.ActiveLayer.CreateRectangle2(100, 0, 60, 30)
+                  a.CorelApp.ActiveLayer.CreateRectangle2(100, 0, 60, 30)
                   w.btnCenterline.PerformClick()
                   w.btnCntrUndo.PerformClick()
               End Sub)
@@ -49,10 +49,10 @@ Public Class CenterlineTests
         Ui.NewDrawing()
         Ui.Do(Sub()
                   Setup(w, True)
-                  a.z.ActiveLayer.CreateRectangle2(0, 0, 30, 30)
-                  a.z.ActiveLayer.CreateRectangle2(40, 0, 30, 30).AddToSelection()
-                  a.z.ActiveLayer.Shapes(2).AddToSelection()
-                  a.z.ActiveSelection.Combine()
+                  a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 30, 30)
+                  a.CorelApp.ActiveLayer.CreateRectangle2(40, 0, 30, 30).AddToSelection()
+                  a.CorelApp.ActiveLayer.Shapes(2).AddToSelection()
+                  a.CorelApp.ActiveSelection.Combine()
                   w.btnCenterline.PerformClick()
                   w.chkOuterOff.Checked = False
               End Sub)
@@ -69,8 +69,8 @@ Public Class CenterlineTests
         Ui.NewDrawing()
         Ui.Do(Sub()
                   Setup(w, False) : w.chkOuterSolid.Checked = True
-                  a.z.ActiveLayer.CreateEllipse2(0, 0, 2).Fill.ApplyUniformFill(a.z.CreateRGBColor(255, 0, 0))
-                  a.z.ActiveLayer.CreateRectangle2(20, 20, 60, 30)
+                  a.CorelApp.ActiveLayer.CreateEllipse2(0, 0, 2).Fill.ApplyUniformFill(a.CorelApp.CreateRGBColor(255, 0, 0))
+                  a.CorelApp.ActiveLayer.CreateRectangle2(20, 20, 60, 30)
                   w.btnCenterline.PerformClick()
                   w.chkOuterSolid.Checked = False
               End Sub)
@@ -85,13 +85,13 @@ Public Class CenterlineTests
         Dim file = Path.Combine(Ui.Folder, "report.txt"), rows As New List(Of String), afterClick = 0
         Ui.NewDrawing()
         Ui.Do(Sub()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
-                  a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 50).Name = "panel"
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+                  a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 100, 50).Name = "panel"
                   ' Chain 11 is a kind of its own, not part of chain 1.
                   For i = 0 To 5
-                      a.z.ActiveLayer.CreateEllipse2(10 + i * 10, 10, 2).Name = If(i < 3, "PP Contour,Ping Pong,1,RED,2.5,1.5,PP Single LED", If(i < 5, "PP Contour,Ping Pong,2,BLUE,2,1,PP Single LED", "PP Contour,Ping Pong,11,RED,2.5,1.5,PP Single LED"))
+                      a.CorelApp.ActiveLayer.CreateEllipse2(10 + i * 10, 10, 2).Name = If(i < 3, "PP Contour,Ping Pong,1,RED,2.5,1.5,PP Single LED", If(i < 5, "PP Contour,Ping Pong,2,BLUE,2,1,PP Single LED", "PP Contour,Ping Pong,11,RED,2.5,1.5,PP Single LED"))
                   Next
-                  a.z.ActivePage.SelectShapesFromRectangle(-1, -1, 101, 51)
+                  a.CorelApp.ActivePage.SelectShapesFromRectangle(-1, -1, 101, 51)
                   ' A timer does not tick while its own handler runs: a second one answers the save dialog.
                   Dim t As New Timer With {.Interval = 100}, t2 As New Timer With {.Interval = 100}, busy = False
                   AddHandler t2.Tick, Sub()
@@ -109,7 +109,7 @@ Public Class CenterlineTests
                                                  rows.AddRange(f.ListView1.Items.Cast(Of ListViewItem).Select(Function(r) String.Join("|", r.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text))))
                                                  rows.Add(f.Label2.Text & "|" & f.Label4.Text & "|" & f.Label6.Text)
                                                  f.ListView1.Items(0).Selected = True
-                                                 afterClick = a.z.ActiveSelectionRange.Count
+                                                 afterClick = a.CorelApp.ActiveSelectionRange.Count
                                                  f.Button2.PerformClick()
                                              Finally
                                                  f.Button1.PerformClick()

@@ -13,16 +13,16 @@ Public Class FillTests
         Dim w = Ui.Window()
         Ui.NewDrawing()
         Ui.Do(Sub()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.ab = cdrUnit.cdrMillimeter
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.UserUnit = cdrUnit.cdrMillimeter
                   Template(w, 0, "10")
-                  Dim round = a.z.ActiveShape
+                  Dim round = a.CorelApp.ActiveShape
                   Assert.Equal("+Rd:Round:10:3:1:Top", round.Name)
                   Assert.Equal(10, round.SizeWidth, 3)
                   Assert.Equal(0, round.CenterX, 3)
                   Assert.Equal(cdrOutlineType.cdrNoOutline, round.Outline.Type)
                   w.ch3.Checked = True
                   Template(w, 2, "120 x 40")
-                  Dim two = a.z.ActiveShape
+                  Dim two = a.CorelApp.ActiveShape
                   Assert.Equal(cdrShapeType.cdrGroupShape, two.Type)
                   Assert.Equal("+Rd:2 LED:120 x 40:3:1:Top", two.Name)
                   Dim dots = two.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.SizeWidth < 10).OrderBy(Function(s) s.CenterX).ToList()
@@ -32,7 +32,7 @@ Public Class FillTests
                   ' The 4 and 5 LED modules' dots are as wide as the 2 LED module's (htt, 3 mm).
                   For Each shape In {4, 5}
                       Template(w, shape, "100 x 60")
-                      Dim more = a.z.ActiveShape.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.SizeWidth < 50).ToList()
+                      Dim more = a.CorelApp.ActiveShape.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.SizeWidth < 50).ToList()
                       Assert.Equal(shape, more.Count)
                       Assert.All(more, Sub(s) Assert.Equal(3, s.SizeWidth, 3))
                   Next
@@ -45,13 +45,13 @@ Public Class FillTests
         Dim w = Ui.Window()
         Ui.NewDrawing()
         Ui.Do(Sub()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.ab = cdrUnit.cdrMillimeter
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.UserUnit = cdrUnit.cdrMillimeter
                   w.cmbShape.SelectedIndex = 0 : w.txtStdL.Text = "5"
                   w.ObjWidth.Value = 0 : w.ObjSpaceBetween.Value = 5 : w.ObjOffset.Value = 5
-                  a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 60)
+                  a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 100, 60)
                   w.GenObj.PerformClick()
               End Sub)
-        Dim copies = a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name.StartsWith("+Rd")).ToList()
+        Dim copies = a.CorelApp.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name.StartsWith("+Rd")).ToList()
         Assert.NotEmpty(copies)
         Assert.All(copies, Sub(s) Assert.InRange(s.CenterX, 0, 100))
         Assert.All(copies, Sub(s) Assert.InRange(s.CenterY, 0, 60))
@@ -59,7 +59,7 @@ Public Class FillTests
         Assert.Equal(3, copies.Select(Function(s) Math.Round(s.CenterY, 2)).Distinct().Count())
         Assert.Single(Ui.Messages)
         Ui.Do(Sub() w.UndoGen.PerformClick())
-        Assert.Equal(1, a.z.ActiveLayer.Shapes.Count)
+        Assert.Equal(1, a.CorelApp.ActiveLayer.Shapes.Count)
     End Sub
 
     <Fact>
@@ -68,16 +68,16 @@ Public Class FillTests
         Ui.NewDrawing()
         Dim targets As New List(Of CorelDRAW.Shape)
         Ui.Do(Sub()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.ab = cdrUnit.cdrMillimeter
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.UserUnit = cdrUnit.cdrMillimeter
                   w.cmbShape.SelectedIndex = 0 : w.txtStdL.Text = "5"
                   w.ObjWidth.Value = 0 : w.ObjSpaceBetween.Value = 5 : w.ObjOffset.Value = 5 : w.ObjRotation.Value = 90
-                  targets.Add(a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 60))
-                  targets.Add(a.z.ActiveLayer.CreateRectangle2(200, 0, 60, 40))
+                  targets.Add(a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 100, 60))
+                  targets.Add(a.CorelApp.ActiveLayer.CreateRectangle2(200, 0, 60, 40))
                   targets(0).AddToSelection()
                   w.GenObj.PerformClick()
                   w.ObjRotation.Value = 0
               End Sub)
-        Dim copies = a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name.StartsWith("+Rd")).ToList()
+        Dim copies = a.CorelApp.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name.StartsWith("+Rd")).ToList()
         Assert.Equal({"0,0,100,60", "200,0,60,40"}, targets.Select(Function(t) Math.Round(t.LeftX, 3) & "," & Math.Round(t.BottomY, 3) & "," & Math.Round(t.SizeWidth, 3) & "," & Math.Round(t.SizeHeight, 3)))
         Assert.All(copies, Sub(s) Assert.True(targets.Any(Function(t) s.CenterX > t.LeftX AndAlso s.CenterX < t.LeftX + t.SizeWidth AndAlso s.CenterY > t.BottomY AndAlso s.CenterY < t.BottomY + t.SizeHeight)))
         ' The turned 100 x 60 target is 95 high inside its contour: 9 rows 10.44 apart, halved unregistered to rows 0
@@ -91,13 +91,13 @@ Public Class FillTests
         Ui.NewDrawing()
         Dim outlined As CorelDRAW.Shape = Nothing
         Ui.Do(Sub()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.ab = cdrUnit.cdrMillimeter
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.UserUnit = cdrUnit.cdrMillimeter
                   w.ObjWidth.Value = 0 : w.ObjSpaceBetween.Value = 5 : w.ObjOffset.Value = 5
                   w.txCross.Checked = True : w.txCrossClr.Checked = True
-                  a.z.ActiveLayer.CreateEllipse2(200, 200, 2.5).Fill.UniformColor.RGBAssign(0, 255, 0)
-                  outlined = a.z.ActiveLayer.CreateRectangle2(0, 100, 100, 60)
+                  a.CorelApp.ActiveLayer.CreateEllipse2(200, 200, 2.5).Fill.UniformColor.RGBAssign(0, 255, 0)
+                  outlined = a.CorelApp.ActiveLayer.CreateRectangle2(0, 100, 100, 60)
                   outlined.Outline.Color.RGBAssign(255, 0, 0)
-                  a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 60).Fill.UniformColor.RGBAssign(0, 0, 255)
+                  a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 100, 60).Fill.UniformColor.RGBAssign(0, 0, 255)
                   outlined.AddToSelection()
                   ShapePanelTests.Click(200, 200)
                   w.GenObj.PerformClick()
@@ -105,7 +105,7 @@ Public Class FillTests
               End Sub)
         ' The outlined target, walked first, lends its outline colour; the filled one then lends its fill.
         Assert.Equal({255, 0, 0}, {outlined.Outline.Color.RGBRed, outlined.Outline.Color.RGBGreen, outlined.Outline.Color.RGBBlue})
-        Dim copies = a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name = "_ALONGPATH_" AndAlso s.CenterY < 150).ToList()
+        Dim copies = a.CorelApp.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name = "_ALONGPATH_" AndAlso s.CenterY < 150).ToList()
         Assert.Contains(copies, Function(s) s.CenterY > 100 AndAlso s.Fill.UniformColor.RGBRed = 255)
         Assert.Contains(copies, Function(s) s.CenterY < 60 AndAlso s.Fill.UniformColor.RGBBlue = 255)
         Ui.NewDrawing()
@@ -117,6 +117,6 @@ Public Class FillTests
         Ui.NewDrawing()
         Ui.Do(Sub() w.GenObj.PerformClick())
         Assert.Single(Ui.Messages)
-        Assert.Equal(0, a.z.ActiveLayer.Shapes.Count)
+        Assert.Equal(0, a.CorelApp.ActiveLayer.Shapes.Count)
     End Sub
 End Class

@@ -41,12 +41,12 @@ Public Class HoleOptionsTests
                   Assert.Equal(12.5D, w.txtXDistance2.Value)
                   Assert.Equal(10D, w.txtYDistance2.Value)
                   ' Rulers in centimetres: the labels say so and the millimetres are converted.
-                  a.z.ActiveDocument.Rulers.HUnits = CorelDRAW.cdrUnit.cdrCentimeter
+                  a.CorelApp.ActiveDocument.Rulers.HUnits = CorelDRAW.cdrUnit.cdrCentimeter
                   Raise(w, "OnLoad", EventArgs.Empty)
                   Assert.Equal("cm", w.lblUnits1.Text)
-                  Assert.Equal(CorelDRAW.cdrUnit.cdrCentimeter, a.ab)
+                  Assert.Equal(CorelDRAW.cdrUnit.cdrCentimeter, a.UserUnit)
                   Assert.Equal(1.25D, w.txtXDistance2.Value)
-                  a.z.ActiveDocument.Rulers.HUnits = CorelDRAW.cdrUnit.cdrMillimeter
+                  a.CorelApp.ActiveDocument.Rulers.HUnits = CorelDRAW.cdrUnit.cdrMillimeter
                   Raise(w, "OnLoad", EventArgs.Empty)
               End Sub)
         Assert.Empty(Ui.Messages)

@@ -13,15 +13,15 @@ Public Class LaserToolTests
         Dim w = Ui.Window()
         Ui.NewDrawing()
         Ui.Do(Sub()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
-                  Dim inside = a.z.ActiveLayer.CreateRectangle2(-5, -5, 10, 10)
-                  Dim crossing = a.z.ActiveLayer.CreateRectangle2(48, -2, 12, 4)
-                  Dim corner = a.z.ActiveLayer.CreateRectangle2(42, 42, 6, 6)
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+                  Dim inside = a.CorelApp.ActiveLayer.CreateRectangle2(-5, -5, 10, 10)
+                  Dim crossing = a.CorelApp.ActiveLayer.CreateRectangle2(48, -2, 12, 4)
+                  Dim corner = a.CorelApp.ActiveLayer.CreateRectangle2(42, 42, 6, 6)
                   For Each m In {inside, crossing, corner} : m.Fill.UniformColor.RGBAssign(0, 0, 255) : Next
-                  a.z.ActiveLayer.CreateEllipse2(0, 0, 50).Fill.UniformColor.RGBAssign(255, 0, 0)
+                  a.CorelApp.ActiveLayer.CreateEllipse2(0, 0, 50).Fill.UniformColor.RGBAssign(255, 0, 0)
                   w.SelectUnderTheShapeToolStripMenuItem.PerformClick()
-                  Assert.Equal(3, a.z.ActiveLayer.Shapes.Count)
-                  Assert.Equal({inside, crossing}, a.z.ActiveSelectionRange.Shapes.Cast(Of CorelDRAW.Shape).OrderBy(Function(s) s.CenterX))
+                  Assert.Equal(3, a.CorelApp.ActiveLayer.Shapes.Count)
+                  Assert.Equal({inside, crossing}, a.CorelApp.ActiveSelectionRange.Shapes.Cast(Of CorelDRAW.Shape).OrderBy(Function(s) s.CenterX))
                   Assert.Equal({255, 0, 0}, Rgb(inside))
                   Assert.Equal({255, 0, 0}, Rgb(crossing))
                   Assert.Equal({0, 0, 255}, Rgb(corner))
@@ -35,13 +35,13 @@ Public Class LaserToolTests
         Ui.NewDrawing()
         Ui.Do(Sub() w.SelectUnderTheShapeToolStripMenuItem.PerformClick())
         Ui.Do(Sub()
-                  a.z.ActiveLayer.CreateRectangle2(0, 0, 10, 10)
-                  a.z.ActiveLayer.CreateRectangle2(20, 0, 10, 10)
-                  a.z.ActiveLayer.Shapes.AddToSelection()
+                  a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 10, 10)
+                  a.CorelApp.ActiveLayer.CreateRectangle2(20, 0, 10, 10)
+                  a.CorelApp.ActiveLayer.Shapes.AddToSelection()
                   w.SelectUnderTheShapeToolStripMenuItem.PerformClick()
               End Sub)
         Assert.Equal({"bn-1908636491", "bn-1908637176"}, Ui.Messages)
-        Assert.Equal(2, a.z.ActiveLayer.Shapes.Count)
+        Assert.Equal(2, a.CorelApp.ActiveLayer.Shapes.Count)
     End Sub
 
     <Fact>
@@ -49,10 +49,10 @@ Public Class LaserToolTests
         Dim w = Ui.Window()
         Ui.NewDrawing()
         Ui.Do(Sub()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrCentimeter
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrCentimeter
                   w.SetAllSpeedToolStripMenuItem.PerformClick()
                   w.SetAllSpeedToolStripMenuItem3.PerformClick()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.ab = cdrUnit.cdrMillimeter
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.UserUnit = cdrUnit.cdrMillimeter
                   ' Setting the carve speed saves the carve power too: it must not overwrite the power it reads next.
                   w.setAllSpeedToolStripMenuItem4.PerformClick()
               End Sub)
@@ -68,7 +68,7 @@ Public Class LaserToolTests
         Dim w = Ui.Window()
         Dim settings As New XmlDocument
         Ui.Do(Sub()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.ab = cdrUnit.cdrMillimeter
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.UserUnit = cdrUnit.cdrMillimeter
                   w.LaserspeedTextBox2.Value = 35
                   w.LaserpowerNumericUpDown7.Value = 70
               End Sub)
@@ -87,10 +87,10 @@ Public Class LaserToolTests
         Dim w = Ui.Window()
         Ui.NewDrawing()
         Ui.Do(Sub()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
-                  a.z.ActiveLayer.CreateLineSegment(0, 0, 10, 10)
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+                  a.CorelApp.ActiveLayer.CreateLineSegment(0, 0, 10, 10)
                   Dim clicks = GetType(Document).GetField("Clicks", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                  CType(clicks.GetValue(a.z.ActiveDocument), Queue(Of Double())).Enqueue({5, 5, 0})
+                  CType(clicks.GetValue(a.CorelApp.ActiveDocument), Queue(Of Double())).Enqueue({5, 5, 0})
                   w.GetSubPathSearchSpeedToolStripMenuItem.PerformClick()
               End Sub)
         Assert.Equal(45, CDbl(w.LaserAngleNumericUpDown.Value), 6)

@@ -30,18 +30,18 @@ Public Class MatrixBitmapTests
     Private Shared Sub Drawing(Optional ByVal width As Double = 50, Optional ByVal blueWidth As Double = 0)
         Ui.NewDrawing()
         Ui.Do(Sub()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
-                  a.z.ActiveLayer.CreateEllipse2(150, 25, 2.5).Fill.UniformColor.RGBAssign(0, 0, 0)
-                  Dim red = a.z.ActiveLayer.CreateRectangle2(0, 0, width, 50)
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+                  a.CorelApp.ActiveLayer.CreateEllipse2(150, 25, 2.5).Fill.UniformColor.RGBAssign(0, 0, 0)
+                  Dim red = a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, width, 50)
                   red.Fill.UniformColor.RGBAssign(255, 0, 0)
-                  Dim blue = a.z.ActiveLayer.CreateRectangle2(width, 0, If(blueWidth = 0, width, blueWidth), 50)
+                  Dim blue = a.CorelApp.ActiveLayer.CreateRectangle2(width, 0, If(blueWidth = 0, width, blueWidth), 50)
                   blue.Fill.UniformColor.RGBAssign(0, 0, 255)
                   red.AddToSelection()
               End Sub)
     End Sub
 
     Private Shared Function Dots() As List(Of CorelDRAW.Shape)
-        Return a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Type = cdrShapeType.cdrEllipseShape AndAlso s.CenterX < 140).ToList()
+        Return a.CorelApp.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Type = cdrShapeType.cdrEllipseShape AndAlso s.CenterX < 140).ToList()
     End Function
 
     Private Shared Sub Press(ByVal box As Control, ByVal x As Integer, ByVal y As Integer)
@@ -137,14 +137,14 @@ Public Class MatrixBitmapTests
     Public Sub DarknessSizesFollowTheRulerUnitAndOneColumnFills()
         Drawing()
         ShapePanelTests.Click(150, 25)
-        a.z.ActiveDocument.Rulers.HUnits = cdrUnit.cdrCentimeter
+        a.CorelApp.ActiveDocument.Rulers.HUnits = cdrUnit.cdrCentimeter
         InWindow(Sub(f)
                      f.Button1.PerformClick()
                      f.CheckBox3.Checked = True
                      f.Button3.PerformClick()
                  End Sub)
-        a.z.ActiveDocument.Rulers.HUnits = cdrUnit.cdrMillimeter
-        a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+        a.CorelApp.ActiveDocument.Rulers.HUnits = cdrUnit.cdrMillimeter
+        a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
         ' Blue (red channel 0) at the element's full 5 mm, red at the 1 mm minimum.
         Assert.Equal({1.0, 5.0}, Dots().Select(Function(s) Math.Round(s.SizeWidth, 3)).Distinct().OrderBy(Function(v) v))
         Drawing(2.5)

@@ -6,15 +6,15 @@ Public Class MatrixTests
         Dim w = Ui.Window()
         Ui.NewDrawing()
         Ui.Do(Sub()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.ab = cdrUnit.cdrMillimeter
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.UserUnit = cdrUnit.cdrMillimeter
                   w.cmbShape.SelectedIndex = 0 : w.txtStdL.Text = "5"
                   w.nudRowSpacing.Value = 5 : w.nudColumnSpacing.Value = 5 : w.nudContour.Value = inset
                   w.nudAngle.Value = 0 : w.cboLayout.SelectedIndex = layout
-                  a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 60).Fill.UniformColor.RGBAssign(0, 0, 255)
+                  a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 100, 60).Fill.UniformColor.RGBAssign(0, 0, 255)
                   Assert.Contains(w.MatrixToolStripMenuItem, w.ContextMenuStrip3.Items.Cast(Of ToolStripItem))
                   w.MatrixToolStripMenuItem.PerformClick()
               End Sub)
-        Return a.z.ActiveLayer.Shapes.Cast(Of Shape).Where(Function(s) s.Name.StartsWith("+Rd")).ToList()
+        Return a.CorelApp.ActiveLayer.Shapes.Cast(Of Shape).Where(Function(s) s.Name.StartsWith("+Rd")).ToList()
     End Function
 
     Private Shared Function Rows(ByVal copies As List(Of Shape)) As List(Of Double())
@@ -31,13 +31,13 @@ Public Class MatrixTests
         Assert.Equal({10.0, 20.0, 30.0}, copies.Select(Function(s) Math.Round(s.CenterY, 2)).Distinct().OrderBy(Function(y) y))
         Assert.All(grid, Sub(r) Assert.Equal({10.0, 20, 30, 40, 50, 60, 70, 80, 90}, r))
         Assert.Equal({"bn-1908636330"}, Ui.Messages)
-        Dim all = a.z.ActiveLayer.Shapes.Cast(Of Shape).ToList()
+        Dim all = a.CorelApp.ActiveLayer.Shapes.Cast(Of Shape).ToList()
         Assert.Equal(28, all.Count)
         Assert.Equal(cdrShapeType.cdrCurveShape, all.Last().Type)
         Assert.False(all.Last().Name.StartsWith("+Rd"))
         Dim w = Ui.Window()
         Ui.Do(Sub() w.btnUndoMatrix.PerformClick())
-        Assert.Equal(cdrShapeType.cdrRectangleShape, a.z.ActiveLayer.Shapes.Cast(Of Shape).Single().Type)
+        Assert.Equal(cdrShapeType.cdrRectangleShape, a.CorelApp.ActiveLayer.Shapes.Cast(Of Shape).Single().Type)
         Ui.NewDrawing()
     End Sub
 
@@ -59,7 +59,7 @@ Public Class MatrixTests
         ' The inset area 90 x 50 from (5, 5): columns CInt(8.5) = 8 and rows CInt(4.5) = 4, halved, from 10.
         Assert.Equal(27, copies.Count)
         Assert.All(Rows(copies), Sub(r) Assert.Equal({10.0, 20, 30, 40, 50, 60, 70, 80, 90}, r))
-        Assert.Equal(28, a.z.ActiveLayer.Shapes.Count)
+        Assert.Equal(28, a.CorelApp.ActiveLayer.Shapes.Count)
         Ui.NewDrawing()
     End Sub
 
@@ -69,14 +69,14 @@ Public Class MatrixTests
         Ui.NewDrawing()
         Dim outlined As Shape = Nothing
         Ui.Do(Sub()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.ab = cdrUnit.cdrMillimeter
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.UserUnit = cdrUnit.cdrMillimeter
                   w.nudRowSpacing.Value = 5 : w.nudColumnSpacing.Value = 5 : w.nudContour.Value = 0
                   w.nudAngle.Value = 0 : w.cboLayout.SelectedIndex = 0
                   w.chkCustomLed.Checked = True : w.chkKeepColor.Checked = True
-                  a.z.ActiveLayer.CreateEllipse2(200, 200, 2.5).Fill.UniformColor.RGBAssign(0, 255, 0)
-                  outlined = a.z.ActiveLayer.CreateRectangle2(0, 100, 100, 60)
+                  a.CorelApp.ActiveLayer.CreateEllipse2(200, 200, 2.5).Fill.UniformColor.RGBAssign(0, 255, 0)
+                  outlined = a.CorelApp.ActiveLayer.CreateRectangle2(0, 100, 100, 60)
                   outlined.Outline.Color.RGBAssign(255, 0, 0)
-                  a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 60).Fill.UniformColor.RGBAssign(0, 0, 255)
+                  a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 100, 60).Fill.UniformColor.RGBAssign(0, 0, 255)
                   outlined.AddToSelection()
                   ShapePanelTests.Click(200, 200)
                   w.MatrixToolStripMenuItem.PerformClick()
@@ -84,7 +84,7 @@ Public Class MatrixTests
               End Sub)
         ' The outlined target, walked first, lends its outline colour; the filled one then lends its fill.
         Assert.Equal({255, 0, 0}, {outlined.Outline.Color.RGBRed, outlined.Outline.Color.RGBGreen, outlined.Outline.Color.RGBBlue})
-        Dim copies = a.z.ActiveLayer.Shapes.Cast(Of Shape).Where(Function(s) s.CenterY < 150 AndAlso s.SizeWidth < 10).ToList()
+        Dim copies = a.CorelApp.ActiveLayer.Shapes.Cast(Of Shape).Where(Function(s) s.CenterY < 150 AndAlso s.SizeWidth < 10).ToList()
         Assert.Contains(copies, Function(s) s.CenterY > 100 AndAlso s.Fill.UniformColor.RGBRed = 255)
         Assert.Contains(copies, Function(s) s.CenterY < 60 AndAlso s.Fill.UniformColor.RGBBlue = 255)
         Ui.NewDrawing()
@@ -95,16 +95,16 @@ Public Class MatrixTests
         Dim w = Ui.Window()
         Ui.NewDrawing()
         Ui.Do(Sub() w.MatrixToolStripMenuItem.PerformClick())
-        Assert.Equal(0, a.z.ActiveLayer.Shapes.Count)
+        Assert.Equal(0, a.CorelApp.ActiveLayer.Shapes.Count)
         Ui.Do(Sub()
-                  Dim first = a.z.ActiveLayer.CreateRectangle2(0, 0, 10, 10)
-                  a.z.ActiveLayer.CreateRectangle2(20, 0, 10, 10)
+                  Dim first = a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 10, 10)
+                  a.CorelApp.ActiveLayer.CreateRectangle2(20, 0, 10, 10)
                   first.AddToSelection()
-                  a.z.ActiveSelection.Group()
+                  a.CorelApp.ActiveSelection.Group()
                   w.MatrixToolStripMenuItem.PerformClick()
               End Sub)
         Assert.Equal({"bn-1908636491", "bn-1908636458"}, Ui.Messages)
-        Assert.Equal(1, a.z.ActiveLayer.Shapes.Count)
+        Assert.Equal(1, a.CorelApp.ActiveLayer.Shapes.Count)
         Ui.NewDrawing()
     End Sub
 End Class

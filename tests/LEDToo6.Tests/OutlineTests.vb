@@ -7,14 +7,14 @@ Public Class OutlineTests
         Dim w = Ui.Window()
         Ui.NewDrawing()
         Ui.Do(Sub()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.ab = cdrUnit.cdrMillimeter
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.UserUnit = cdrUnit.cdrMillimeter
                   w.cmbShape.SelectedIndex = 0 : w.txtStdL.Text = "5"
                   w.modClosed.Checked = onOutline : w.modSelPoint.Checked = split : w.modRoute.Checked = keepGuides
                   w.TextBox1.Value = offset : w.TextBox2.Value = spacing : w.TextBox3.Value = 1 : w.SpinButton1.Value = rings
-                  a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 50)
+                  a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 100, 50)
                   w.btnGenerar.PerformClick()
               End Sub)
-        Return a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name.StartsWith("+Rd")).ToList()
+        Return a.CorelApp.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name.StartsWith("+Rd")).ToList()
     End Function
 
     ''' <summary>Distance of the LED's centre from the rectangle inset by d on every side.</summary>
@@ -34,7 +34,7 @@ Public Class OutlineTests
         Assert.All(along, Sub(t) Assert.Equal(0, Math.IEEERemainder(t, 15), 3))
         Assert.InRange(along.Select(Function(t) Math.Round(t Mod 300)).Distinct().Count(), 19, 20)
         Assert.Equal(along.Count, along.Select(Function(t) Math.Round(t Mod 300)).Distinct().Count())
-        Assert.Equal(1, a.z.ActiveLayer.Shapes.Count - leds.Count)
+        Assert.Equal(1, a.CorelApp.ActiveLayer.Shapes.Count - leds.Count)
         Ui.NewDrawing()
     End Sub
 
@@ -46,7 +46,7 @@ Public Class OutlineTests
         Dim second = leds.Where(Function(s) Math.Abs(OffRing(s, 10.5)) < 0.001).Count()
         Assert.Equal(leds.Count, first + second)
         Assert.True(first > second AndAlso second > 0)
-        Dim guides = a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name = "").Select(Function(s) Math.Round(s.SizeWidth, 3))
+        Dim guides = a.CorelApp.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name = "").Select(Function(s) Math.Round(s.SizeWidth, 3))
         Assert.Equal({79.0, 91.0, 100.0}, guides.OrderBy(Function(x) x))
         Ui.NewDrawing()
     End Sub
@@ -66,14 +66,14 @@ Public Class OutlineTests
         Ui.NewDrawing()
         Dim outlined As CorelDRAW.Shape = Nothing
         Ui.Do(Sub()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.ab = cdrUnit.cdrMillimeter
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.UserUnit = cdrUnit.cdrMillimeter
                   w.modClosed.Checked = True : w.modSelPoint.Checked = False : w.modRoute.Checked = False
                   w.TextBox1.Value = 0 : w.TextBox2.Value = 10 : w.TextBox3.Value = 1 : w.SpinButton1.Value = 1
                   w.modFinal.Checked = True : w.modOut.Checked = True
-                  a.z.ActiveLayer.CreateEllipse2(200, 200, 2.5).Fill.UniformColor.RGBAssign(0, 255, 0)
-                  outlined = a.z.ActiveLayer.CreateRectangle2(0, 100, 100, 50)
+                  a.CorelApp.ActiveLayer.CreateEllipse2(200, 200, 2.5).Fill.UniformColor.RGBAssign(0, 255, 0)
+                  outlined = a.CorelApp.ActiveLayer.CreateRectangle2(0, 100, 100, 50)
                   outlined.Outline.Color.RGBAssign(255, 0, 0)
-                  a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 50).Fill.UniformColor.RGBAssign(0, 0, 255)
+                  a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 100, 50).Fill.UniformColor.RGBAssign(0, 0, 255)
                   outlined.AddToSelection()
                   ShapePanelTests.Click(200, 200)
                   w.btnGenerar.PerformClick()
@@ -81,7 +81,7 @@ Public Class OutlineTests
               End Sub)
         ' The outlined path, walked first, lends its outline colour; the filled one then lends its fill.
         Assert.Equal({255, 0, 0}, {outlined.Outline.Color.RGBRed, outlined.Outline.Color.RGBGreen, outlined.Outline.Color.RGBBlue})
-        Dim marks = a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.CenterY < 175 AndAlso s.SizeWidth < 10).ToList()
+        Dim marks = a.CorelApp.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.CenterY < 175 AndAlso s.SizeWidth < 10).ToList()
         Assert.Contains(marks, Function(s) s.CenterY >= 100 AndAlso s.Fill.UniformColor.RGBRed = 255)
         Assert.Contains(marks, Function(s) s.CenterY <= 50 AndAlso s.Fill.UniformColor.RGBBlue = 255)
         Ui.NewDrawing()
@@ -94,14 +94,14 @@ Public Class OutlineTests
         Ui.Do(Sub() w.btnGenerar.PerformClick())
         Assert.Equal({"bn-1908636491"}, Ui.Messages)
         Ui.Do(Sub()
-                  Dim first = a.z.ActiveLayer.CreateRectangle2(0, 0, 10, 10)
-                  a.z.ActiveLayer.CreateRectangle2(20, 0, 10, 10)
+                  Dim first = a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 10, 10)
+                  a.CorelApp.ActiveLayer.CreateRectangle2(20, 0, 10, 10)
                   first.AddToSelection()
-                  a.z.ActiveSelection.Group()
+                  a.CorelApp.ActiveSelection.Group()
                   w.btnGenerar.PerformClick()
               End Sub)
         Assert.Equal({"bn-1908636491", "bn-1908636458"}, Ui.Messages)
-        Assert.Equal(1, a.z.ActiveLayer.Shapes.Count)
+        Assert.Equal(1, a.CorelApp.ActiveLayer.Shapes.Count)
         Ui.NewDrawing()
     End Sub
 
@@ -110,8 +110,8 @@ Public Class OutlineTests
         Dim w = Ui.Window()
         Lay(True, 0, 1)
         Ui.Do(Sub() w.btnCancelar.PerformClick())
-        Assert.Equal(1, a.z.ActiveLayer.Shapes.Count)
-        Assert.Equal(cdrShapeType.cdrRectangleShape, a.z.ActiveLayer.Shapes(1).Type)
+        Assert.Equal(1, a.CorelApp.ActiveLayer.Shapes.Count)
+        Assert.Equal(cdrShapeType.cdrRectangleShape, a.CorelApp.ActiveLayer.Shapes(1).Type)
         Ui.NewDrawing()
     End Sub
 End Class

@@ -2,7 +2,7 @@ Imports CorelDRAW
 
 Public Class PathSpacingTests
     Private Shared Function Modules(ByVal xs As Double(), ByVal width As Double) As List(Of CorelDRAW.Shape)
-        Return xs.Select(Function(x) a.z.ActiveLayer.CreateRectangle2(x - width / 2, -2, width, 4)).ToList()
+        Return xs.Select(Function(x) a.CorelApp.ActiveLayer.CreateRectangle2(x - width / 2, -2, width, 4)).ToList()
     End Function
 
     ''' <summary>The drawing as the stand-in wrote it back after the last command group.</summary>
@@ -20,7 +20,7 @@ Public Class PathSpacingTests
     End Function
 
     Private Shared Function Ugl() As CorelDRAW.SubPath
-        Return a.z.ActivePage.FindShapes(Name:="ugl").Cast(Of CorelDRAW.Shape).Single().Curve.SubPaths(1)
+        Return a.CorelApp.ActivePage.FindShapes(Name:="ugl").Cast(Of CorelDRAW.Shape).Single().Curve.SubPaths(1)
     End Function
 
     ''' <summary>The user's node selection, which the drawing file carries (selected="1" on a node).</summary>
@@ -36,14 +36,14 @@ Public Class PathSpacingTests
         Dim w = Ui.Window()
         Ui.NewDrawing()
         Ui.Do(Sub()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
                   Dim m = Modules({45, 45, 10, 30}, 10)
                   ' The first module is one curve of two subpaths, both crossing the line: counted once.
                   Dim pair As New CorelDRAW.ShapeRange
                   pair.Add(m(0)) : pair.Add(m(1)) : pair.CreateSelection()
-                  m(0) = a.z.ActiveSelection.Combine() : m.RemoveAt(1)
+                  m(0) = a.CorelApp.ActiveSelection.Combine() : m.RemoveAt(1)
                   m(2).Rotate(30)
-                  a.z.ActiveLayer.CreateLineSegment(0, 0, 100, 0)
+                  a.CorelApp.ActiveLayer.CreateLineSegment(0, 0, 100, 0)
                   w.EqualSpacingAlongTheCurveToolStripMenuItem.PerformClick()
                   ' Open: first and last on the ends, 40 between the 10 wide modules.
                   Assert.Equal({100.0, 0.0, 50.0}, m.Select(Function(s) Math.Round(s.CenterX, 3)))
@@ -53,7 +53,7 @@ Public Class PathSpacingTests
         Ui.NewDrawing()
         Ui.Do(Sub()
                   Dim m = Modules({10, 25, 40, 55, 70}, 6)
-                  a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 50)
+                  a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 100, 50)
                   w.EqualSpacingAlongTheCurveToolStripMenuItem.PerformClick()
                   ' Closed, 300 long: five gaps of (300 - 30) / 5, centres 60 apart from the start node.
                   Assert.Equal({"0,0", "60,0", "100,20", "70,50", "10,50"}, m.Select(Function(s) Math.Round(s.CenterX, 3) & "," & Math.Round(s.CenterY, 3)))
@@ -66,7 +66,7 @@ Public Class PathSpacingTests
                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
                   Try
                       Dim m = Modules({20, 33, 70}, 10.5)
-                      a.z.ActiveLayer.CreateLineSegment(0, 0, 100, 0)
+                      a.CorelApp.ActiveLayer.CreateLineSegment(0, 0, 100, 0)
                       w.EqualSpacingAlongTheCurveToolStripMenuItem.PerformClick()
                       Assert.Equal({0.0, 50.0, 100.0}, m.Select(Function(s) Math.Round(s.CenterX, 3)))
                   Finally
@@ -106,7 +106,7 @@ Public Class PathSpacingTests
         Dim file = IO.Path.Combine(Ui.Folder, "LED_setings.xml"), kept = IO.File.ReadAllText(file)
         Try
             Ui.Do(Sub()
-                      a.z.ActiveDocument.Rulers.HUnits = cdrUnit.cdrInch
+                      a.CorelApp.ActiveDocument.Rulers.HUnits = cdrUnit.cdrInch
                       Dim f = Net()
                       Assert.Equal(0.394D, f.NumericUpDown1.Value)
                       f.NumericUpDown1.Value = 1 : f.CheckBox2.Checked = True
@@ -121,8 +121,8 @@ Public Class PathSpacingTests
         Finally
             IO.File.WriteAllText(file, kept)
             Ui.Do(Sub()
-                      a.z.ActiveDocument.Rulers.HUnits = cdrUnit.cdrMillimeter
-                      a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.ab = cdrUnit.cdrMillimeter
+                      a.CorelApp.ActiveDocument.Rulers.HUnits = cdrUnit.cdrMillimeter
+                      a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter : a.UserUnit = cdrUnit.cdrMillimeter
                   End Sub)
         End Try
     End Sub
@@ -133,9 +133,9 @@ Public Class PathSpacingTests
         Ui.NewDrawing()
         Ui.Do(Sub()
                   Dim f = Net()
-                  Dim r = a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 50)
+                  Dim r = a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 100, 50)
                   f.Button1.PerformClick()
-                  Dim track = a.z.ActiveShape
+                  Dim track = a.CorelApp.ActiveShape
                   Assert.Equal("дорожка", track.Name)
                   Assert.Equal({"Контур", "True"}, {r.Name, r.Locked.ToString()})
                   Assert.Equal({90.0, 40.0}, {Math.Round(track.SizeWidth, 3), Math.Round(track.SizeHeight, 3)})
@@ -143,7 +143,7 @@ Public Class PathSpacingTests
                   Assert.Equal({"255,255,255", "50"}, {e.GetAttribute("fill"), e.GetAttribute("transparency")})
                   Assert.StartsWith("255,0,0;", e.GetAttribute("outline"))
                   f.Button6.PerformClick()
-                  Dim left = a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Single()
+                  Dim left = a.CorelApp.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Single()
                   Assert.Equal({"", "False"}, {left.Name, left.Locked.ToString()})
                   f.Close()
               End Sub)
@@ -155,10 +155,10 @@ Public Class PathSpacingTests
         Ui.NewDrawing()
         Ui.Do(Sub()
                   Dim f = Net()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
-                  a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 50)
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+                  a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 100, 50)
                   f.Button5.PerformClick()
-                  Dim strip = a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Type = cdrShapeType.cdrRectangleShape AndAlso s.SizeHeight = 20)
+                  Dim strip = a.CorelApp.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Type = cdrShapeType.cdrRectangleShape AndAlso s.SizeHeight = 20)
                   Assert.Equal(300, strip.Single().SizeWidth, 3)
                   Assert.Equal({"0 мм.", "100 мм.", "150 мм.", "250 мм.", "300 мм."}, Saved("/drawing/text").Select(Function(t) t.InnerText).Where(Function(t) t.EndsWith(" мм.") AndAlso IsNumeric(t.Split(" "c)(0))).OrderBy(Function(t) Val(t)))
                   f.Close()
@@ -171,8 +171,8 @@ Public Class PathSpacingTests
         Ui.NewDrawing()
         Ui.Do(Sub()
                   Dim f = Net()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
-                  Dim r = a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 50)
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+                  Dim r = a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 100, 50)
                   f.Button3.PerformClick()
                   Assert.Equal({0.0, 100.0}, {Ugl().StartNode.PositionX, Ugl().EndNode.PositionX})
                   SelectNode(r.Curve.Nodes(3))
@@ -187,12 +187,12 @@ Public Class PathSpacingTests
 
     ''' <summary>The L path (0,300)-(100,300)-(100,400): a square opened at its first corner and cut at its third.</summary>
     Private Shared Function LPath() As CorelDRAW.Shape
-        Dim l = a.z.ActiveLayer.CreateRectangle2(0, 300, 100, 100)
+        Dim l = a.CorelApp.ActiveLayer.CreateRectangle2(0, 300, 100, 100)
         l.ConvertToCurves()
         l.Curve.Nodes(1).BreakApart()
         l.Curve.Nodes(3).BreakApart()
         l.BreakApart()
-        a.z.ActiveSelection.Shapes(2).Delete()
+        a.CorelApp.ActiveSelection.Shapes(2).Delete()
         Return l
     End Function
 
@@ -206,7 +206,7 @@ Public Class PathSpacingTests
         Ui.NewDrawing()
         Ui.Do(Sub()
                   Dim l = LPath()
-                  Dim m = {20, 30, 60}.Select(Function(x) a.z.ActiveLayer.CreateRectangle2(x - 5, 298, 10, 4)).ToList()
+                  Dim m = {20, 30, 60}.Select(Function(x) a.CorelApp.ActiveLayer.CreateRectangle2(x - 5, 298, 10, 4)).ToList()
                   ShapePanelTests.Click(50, 300)
                   w.EqualSpacingAlongASingleSegmentToolStripMenuItem.PerformClick()
                   Assert.Equal({"0,300", "50,300", "100,300"}, Centres(m))
@@ -215,8 +215,8 @@ Public Class PathSpacingTests
         Ui.NewDrawing()
         Ui.Do(Sub()
                   Dim l = LPath()
-                  Dim m = {20, 30, 60}.Select(Function(x) a.z.ActiveLayer.CreateRectangle2(x - 5, 298, 10, 4)).ToList()
-                  m.AddRange({330, 360}.Select(Function(y) a.z.ActiveLayer.CreateRectangle2(95, y - 2, 10, 4)))
+                  Dim m = {20, 30, 60}.Select(Function(x) a.CorelApp.ActiveLayer.CreateRectangle2(x - 5, 298, 10, 4)).ToList()
+                  m.AddRange({330, 360}.Select(Function(y) a.CorelApp.ActiveLayer.CreateRectangle2(95, y - 2, 10, 4)))
                   m(3).Rotate(90) : m(4).Rotate(90)
                   l.CreateSelection()
                   w.EqualSpacingAlongEachSegmentsToolStripMenuItem.PerformClick()
@@ -227,8 +227,8 @@ Public Class PathSpacingTests
         Ui.NewDrawing()
         Ui.Do(Sub()
                   ' A click inside an outline-less shape, off its edge, leaves it without an outline.
-                  Dim r = a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 50)
-                  r.ConvertToCurves() : r.Fill.ApplyUniformFill(a.z.CreateRGBColor(0, 0, 255)) : r.Outline.Type = cdrOutlineType.cdrNoOutline
+                  Dim r = a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 100, 50)
+                  r.ConvertToCurves() : r.Fill.ApplyUniformFill(a.CorelApp.CreateRGBColor(0, 0, 255)) : r.Outline.Type = cdrOutlineType.cdrNoOutline
                   ShapePanelTests.Click(50, 25)
                   w.EqualSpacingAlongASingleSegmentToolStripMenuItem.PerformClick()
                   Assert.Equal(cdrOutlineType.cdrNoOutline, r.Outline.Type)

@@ -5,19 +5,19 @@ Imports CorelDRAW
 Public Class ShapePanelTests
     ''' <summary>Queues a click (mm) for GetUserClick, as a drawing file's clicks element does.</summary>
     Friend Shared Sub Click(ByVal x As Double, ByVal y As Double)
-        Dim doc = a.z.ActiveDocument
+        Dim doc = a.CorelApp.ActiveDocument
         Dim q = CType(doc.GetType().GetField("Clicks", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(doc), Queue(Of Double()))
         q.Enqueue({x, y, 0})
     End Sub
 
     Private Shared Function Rect(ByVal x As Double, ByVal y As Double, ByVal w As Double, ByVal h As Double, ByVal name As String) As CorelDRAW.Shape
-        Dim s = a.z.ActiveLayer.CreateRectangle2(x, y, w, h)
+        Dim s = a.CorelApp.ActiveLayer.CreateRectangle2(x, y, w, h)
         s.Name = name
         Return s
     End Function
 
     Private Shared Function Selected() As String()
-        Return a.z.ActiveSelectionRange.Cast(Of CorelDRAW.Shape).Select(Function(s) s.Name).OrderBy(Function(n) n).ToArray()
+        Return a.CorelApp.ActiveSelectionRange.Cast(Of CorelDRAW.Shape).Select(Function(s) s.Name).OrderBy(Function(n) n).ToArray()
     End Function
 
     <Fact>
@@ -26,14 +26,14 @@ Public Class ShapePanelTests
         Ui.NewDrawing()
         Ui.Do(Sub()
                   w.SameNameToolStripMenuItem.PerformClick()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
                   Dim all As New ShapeRange
                   all.Add(Rect(0, 0, 10, 10, "led")) : all.Add(Rect(20, 0, 10, 10, "led"))
                   all.Add(Rect(40, 0, 10, 10, "other")) : all.Add(Rect(60, 0, 20, 10, "led"))
                   all.CreateSelection()
                   Click(0, 5)
                   w.SameNameToolStripMenuItem.PerformClick()
-                  Assert.Equal(3, a.z.ActiveSelectionRange.Count)
+                  Assert.Equal(3, a.CorelApp.ActiveSelectionRange.Count)
                   Assert.Equal({"led", "led", "led"}, Selected())
                   all.CreateSelection()
                   Click(0, 5)
@@ -50,7 +50,7 @@ Public Class ShapePanelTests
         Ui.NewDrawing()
         Ui.Do(Sub()
                   w.MakeHorizontalSpacingEqualToolStripMenuItem.PerformClick()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
                   Dim all As New ShapeRange
                   all.Add(Rect(0, 0, 10, 10, "a")) : all.Add(Rect(10, 5, 10, 10, "b")) : all.Add(Rect(50, 0, 20, 10, "c"))
                   all.CreateSelection()
@@ -67,18 +67,18 @@ Public Class ShapePanelTests
         Dim w = Ui.Window()
         Ui.NewDrawing()
         Ui.Do(Sub()
-                  a.z.ActiveDocument.Unit = cdrUnit.cdrMillimeter
-                  Dim kept = a.z.ActiveDocument.ReferencePoint
-                  a.z.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrCenter
+                  a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
+                  Dim kept = a.CorelApp.ActiveDocument.ReferencePoint
+                  a.CorelApp.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrCenter
                   Dim m1 = Rect(10, 10, 2, 2, "splice of no M1")
                   Dim m2 = Rect(30, 20, 2, 2, "splice of no M2")
                   m2.Rotate(30)
                   Dim t = Rect(100, 100, 4, 4, "module of no TPL")
                   m1.CreateSelection() : m2.AddToSelection() : t.AddToSelection()
                   w.btnSpliceID.PerformClick()
-                  Dim copies = a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name <> "module of no TPL").OrderBy(Function(s) s.Name).ToList()
+                  Dim copies = a.CorelApp.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name <> "module of no TPL").OrderBy(Function(s) s.Name).ToList()
                   Assert.Equal({"module of no M1", "module of no M2"}, copies.Select(Function(s) s.Name))
-                  a.z.ActiveDocument.ReferencePoint = kept
+                  a.CorelApp.ActiveDocument.ReferencePoint = kept
                   Assert.Equal(11, copies(0).CenterX, 6) : Assert.Equal(11, copies(0).CenterY, 6)
                   Assert.Equal(4, copies(0).SizeWidth, 6)
                   Assert.Equal(31, copies(1).CenterX, 6) : Assert.Equal(30, copies(1).RotationAngle, 6)
@@ -90,11 +90,11 @@ Public Class ShapePanelTests
     <Fact>
     Public Sub PanelValueIsSavedInMillimetres()
         Dim w = Ui.Window()
-        Dim unit = a.ab
+        Dim unit = a.UserUnit
         Ui.Do(Sub()
-                  a.ab = cdrUnit.cdrCentimeter
+                  a.UserUnit = cdrUnit.cdrCentimeter
                   w.nud1(1).Value = 2.5D
-                  a.ab = unit
+                  a.UserUnit = unit
               End Sub)
         Dim saved As New XmlDocument
         saved.Load(Path.Combine(Ui.Folder, "CorelDRAW", "LEDTool.xml"))

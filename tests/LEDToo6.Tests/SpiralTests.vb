@@ -2,7 +2,7 @@ Imports CorelDRAW
 
 Public Class SpiralTests
     Private Shared Function Modules() As List(Of CorelDRAW.Shape)
-        Return a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name.StartsWith("+Rd")).ToList()
+        Return a.CorelApp.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).Where(Function(s) s.Name.StartsWith("+Rd")).ToList()
     End Function
 
     <Fact>
@@ -13,7 +13,7 @@ Public Class SpiralTests
                   w.cmbShape.SelectedIndex = 0 : w.txtStdL.Text = "3"
                   w.chkUseRotationCenter.Checked = True : w.chkSkipSource.Checked = True
                   w.nudLedSize.Value = 2 : w.nudSpacing.Value = 1
-                  a.z.ActiveLayer.CreateRectangle2(0, 0, 100, 100)
+                  a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 100, 100)
                   w.SpiralStyleToolStripMenuItem.PerformClick()
               End Sub)
         ' Turns 4 apart over a 100 x 100 square, modules 5 apart along them: hundreds of modules,
@@ -24,11 +24,11 @@ Public Class SpiralTests
                                Assert.InRange(s.CenterX, 0, 100)
                                Assert.InRange(s.CenterY, 0, 100)
                            End Sub)
-        Assert.Equal(placed.Count + 1, a.z.ActiveLayer.Shapes.Count)
+        Assert.Equal(placed.Count + 1, a.CorelApp.ActiveLayer.Shapes.Count)
         Assert.Empty(Ui.Messages)
         Ui.Do(Sub() w.Undo.PerformClick())
-        Assert.Equal(1, a.z.ActiveLayer.Shapes.Count)
-        Assert.Equal(100, a.z.ActiveLayer.Shapes(1).SizeWidth, 3)
+        Assert.Equal(1, a.CorelApp.ActiveLayer.Shapes.Count)
+        Assert.Equal(100, a.CorelApp.ActiveLayer.Shapes(1).SizeWidth, 3)
         Ui.Do(Sub()
                   w.chkUseRotationCenter.Checked = False : w.chkSkipSource.Checked = False
               End Sub)
@@ -43,13 +43,13 @@ Public Class SpiralTests
                   w.cmbShape.SelectedIndex = 0 : w.txtStdL.Text = "3"
                   w.chkSkipSource.Checked = True
                   w.nudLedSize.Value = 2 : w.nudSpacing.Value = 1
-                  a.z.ActiveLayer.CreateRectangle2(10, 10, 20, 20)
+                  a.CorelApp.ActiveLayer.CreateRectangle2(10, 10, 20, 20)
                   w.SpiralStyleToolStripMenuItem.PerformClick()
                   w.chkSkipSource.Checked = False
               End Sub)
         ' No click is queued, so the wait for the spiral's centre answers cancelled.
         Assert.Empty(Modules())
-        Assert.Equal(1, a.z.ActiveLayer.Shapes.Count)
+        Assert.Equal(1, a.CorelApp.ActiveLayer.Shapes.Count)
         Ui.NewDrawing()
     End Sub
 
@@ -59,15 +59,15 @@ Public Class SpiralTests
         Ui.NewDrawing()
         Ui.Do(Sub()
                   For Each x In {4, 6, 8}
-                      Dim r = a.z.ActiveLayer.CreateRectangle2(x * 10, 0, x, 2)
+                      Dim r = a.CorelApp.ActiveLayer.CreateRectangle2(x * 10, 0, x, 2)
                       r.ConvertToCurves()
                       r.Name = "m" & x
                       r.Fill.UniformColor.RGBAssign(If(x = 8, 255, 200), 255, 255)
                   Next
-                  a.z.ActiveLayer.Shapes.CreateSelection()
+                  a.CorelApp.ActiveLayer.Shapes.CreateSelection()
                   Ui.Window().ConvertEllipses.PerformClick()
               End Sub)
-        Dim shapes = a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).OrderBy(Function(s) s.CenterX).ToList()
+        Dim shapes = a.CorelApp.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).OrderBy(Function(s) s.CenterX).ToList()
         Assert.Equal({"m4", "m6", "m8"}, shapes.Select(Function(s) s.Name))
         For i = 0 To 2
             Dim s = shapes(i), x = 4 + 2 * i
@@ -111,7 +111,7 @@ Public Class SpiralTests
         Dim file = IO.Path.Combine(Ui.Folder, "CorelDRAW", "LEDTool.xml"), kept = IO.File.ReadAllText(file)
         Try
             Ui.Do(Sub()
-                      a.ab = cdrUnit.cdrInch
+                      a.UserUnit = cdrUnit.cdrInch
                       w.nudLedSize.Value = 1 : w.nudSpacing.Value = 0.5D
                       w.SaveSettings.PerformClick()
                       w.nudLedSize.Value = 0 : w.nudSpacing.Value = 0
@@ -124,7 +124,7 @@ Public Class SpiralTests
         Finally
             IO.File.WriteAllText(file, kept)
             Ui.Do(Sub()
-                      a.ab = cdrUnit.cdrMillimeter
+                      a.UserUnit = cdrUnit.cdrMillimeter
                       w.LoadSettings.PerformClick()
                   End Sub)
         End Try
@@ -137,13 +137,13 @@ Public Class SpiralTests
         Ui.Do(Sub()
                   w.SpiralStyleToolStripMenuItem.PerformClick()
                   w.ConvertEllipses.PerformClick()
-                  a.z.ActiveLayer.CreateRectangle2(0, 0, 10, 10)
-                  a.z.ActiveLayer.CreateRectangle2(20, 0, 10, 10)
-                  a.z.ActiveLayer.Shapes.CreateSelection()
+                  a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 10, 10)
+                  a.CorelApp.ActiveLayer.CreateRectangle2(20, 0, 10, 10)
+                  a.CorelApp.ActiveLayer.Shapes.CreateSelection()
                   w.SpiralStyleToolStripMenuItem.PerformClick()
               End Sub)
         Assert.Equal({"bn-1908636761", "bn-1908627258", "bn-1908637176"}, Ui.Messages)
-        Assert.Equal(2, a.z.ActiveLayer.Shapes.Count)
+        Assert.Equal(2, a.CorelApp.ActiveLayer.Shapes.Count)
         Ui.NewDrawing()
     End Sub
 End Class

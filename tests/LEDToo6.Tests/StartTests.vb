@@ -11,8 +11,8 @@ Public Class StartTests
         Dim w = Ui.Window()
         Ui.Do(Sub()
                   Assert.True(w.Visible)
-                  Assert.Same(a.z, c_App)
-                  Assert.NotNull(a.z.ActiveDocument)
+                  Assert.Same(a.CorelApp, c_App)
+                  Assert.NotNull(a.CorelApp.ActiveDocument)
               End Sub)
     End Sub
 

@@ -48,9 +48,9 @@ Public Module Ui
     Public Function Window() As frmMain
         Messages.Clear()
         [Do](Sub()
-                 a.z.ActiveDocument.Rulers.HUnits = CorelDRAW.cdrUnit.cdrMillimeter
-                 a.z.ActiveDocument.Unit = CorelDRAW.cdrUnit.cdrMillimeter
-                 a.ab = CorelDRAW.cdrUnit.cdrMillimeter
+                 a.CorelApp.ActiveDocument.Rulers.HUnits = CorelDRAW.cdrUnit.cdrMillimeter
+                 a.CorelApp.ActiveDocument.Unit = CorelDRAW.cdrUnit.cdrMillimeter
+                 a.UserUnit = CorelDRAW.cdrUnit.cdrMillimeter
                  If main Is Nothing OrElse main.IsDisposed Then
                      main = New frmMain()
                      main.Show()
@@ -91,7 +91,7 @@ Public Module Ui
     ''' <summary>Empties the drawing and the selection, and the messages kept so far.</summary>
     Public Sub NewDrawing()
         [Do](Sub()
-                 For Each s As CorelDRAW.Shape In a.z.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).ToList()
+                 For Each s As CorelDRAW.Shape In a.CorelApp.ActiveLayer.Shapes.Cast(Of CorelDRAW.Shape).ToList()
                      s.Delete()
                  Next
              End Sub)
