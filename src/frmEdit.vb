@@ -325,7 +325,7 @@ Public Class frmEdit
     End Sub
 
     ''' <summary>
-    ''' Every key typed in any column passes through _KpNum.
+    ''' Every key typed in any column passes through Rakam.
     ''' </summary>
     Private Sub txtCell_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         If DataGridView1.CurrentCell.ColumnIndex >= 0 Then

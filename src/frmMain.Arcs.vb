@@ -67,13 +67,13 @@ Partial Public Class frmMain
                 centerX = baseShape.RotationCenterX
                 centerY = baseShape.RotationCenterY
             End If
-            maxRadius = ph(centerX, centerY, boxX, boxY, boxWidth, boxHeight)
+            maxRadius = Lange(centerX, centerY, boxX, boxY, boxWidth, boxHeight)
 
             pathRange = New ShapeRange
             fillColor = New CorelDRAW.Color
             isFountain = False
             If Not db.Checked Then
-                pi()
+                MakeModuleTemplate()
                 dataShape = a.CorelApp.ActiveShape
             Else
                 MsgBox(h.bn(-1908636392), MsgBoxStyle.OkOnly)
@@ -157,9 +157,9 @@ Partial Public Class frmMain
                     ' along each smooth run separately. The copy is deleted after use.
                     For Each path In pathShape.Curve.SubPaths
 
-                        ' ot is set here when any subpath is closed and is never cleared in
+                        ' closedSubpathMet is set here when any subpath is closed and is never cleared in
                         ' this method.
-                        If path.Closed Then ot = True
+                        If path.Closed Then closedSubpathMet = True
                         cuspNodes = New NodeRange
                         subCurve = path.GetCopy()
                         tempCurve = a.CorelApp.ActiveLayer.CreateCurve(subCurve)
@@ -182,7 +182,7 @@ Partial Public Class frmMain
                                 End If
                             End If
                         End If
-                        ph(tempCurve, spacing, dataWidth, dataShape)
+                        PlaceModulesAlongPath(tempCurve, spacing, dataWidth, dataShape)
                         tempCurve.Delete()
                     Next
                 Else
@@ -196,7 +196,7 @@ Partial Public Class frmMain
                             End If
                         End If
                     End If
-                    ph(pathShape, spacing, dataWidth, dataShape)
+                    PlaceModulesAlongPath(pathShape, spacing, dataWidth, dataShape)
                 End If
             Next
             ' Unless be is checked, the guide arcs are removed once the modules are placed.
@@ -246,7 +246,7 @@ StopError:
                     a.CorelApp.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrCenter
                     Me.Cursor = Cursors.WaitCursor
                     showProg(found.Shapes.Count, h.bn(-1908636537))
-                    ov.Value = 0
+                    progressIndicator.Value = 0
                     Dim hits As ShapeRange = New ShapeRange
                     Dim crossings As CrossPoints
                     Dim candidate As Shape
@@ -282,7 +282,7 @@ StopError:
                         End If
                         ' The bar is set before the counter is incremented, so it ends at one
                         ' less than the shape count.
-                        ov.Value = counter
+                        progressIndicator.Value = counter
                         counter = counter + 1
                     Next
                     found.RemoveFromSelection()
@@ -320,17 +320,11 @@ StopError:
             a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
             ' ToUnits converts from the unit a.UserUnit into the document unit, millimetres here, so
             ' the file always holds millimetres; for example 0.5 in becomes 12.7.
-            om.DocumentElement.Item(h.bn(-1908636647)).InnerText = ToStoredNumber(CStr(a.CorelApp.ActiveDocument.ToUnits(System.Convert.ToDouble(cw.Value), a.UserUnit)))
-            om.DocumentElement.Item(h.bn(-1908636661)).InnerText = ToStoredNumber(CStr(a.CorelApp.ActiveDocument.ToUnits(System.Convert.ToDouble(cz.Value), a.UserUnit)))
-            om.Save(oo)
+            settingsXml.DocumentElement.Item(h.bn(-1908636647)).InnerText = ToStoredNumber(CStr(a.CorelApp.ActiveDocument.ToUnits(System.Convert.ToDouble(cw.Value), a.UserUnit)))
+            settingsXml.DocumentElement.Item(h.bn(-1908636661)).InnerText = ToStoredNumber(CStr(a.CorelApp.ActiveDocument.ToUnits(System.Convert.ToDouble(cz.Value), a.UserUnit)))
+            settingsXml.Save(settingsPath)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
     End Sub
-
-    ''' <summary>The name the arcs fill uses for Lange.</summary>
-    Private Function ph(ByVal cx As Double, ByVal cy As Double, ByVal x As Double, ByVal y As Double, ByVal w As Double, ByVal h As Double) As Double
-        Return Lange(cx, cy, x, y, w, h)
-    End Function
-
 End Class

@@ -7,8 +7,8 @@ Partial Public Class frmMain
     Dim blendRunning As Boolean
     ''' <summary>
     ''' Fills the single selected outline with blend-generated guide lines, keeps the pieces cut by
-    ''' the outline, and passes each piece with the chosen module shape to run8. Every exit goes
-    ''' through Sprung1, so Stopped always runs.
+    ''' the outline, and passes each piece with the chosen module shape to PlaceModulesAlongPath.
+    ''' Every exit goes through Sprung1, so Stopped always runs.
     ''' </summary>
     Private Sub MakeTranstion(ByVal sender As Object, ByVal e As System.EventArgs) Handles BlendFillToolStripMenuItem.Click
         Dim shiftState As Long
@@ -183,10 +183,10 @@ Partial Public Class frmMain
             Dim mWidth As Double
             Dim mHeight As Double
             Dim isFountain As Boolean
-            ' Without rbSel, Multi builds the module and it becomes the active shape. Otherwise
+            ' Without rbSel, MakeModuleTemplate builds the module and it becomes the active shape. Otherwise
             ' the user clicks a shape on the page.
             If Not rbSel.Checked Then
-                Multi()
+                MakeModuleTemplate()
                 selectedShape = corelApp.ActiveShape
             Else
                 MsgBox(strings.messText(34), MsgBoxStyle.SystemModal Or MsgBoxStyle.Information)
@@ -243,9 +243,9 @@ Partial Public Class frmMain
                                 selectedShape.Fill.Fountain.StartColor.RGBAssign(mColor.RGBRed, mColor.RGBGreen, mColor.RGBBlue)
                             End If
                         End If
-                        ' A two-node curve gets a middle node before run8.
+                        ' A two-node curve gets a middle node before PlaceModulesAlongPath.
                         If shape.Curve.Nodes.Count = 2 Then shape.Curve.SubPaths(1).AddNodeAt(0.5, CorelDRAW.cdrSegmentOffsetType.cdrAbsoluteSegmentOffset)
-                        run8(shape, moduleSpacing, moduleWidth, selectedShape)
+                        PlaceModulesAlongPath(shape, moduleSpacing, moduleWidth, selectedShape)
                         ' The temporary copy is removed after placement.
                         shape.Delete()
                     Next
@@ -261,7 +261,7 @@ Partial Public Class frmMain
 
 
                     If theshape2.Curve.Nodes.Count = 2 Then theshape2.Curve.SubPaths(1).AddNodeAt(0.5, CorelDRAW.cdrSegmentOffsetType.cdrAbsoluteSegmentOffset)
-                    run8(theshape2, moduleSpacing, moduleWidth, selectedShape)
+                    PlaceModulesAlongPath(theshape2, moduleSpacing, moduleWidth, selectedShape)
                 End If
             Next
         End If
@@ -334,16 +334,6 @@ Err1:
         Next
         Lange = L(3)
     End Function
-
-    ''' <summary>The names the blend fill uses for the module template and for laying modules along a path.</summary>
-    Private Sub Multi()
-        pi()
-    End Sub
-
-    Private Sub run8(ByVal path As CorelDRAW.Shape, ByVal spacing As Double, ByVal width As Double, ByVal element As CorelDRAW.Shape)
-        InstatiantiateObjectsAlongPath(path, spacing, width, element)
-    End Sub
-
 
     ''' <summary>The hidden-string table the blend fill reads: each number gives its own key.</summary>
     Private NotInheritable Class strings

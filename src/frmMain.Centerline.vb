@@ -149,7 +149,7 @@ Partial Public Class frmMain
 
             shRangeInner = a.CorelApp.ActiveShape
             If chkOuterSolid.Checked = False Then
-                Call pi()
+                Call MakeModuleTemplate()
 
                 shRangeGroup = a.CorelApp.ActiveShape
             Else
@@ -212,7 +212,7 @@ Partial Public Class frmMain
                 End If
 
 
-                ph(shRangeInner, dblGastChordOffset, dblShapeWidth, shRangeGroup)
+                PlaceModulesAlongPath(shRangeInner, dblGastChordOffset, dblShapeWidth, shRangeGroup)
 
             End If
 
@@ -221,9 +221,9 @@ Partial Public Class frmMain
                 Dim sbpGet As SubPath
                 For Each sbpGet In shRangeInner.Curve.SubPaths
                     If sbpGet.Closed = True Then
-                        ' ot stays True from the first closed subpath until it is reset after the
+                        ' closedSubpathMet stays True from the first closed subpath until it is reset after the
                         ' loop.
-                        ot = True
+                        closedSubpathMet = True
                     End If
                     Dim ndRngBigLetter As NodeRange
                     ndRngBigLetter = New NodeRange
@@ -255,7 +255,7 @@ Partial Public Class frmMain
                         End If
                     End If
 
-                    ph(shRngCopy, dblGastChordOffset, dblShapeWidth, shRangeGroup)
+                    PlaceModulesAlongPath(shRngCopy, dblGastChordOffset, dblShapeWidth, shRangeGroup)
                     shRngCopy.Delete()
 
                 Next sbpGet
@@ -272,7 +272,7 @@ Partial Public Class frmMain
                 shRangeInner.Delete()
             End If
 
-            ot = False
+            closedSubpathMet = False
 
         End If
 

@@ -443,7 +443,7 @@ eho:
 #End Region
 
     ''' <summary>The name the outline, centre-line and arc tools use for InstatiantiateObjectsAlongPath.</summary>
-    Private Sub ph(ByVal path As CorelDRAW.Shape, ByVal spacing As Double, ByVal width As Double, ByVal element As CorelDRAW.Shape)
+    Private Sub PlaceModulesAlongPath(ByVal path As CorelDRAW.Shape, ByVal spacing As Double, ByVal width As Double, ByVal element As CorelDRAW.Shape)
         InstatiantiateObjectsAlongPath(path, spacing, width, element)
     End Sub
 

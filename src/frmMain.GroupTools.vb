@@ -30,7 +30,7 @@ Partial Public Class frmMain
             Me.Cursor = Cursors.WaitCursor
             ' The progress maximum is the number of groups, not the number of selected shapes.
             showProg(oTestRange.Shapes.Count, SR.SR_D0230_Prog_Clean)
-            Me.ov.Value = 0
+            Me.progressIndicator.Value = 0
 
             oTestRange.CreateSelection()
             Dim testIndex As Integer = 0, removeIndex As Integer = 0
@@ -108,7 +108,7 @@ Partial Public Class frmMain
                         Next
                     End If
                 End If
-                Me.ov.Value = testIndex
+                Me.progressIndicator.Value = testIndex
                 testIndex += 1
 ContinueLoop0:
                 ' Runs for every group, removed or kept. It clears the outline of each compared

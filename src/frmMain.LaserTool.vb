@@ -6,9 +6,6 @@ Imports System.IO
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private om As XmlDocument
-    Private oo As String
-
     Private Sub SelectUnderTheShapeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SelectUnderTheShapeToolStripMenuItem.Click
         If MainApplication.ActiveShape Is Nothing Then
             MsgBox(apitxt(-1908636491), MsgBoxStyle.Exclamation)
@@ -66,7 +63,7 @@ Partial Public Class frmMain
                     MainApplication.ActiveDocument.ReferencePoint = CorelDRAW.cdrReferencePoint.cdrCenter
 
                     showProg(MySelection.Shapes.Count, apitxt(-1908636537))
-                    ov.Value = 0
+                    progressIndicator.Value = 0
                     MyFilteredRange = New CorelDRAW.ShapeRange
                     For Each MyOutline In ToDelShapeRange.Shapes
                         MyOutline.CreateSelection()
@@ -107,7 +104,7 @@ Partial Public Class frmMain
                             Next
                         End If
                         DoneItemCount += 1
-                        ov.Value = DoneItemCount
+                        progressIndicator.Value = DoneItemCount
                     Next
                     'Markierung in der Schnittmenge behalten
                     MyFilteredRange.CreateSelection()
@@ -168,12 +165,12 @@ Stopped:
         Try
             ' The file is reloaded on every click, so values saved by
             ' LaserspeedTextBox2_ValueChanged are picked up.
-            om.Load(oo)
+            settingsXml.Load(settingsPath)
             ' A missing element or a value outside the control's range raises an error. Fields
             ' already set keep their new values, and the rest are skipped.
-            Me.LaserspeedTextBox10.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636653)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
-            Me.LaserspeedTextBox11.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
-            Me.DecimalLineDistanceTextBox1.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636661)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            Me.LaserspeedTextBox10.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(settingsXml.DocumentElement.Item(apitxt(-1908636653)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            Me.LaserspeedTextBox11.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(settingsXml.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            Me.DecimalLineDistanceTextBox1.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(settingsXml.DocumentElement.Item(apitxt(-1908636661)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
@@ -269,10 +266,10 @@ Err_GetTextAngleToolStripMenuItem_Click:
 
     Private Sub SetAllSpeedToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles SetAllSpeedToolStripMenuItem1.Click
         Try
-            om.Load(oo)
-            Me.GraviergeschwindigkeitNumericUpDown.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636653)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
-            Me.SchnittgeschwindigkeitNumericUpDown.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
-            Me.ZeilenabstandNumericUpDown2.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636661)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            settingsXml.Load(settingsPath)
+            Me.GraviergeschwindigkeitNumericUpDown.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(settingsXml.DocumentElement.Item(apitxt(-1908636653)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            Me.SchnittgeschwindigkeitNumericUpDown.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(settingsXml.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            Me.ZeilenabstandNumericUpDown2.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(settingsXml.DocumentElement.Item(apitxt(-1908636661)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
@@ -280,10 +277,10 @@ Err_GetTextAngleToolStripMenuItem_Click:
 
     Private Sub SetAllSpeedToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles SetAllSpeedToolStripMenuItem2.Click
         Try
-            om.Load(oo)
-            Me.LaserspeedTextBox102.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636653)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
-            Me.LaserspeedTextBox112.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
-            Me.DecimalLineDistanceTextBox11.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636661)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            settingsXml.Load(settingsPath)
+            Me.LaserspeedTextBox102.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(settingsXml.DocumentElement.Item(apitxt(-1908636653)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            Me.LaserspeedTextBox112.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(settingsXml.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            Me.DecimalLineDistanceTextBox11.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(settingsXml.DocumentElement.Item(apitxt(-1908636661)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
@@ -291,10 +288,10 @@ Err_GetTextAngleToolStripMenuItem_Click:
 
     Private Sub SetAllSpeedToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles SetAllSpeedToolStripMenuItem3.Click
         Try
-            om.Load(oo)
-            Me.LaserspeedTextBox0111.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            settingsXml.Load(settingsPath)
+            Me.LaserspeedTextBox0111.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(settingsXml.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
             ' Power is stored without units, so it is not converted.
-            Me.LaserpowerNumericUpDown6.Value = FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636614)).InnerText)
+            Me.LaserpowerNumericUpDown6.Value = FromStoredNumber(settingsXml.DocumentElement.Item(apitxt(-1908636614)).InnerText)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
@@ -302,9 +299,9 @@ Err_GetTextAngleToolStripMenuItem_Click:
 
     Private Sub setAllSpeedToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles setAllSpeedToolStripMenuItem4.Click
         Try
-            om.Load(oo)
-            Dim power As String = FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636633)).InnerText)
-            Me.LaserspeedTextBox2.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            settingsXml.Load(settingsPath)
+            Dim power As String = FromStoredNumber(settingsXml.DocumentElement.Item(apitxt(-1908636633)).InnerText)
+            Me.LaserspeedTextBox2.Value = System.Math.Round(MainApplication.ActiveDocument.ToUnits(FromStoredNumber(settingsXml.DocumentElement.Item(apitxt(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
             Me.LaserpowerNumericUpDown7.Value = power
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
@@ -331,10 +328,10 @@ Err_GetTextAngleToolStripMenuItem_Click:
         Try
             ' Changes the unit of the whole active document, not only this conversion.
             MainApplication.ActiveDocument.Unit = CorelDRAW.cdrUnit.cdrMillimeter
-            om.DocumentElement.Item(apitxt(-1908636647)).InnerText = ToStoredNumber(MainApplication.ActiveDocument.ToUnits(Convert.ToDouble(Me.LaserspeedTextBox2.Value), DefaultUnit))
-            om.DocumentElement.Item(apitxt(-1908636633)).InnerText = Me.LaserpowerNumericUpDown7.Value
+            settingsXml.DocumentElement.Item(apitxt(-1908636647)).InnerText = ToStoredNumber(MainApplication.ActiveDocument.ToUnits(Convert.ToDouble(Me.LaserspeedTextBox2.Value), DefaultUnit))
+            settingsXml.DocumentElement.Item(apitxt(-1908636633)).InnerText = Me.LaserpowerNumericUpDown7.Value
             ' Saved on every value change, so each step of the spinner writes the file.
-            om.Save(oo)
+            settingsXml.Save(settingsPath)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try

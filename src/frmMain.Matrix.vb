@@ -5,7 +5,6 @@ Imports CorelDRAW
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private ov As ProgressBar
     Private copyDeleted As Boolean
 
 #Region "LEDMatrix"
@@ -66,10 +65,10 @@ Partial Public Class frmMain
             Dim sixtyDegrees As Double, areaWidth As Double, gridWidth As Double
             Dim areaLeft As Double, areaBottom As Double
 
-            ' Without a custom LED, pi() leaves the LED as the active shape, and it is deleted
+            ' Without a custom LED, MakeModuleTemplate() leaves the LED as the active shape, and it is deleted
             ' once all targets are filled. A custom LED picked by the user is kept.
             If chkCustomLed.Checked = False Then
-                pi()
+                MakeModuleTemplate()
                 ledShape = a.CorelApp.ActiveShape
             Else
                 MsgBox(h.bn(-1908636392), MsgBoxStyle.Information + MsgBoxStyle.SystemModal)
@@ -175,7 +174,7 @@ Partial Public Class frmMain
                 offsetY = (areaHeight - gridHeight) / 2
 
                 showProg(rowCount, h.bn(-1908636537))
-                ov.Value = 0
+                progressIndicator.Value = 0
 
                 If a.yj() = False Then
                     ' When a.yj() is False, only about half the rows are filled. For example, 9
@@ -193,7 +192,7 @@ Partial Public Class frmMain
                             ledCopy = ledShape.Duplicate()
                             ledCopy.SetPositionEx(cdrReferencePoint.cdrCenter, areaLeft + ledWidth / 2 + offsetX + (ledWidth + columnSpacing) * column, areaBottom + offsetY + ledHeight / 2 + (ledHeight + rowSpacing) * row)
                             If chkSampleColor.Checked Then
-                                ph(ledCopy, areaLeft + ledWidth / 2 + offsetX + (ledWidth + columnSpacing) * column, areaBottom + offsetY + ledHeight / 2 + (ledHeight + rowSpacing) * row)
+                                ColourFromShapeUnder(ledCopy, areaLeft + ledWidth / 2 + offsetX + (ledWidth + columnSpacing) * column, areaBottom + offsetY + ledHeight / 2 + (ledHeight + rowSpacing) * row)
                             End If
                             ' copyDeleted is cleared after each placed copy, so it only affects the copy
                             ' just made.
@@ -223,7 +222,7 @@ Partial Public Class frmMain
                                 ledCopy = ledShape.Duplicate()
                                 ledCopy.SetPositionEx(cdrReferencePoint.cdrCenter, areaLeft + rowShift + ledWidth / 2 + offsetX + (ledWidth + columnSpacing) * column, areaBottom + offsetY + ledHeight / 2 + (ledHeight + rowSpacing - rowOverlap) * row)
                                 If chkSampleColor.Checked Then
-                                    ph(ledCopy, areaLeft + rowShift + ledWidth / 2 + offsetX + (ledWidth + columnSpacing) * column, areaBottom + offsetY + ledHeight / 2 + (ledHeight + rowSpacing - rowOverlap) * row)
+                                    ColourFromShapeUnder(ledCopy, areaLeft + rowShift + ledWidth / 2 + offsetX + (ledWidth + columnSpacing) * column, areaBottom + offsetY + ledHeight / 2 + (ledHeight + rowSpacing - rowOverlap) * row)
                                 End If
                                 If angle <> 0 And Not copyDeleted Then
                                     rotatedRange.Add(ledCopy)
@@ -241,7 +240,7 @@ Partial Public Class frmMain
                             End If
                         End If
                     Next
-                    ov.Value = row
+                    progressIndicator.Value = row
                 Next
                 If contourOffset > 0 Then
                     areaShape.Delete()
@@ -278,7 +277,7 @@ Exit_UndoLedMatrix:
     ''' Gives the copy the colour of the topmost filled shape under (x, y) other than itself; with none there the copy is
     ''' deleted and copyDeleted set, so the caller skips it.
     ''' </summary>
-    Private Sub ph(ByVal copy As Shape, ByVal x As Double, ByVal y As Double)
+    Private Sub ColourFromShapeUnder(ByVal copy As Shape, ByVal x As Double, ByVal y As Double)
         Dim under As ShapeRange = a.CorelApp.ActivePage.SelectShapesAtPoint(x, y, False, 0).Shapes
         For i As Integer = under.Count To 1 Step -1
             If under(i) IsNot copy AndAlso under(i).Fill.Type = cdrFillType.cdrUniformFill Then copy.Fill.ApplyUniformFill(under(i).Fill.UniformColor) : Exit Sub

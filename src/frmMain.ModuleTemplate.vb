@@ -2,7 +2,7 @@ Imports CorelDRAW
 
 Partial Public Class frmMain
 
-    Private Sub pi()
+    Private Sub MakeModuleTemplate()
 
         ' All sizes below are used in document units, so the unit is set before any shape is made.
         VG.ActiveDocument.Unit = Active_unit
@@ -466,9 +466,9 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    ''' <summary>The name the fill tool uses for pi(), the module template.</summary>
+    ''' <summary>The name the fill tool uses for MakeModuleTemplate(), the module template.</summary>
     Private Sub PrepareForGeneration()
-        pi()
+        MakeModuleTemplate()
     End Sub
 
 End Class

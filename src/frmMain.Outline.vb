@@ -6,7 +6,7 @@ Imports System.Security.Permissions
 Imports System.Management
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
-    Dim ot, outlineRunning As Boolean
+    Dim closedSubpathMet, outlineRunning As Boolean
     Private Sub btnGenerar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGenerar.Click
         Dim i As Integer
         ' Any COM error jumps to Cleanup, and the checks below use it too. The temporary combined path
@@ -116,7 +116,7 @@ Partial Public Class frmMain
         '
         Dim olPath1 As Shape
         If Not (modFinal.Checked) Then
-            pi()
+            MakeModuleTemplate()
             olPath1 = a.CorelApp.ActiveShape
         Else
             MsgBox(h.bn(-1908636392), MsgBoxStyle.Information + MsgBoxStyle.SystemModal)
@@ -192,7 +192,7 @@ Partial Public Class frmMain
                     Dim aCurve As Curve
                     For Each mysp In shp.Curve.SubPaths
                         If mysp.Closed Then
-                            ot = True
+                            closedSubpathMet = True
                         End If
                         nrr = New NodeRange
                         aCurve = mysp.GetCopy
@@ -214,9 +214,9 @@ Partial Public Class frmMain
                                 End If
                             End If
                         End If
-                        ph(shpr1, nodeDistance, path_size_w, olPath1)
+                        PlaceModulesAlongPath(shpr1, nodeDistance, path_size_w, olPath1)
                         ' The per-subpath copy is only a carrier for the marks and is removed once
-                        ' ph has used it.
+                        ' PlaceModulesAlongPath has used it.
                         shpr1.Delete()
                     Next
                 Else
@@ -230,7 +230,7 @@ Partial Public Class frmMain
                             End If
                         End If
                     End If
-                    ph(shp, nodeDistance, path_size_w, olPath1)
+                    PlaceModulesAlongPath(shp, nodeDistance, path_size_w, olPath1)
                 End If
             End If
             If Not modClosed.Checked Then
@@ -308,7 +308,7 @@ Partial Public Class frmMain
                                             End If
                                         End If
                                     End If
-                                    ph(shpr1, nodeDistance, path_size_w, olPath1)
+                                    PlaceModulesAlongPath(shpr1, nodeDistance, path_size_w, olPath1)
                                     shpr1.Delete()
                                 Next
                             Else
@@ -322,7 +322,7 @@ Partial Public Class frmMain
                                         End If
                                     End If
                                 End If
-                                ph(lpath, nodeDistance, path_size_w, olPath1)
+                                PlaceModulesAlongPath(lpath, nodeDistance, path_size_w, olPath1)
                             End If
                             ' Contour guide paths remain only when modRoute is checked.
                             If Not modRoute.Checked Then
@@ -334,11 +334,11 @@ Partial Public Class frmMain
             End If
             selectedShapes.OrderToBack()
         Next
-        ' In this mode the mark came from pi() and is only a template, so it is deleted after use.
+        ' In this mode the mark came from MakeModuleTemplate() and is only a template, so it is deleted after use.
         If Not (modFinal.Checked) Then
             olPath1.Delete()
         End If
-        ot = False
+        closedSubpathMet = False
         outlineRunning = False
 Cleanup:
         Dim shp2 As ShapeRange

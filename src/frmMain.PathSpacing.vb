@@ -28,7 +28,7 @@ Partial Public Class frmMain
       Dim shapeNodeSelect As New CorelDRAW.ShapeRange
       dblLen = 0 : i = 0
       Call showProg(shapeRang.Shapes.Count, locale.Strings(32))
-      ov.Value = 0
+      progressIndicator.Value = 0
       Erase str
       Dim count As Integer = 0
       For Each shapeModule In shapeRang.Shapes
@@ -52,7 +52,7 @@ Partial Public Class frmMain
                      Exit For
                   End If
                Next
-               ov.Value = i : i += 1
+               progressIndicator.Value = i : i += 1
             Next
          Else
             ' SubPaths needs a curve, so crossings are tested on a converted copy while the
@@ -74,11 +74,11 @@ Partial Public Class frmMain
                      Exit For
                   End If
                Next
-               ov.Value = i : i += 1
+               progressIndicator.Value = i : i += 1
             Next
          End If
       Next
-      ov.Value = 0
+      progressIndicator.Value = 0
       shapeRang.RemoveFromSelection()
       shapeNodeSelect.CreateSelection()
 
@@ -143,7 +143,7 @@ Partial Public Class frmMain
       i = 0
       orderedModules.CreateSelection()
       Call showProg(orderedModules.Shapes.Count, locale.Strings(32))
-      ov.Value = 0
+      progressIndicator.Value = 0
       For j = 1 To orderedModules.Shapes.Count
          With orderedModules.Shapes.Item(j)
             .CreateSelection()
@@ -194,7 +194,7 @@ Partial Public Class frmMain
                End If
             End If
          End With
-         ov.Value = j
+         progressIndicator.Value = j
       Next j
       orderedModules.CreateSelection()
    End Sub

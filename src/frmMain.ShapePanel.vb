@@ -5,15 +5,9 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' bb holds the settings XML, and it is saved to the path in bc.
+    ''' widthScale scales both window widths used in changeForm.
     ''' </summary>
-    Dim bb As XmlDocument
-    Dim bc As String
-    Private prog As System.Windows.Forms.ProgressBar
-    ''' <summary>
-    ''' wi scales both window widths used in changeForm.
-    ''' </summary>
-    Dim wi As Int16 = 3
+    Dim widthScale As Int16 = 3
 #Region "SelectSameName"
 Private Sub SelectSameName(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SameNameToolStripMenuItem.Click
     Dim narrowestID As Long
@@ -35,7 +29,7 @@ Private Sub SelectSameName(ByVal sender As System.Object, ByVal e As System.Even
         Dim objSel As CorelDRAW.Shape = CorelApp.ActivePage.SelectShapesAtPoint(oX, oY, False)
         If objSel.Shapes.Count > 1 Then
             showProg(objSel.Shapes.Count, pt(765))
-            prog.Value = 0
+            progressIndicator.Value = 0
             Dim a As Int16 = 0
             ' Strict "<" keeps the first shape when widths tie. Widths of 1000000 or more are
             ' never chosen, so narrowestID stays 0.
@@ -49,7 +43,7 @@ Private Sub SelectSameName(ByVal sender As System.Object, ByVal e As System.Even
                     narrowestWidth = shapeWidth
                     narrowestID = shapeID
                 End If
-                prog.Value = 1
+                progressIndicator.Value = 1
                 a = a + 1
             Next
             ' The narrowest shape under the click gives the name. Every shape in the stored
@@ -100,7 +94,7 @@ Private Sub SelectSameSize(ByVal sender As System.Object, ByVal e As System.Even
                     narrowestWidth = temp
                     narrowestIndex = ax
                 End If
-                prog.Value = 1
+                progressIndicator.Value = 1
                 a = a + 1
             Next
             ' If no width is below 1000000, narrowestIndex stays 0. Item(0) then raises an error,
@@ -133,11 +127,11 @@ Private Sub chShape1(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' With the document in millimetres, ToUnits reads each entered value as millimetres and
         ' converts it to unitName.
         CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
-        bb.DocumentElement(pt(727)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(1).Value), unitName)))
-        bb.DocumentElement(pt(751)).InnerText = CStr(udUnit(3).Value)
+        settingsXml.DocumentElement(pt(727)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(1).Value), unitName)))
+        settingsXml.DocumentElement(pt(751)).InnerText = CStr(udUnit(3).Value)
         ' Each change is written to the settings file at once, so the file always holds the last
         ' values entered.
-        bb.Save(bc)
+        settingsXml.Save(settingsPath)
     Catch ex As Exception
         MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
     End Try
@@ -147,10 +141,10 @@ End Sub
 Private Sub chShape2(ByVal sender As System.Object, ByVal e As System.EventArgs)
     Try
         CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
-        bb.DocumentElement(pt(720)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(3).Value), unitName)))
-        bb.DocumentElement(pt(729)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(5).Value), unitName)))
-        bb.DocumentElement(pt(727)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(0).Value), unitName)))
-        bb.Save(bc)
+        settingsXml.DocumentElement(pt(720)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(3).Value), unitName)))
+        settingsXml.DocumentElement(pt(729)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(5).Value), unitName)))
+        settingsXml.DocumentElement(pt(727)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(0).Value), unitName)))
+        settingsXml.Save(settingsPath)
     Catch ex As Exception
         MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
     End Try
@@ -160,10 +154,10 @@ End Sub
 Private Sub chShape3(ByVal sender As System.Object, ByVal e As System.EventArgs)
     Try
         CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
-        bb.DocumentElement(pt(720)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(7).Value), unitName)))
-        bb.DocumentElement(pt(729)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(9).Value), unitName)))
-        bb.DocumentElement(pt(727)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(2).Value), unitName)))
-        bb.Save(bc)
+        settingsXml.DocumentElement(pt(720)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(7).Value), unitName)))
+        settingsXml.DocumentElement(pt(729)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(9).Value), unitName)))
+        settingsXml.DocumentElement(pt(727)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(2).Value), unitName)))
+        settingsXml.Save(settingsPath)
     Catch ex As Exception
         MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
     End Try
@@ -173,10 +167,10 @@ End Sub
 Private Sub chShape4(ByVal sender As System.Object, ByVal e As System.EventArgs)
     Try
         CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
-        bb.DocumentElement(pt(720)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(11).Value), unitName)))
-        bb.DocumentElement(pt(729)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(13).Value), unitName)))
-        bb.DocumentElement(pt(727)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(4).Value), unitName)))
-        bb.Save(bc)
+        settingsXml.DocumentElement(pt(720)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(11).Value), unitName)))
+        settingsXml.DocumentElement(pt(729)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(13).Value), unitName)))
+        settingsXml.DocumentElement(pt(727)).InnerText = ToStoredNumber(CStr(CorelApp.ActiveDocument.ToUnits((nud1(4).Value), unitName)))
+        settingsXml.Save(settingsPath)
     Catch ex As Exception
         MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
     End Try
@@ -219,13 +213,13 @@ End Sub
 
 #Region "changeForm"
 Private Sub changeForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnexp.Click
-    ' The window switches only between the two widths scaled by wi. For example, with wi = 2 it
+    ' The window switches only between the two widths scaled by widthScale. For example, with widthScale = 2 it
     ' goes from 808 to 378 and back. Any other width leaves it unchanged.
-    If Me.Width = 404 * wi Then
-        Me.Width = 189 * wi
+    If Me.Width = 404 * widthScale Then
+        Me.Width = 189 * widthScale
         btnexp.Text = pt(781)
-    ElseIf Me.Width = 189 * wi Then
-        Me.Width = 404 * wi
+    ElseIf Me.Width = 189 * widthScale Then
+        Me.Width = 404 * widthScale
         btnexp.Text = pt(754)
     End If
 End Sub
@@ -283,7 +277,7 @@ End Sub
                 CorelApp.Optimization = True
                 Cursor = Cursors.WaitCursor
                 showProg(SpliceSR.Shapes.Count, pt(763))
-                prog.Value = 0
+                progressIndicator.Value = 0
                 SetLayerVis()
                 ' The active shape is the template copied over each marker found in the selection.
                 OrigS = CorelApp.ActiveShape
@@ -314,12 +308,12 @@ End Sub
 
                     DupS.Name = Replace(DupS.Name, emNameD, emNameO)
                     Cnt = Cnt + 1
-                    prog.Value = Cnt
+                    progressIndicator.Value = Cnt
                 Next
                 ' The active shape is the template for every copy, so it is deleted only after the
                 ' loop ends.
                 OrigS.Delete()
-                prog.Value = 0
+                progressIndicator.Value = 0
             End If
         End If
 Exit_zh:

@@ -36,7 +36,7 @@ Partial Public Class frmMain
 
                 showProg(found.Shapes.Count, GetText(-1908637262))
 
-                ov.Value = 0
+                progressIndicator.Value = 0
                 counter = 0
                 Dim processed As New CorelDRAW.ShapeRange
                 Dim fillColor As CorelDRAW.Color
@@ -84,10 +84,10 @@ Partial Public Class frmMain
                     ' given to showProg.
                     counter += 1
 
-                    ov.Value = counter
+                    progressIndicator.Value = counter
                 Next
                 processed.Delete()
-                ov.Value = 0
+                progressIndicator.Value = 0
             End If
         End If
 
@@ -364,7 +364,7 @@ L0:
                     'Gestion des courbes.
                     For Each subPath In shp.Curve.SubPaths
                         If subPath.Closed Then
-                            ot = True
+                            closedSubpathMet = True
                         End If
 
                         Dim cuspNodes As New CorelDRAW.NodeRange
@@ -444,13 +444,13 @@ L1:
 
     Private Sub LoadSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadSettings.Click
         Try
-            om.Load(oo)
+            settingsXml.Load(settingsPath)
             ' Stored values are millimetres. They are converted to UserUnit, the unit the spiral
             ' reads the fields in, and rounded to 3 decimals. A missing file or element shows the
             ' error message and leaves both fields as they were.
             CorelApp.ActiveDocument.Unit = UserUnit
-            nudLedSize.Value = Math.Round(CorelApp.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement(GetText(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
-            nudSpacing.Value = Math.Round(CorelApp.ActiveDocument.ToUnits(FromStoredNumber(om.DocumentElement(GetText(-1908636661)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            nudLedSize.Value = Math.Round(CorelApp.ActiveDocument.ToUnits(FromStoredNumber(settingsXml.DocumentElement(GetText(-1908636647)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
+            nudSpacing.Value = Math.Round(CorelApp.ActiveDocument.ToUnits(FromStoredNumber(settingsXml.DocumentElement(GetText(-1908636661)).InnerText), CorelDRAW.cdrUnit.cdrMillimeter), 3)
 
         Catch ex As System.Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Text)
@@ -466,10 +466,10 @@ L1:
         ' millimetres, which is the unit LoadSettings reads back.
         CorelApp.ActiveDocument.Unit = CorelDRAW.cdrUnit.cdrMillimeter
 
-        om.DocumentElement(GetText(-1908636647)).InnerText = ToStoredNumber(CorelApp.ActiveDocument.ToUnits(nudLedSize.Value, UserUnit))
-        om.DocumentElement(GetText(-1908636661)).InnerText = ToStoredNumber(CorelApp.ActiveDocument.ToUnits(nudSpacing.Value, UserUnit))
+        settingsXml.DocumentElement(GetText(-1908636647)).InnerText = ToStoredNumber(CorelApp.ActiveDocument.ToUnits(nudLedSize.Value, UserUnit))
+        settingsXml.DocumentElement(GetText(-1908636661)).InnerText = ToStoredNumber(CorelApp.ActiveDocument.ToUnits(nudSpacing.Value, UserUnit))
 
-        om.Save(oo)
+        settingsXml.Save(settingsPath)
         Exit Sub
 L0:
         MsgBox(Err.Description, MsgBoxStyle.Exclamation, Text)
@@ -494,16 +494,14 @@ L0:
 
     End Sub
 
-    ''' <summary>The names the spiral fill gives the hidden-string table, the stored-number reader and writer, the module
+    ''' <summary>The names the spiral fill gives the hidden-string table, the module
     ''' template, laying modules along a path and the farthest corner distance.</summary>
     Private Function GetText(ByVal N As Integer) As String
         Return h.bn(N)
     End Function
 
-
-
     Private Sub SetObjectSpiroShape()
-        pi()
+        MakeModuleTemplate()
     End Sub
 
     Private Sub PlaceLedOnSpiroShape(ByVal path As CorelDRAW.Shape, ByVal spacing As Double, ByVal width As Double, ByVal element As CorelDRAW.Shape)

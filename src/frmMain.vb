@@ -735,11 +735,8 @@ Partial Public Class frmMain
         e_Form = settingsXml : dosya_xml = settingsPath
         frmProgress = progressForm : prgBar = progressIndicator
         XMLDOC = settingsXml : XMLFULLPATH = settingsPath
-        ov = progressIndicator
-        om = settingsXml : oo = settingsPath
         doc = settingsXml : config = settingsPath
-        bb = settingsXml : bc = settingsPath : prog = progressIndicator
-        Me.Width = 404 * wi
+        Me.Width = 404 * widthScale
     End Sub
 
     ''' <summary>Each tool button opens its menu below it.</summary>

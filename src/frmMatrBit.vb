@@ -1151,7 +1151,6 @@ OutMy:
         Return yj()
     End Function
 
-
     ''' <summary>The window's hidden strings: a stable key made from the number.</summary>
     Private NotInheritable Class R
         Shared Function GetString(ByVal N As Integer) As String

@@ -696,6 +696,4 @@ Final:
 
     ''' <summary>The working unit's text, set in frmNet_Load.</summary>
     Private lbl_1 As String
-
-
 End Class

@@ -5,7 +5,7 @@ Public Class FillTests
         w.cmbShape.SelectedIndex = shape
         w.txtStdL.Text = size
         w.btnColor.BackColor = System.Drawing.Color.Red
-        w.GetType().GetMethod("pi", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(w, Nothing)
+        w.GetType().GetMethod("MakeModuleTemplate", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(w, Nothing)
     End Sub
 
     <Fact>
