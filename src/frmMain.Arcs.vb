@@ -46,8 +46,8 @@ Partial Public Class frmMain
             Dim dataShape, clipped As Shape
             Dim boxWidth, sizeX, boxX, centerX, boxY As Double
             baseShape.GetBoundingBox(boxX, boxY, boxWidth, boxHeight)
-            spacing = System.Convert.ToDouble(cw.Value)
-            gap = System.Convert.ToDouble(cz.Value)
+            spacing = System.Convert.ToDouble(nudArcSpacing.Value)
+            gap = System.Convert.ToDouble(nudArcGap.Value)
             Dim centerY As Double
             Dim clicked, picked As Boolean
             Dim pickedShapes As Shape
@@ -72,7 +72,7 @@ Partial Public Class frmMain
             pathRange = New ShapeRange
             fillColor = New CorelDRAW.Color
             isFountain = False
-            If Not db.Checked Then
+            If Not chkClickedModule.Checked Then
                 MakeModuleTemplate()
                 dataShape = a.CorelApp.ActiveShape
             Else
@@ -142,8 +142,8 @@ Partial Public Class frmMain
                 deleteData = True
             End If
             'Colorfill of original
-            If db.Checked Then
-                If bd.Checked Then
+            If chkClickedModule.Checked Then
+                If chkColourFromOutline.Checked Then
                     ' The module takes the outline's uniform fill colour. An outline with no
                     ' fill gives its pen colour instead.
                     If (baseShape.Fill.Type = cdrFillType.cdrUniformFill) Then fillColor.CopyAssign(baseShape.Fill.UniformColor)
@@ -152,7 +152,7 @@ Partial Public Class frmMain
             End If
             For Each pathShape In selRange.Shapes
 
-                If bj.Checked Then
+                If chkSplitAtCusps.Checked Then
                     ' Each subpath is copied and broken at its cusp nodes, so modules are laid
                     ' along each smooth run separately. The copy is deleted after use.
                     For Each path In pathShape.Curve.SubPaths
@@ -170,8 +170,8 @@ Partial Public Class frmMain
 
                         cuspNodes.BreakApart()
 
-                        If db.Checked Then
-                            If bd.Checked Then
+                        If chkClickedModule.Checked Then
+                            If chkColourFromOutline.Checked Then
                                 If Not isFountain Then
                                     dataShape.Fill.ApplyUniformFill(fillColor)
                                 Else
@@ -186,8 +186,8 @@ Partial Public Class frmMain
                         tempCurve.Delete()
                     Next
                 Else
-                    If db.Checked Then
-                        If bd.Checked Then
+                    If chkClickedModule.Checked Then
+                        If chkColourFromOutline.Checked Then
                             If Not isFountain Then
                                 dataShape.Fill.ApplyUniformFill(fillColor)
                             Else
@@ -199,8 +199,8 @@ Partial Public Class frmMain
                     PlaceModulesAlongPath(pathShape, spacing, dataWidth, dataShape)
                 End If
             Next
-            ' Unless be is checked, the guide arcs are removed once the modules are placed.
-            If Not be.Checked Then pathRange.Delete()
+            ' Unless chkKeepArcs is checked, the guide arcs are removed once the modules are placed.
+            If Not chkKeepArcs.Checked Then pathRange.Delete()
             If deleteData Then dataShape.Delete()
             arcsRunning = False
         End If
@@ -288,7 +288,7 @@ StopError:
                     found.RemoveFromSelection()
                     hits.CreateSelection()
                     lineShape.Delete()
-                    If bd.Checked Then
+                    If chkColourFromOutline.Checked Then
                         ' Crossed modules take the line's outline colour.
                         hits.Shapes.All.ApplyUniformFill(lineColor)
                     End If
@@ -315,13 +315,13 @@ StopError:
         a.CorelApp.Windows.Refresh()
     End Sub
 
-    Private Sub ArcsSpacing_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cw.ValueChanged, cz.ValueChanged
+    Private Sub ArcsSpacing_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudArcSpacing.ValueChanged, nudArcGap.ValueChanged
         Try
             a.CorelApp.ActiveDocument.Unit = cdrUnit.cdrMillimeter
             ' ToUnits converts from the unit a.UserUnit into the document unit, millimetres here, so
             ' the file always holds millimetres; for example 0.5 in becomes 12.7.
-            settingsXml.DocumentElement.Item(h.bn(-1908636647)).InnerText = ToStoredNumber(CStr(a.CorelApp.ActiveDocument.ToUnits(System.Convert.ToDouble(cw.Value), a.UserUnit)))
-            settingsXml.DocumentElement.Item(h.bn(-1908636661)).InnerText = ToStoredNumber(CStr(a.CorelApp.ActiveDocument.ToUnits(System.Convert.ToDouble(cz.Value), a.UserUnit)))
+            settingsXml.DocumentElement.Item(h.bn(-1908636647)).InnerText = ToStoredNumber(CStr(a.CorelApp.ActiveDocument.ToUnits(System.Convert.ToDouble(nudArcSpacing.Value), a.UserUnit)))
+            settingsXml.DocumentElement.Item(h.bn(-1908636661)).InnerText = ToStoredNumber(CStr(a.CorelApp.ActiveDocument.ToUnits(System.Convert.ToDouble(nudArcGap.Value), a.UserUnit)))
             settingsXml.Save(settingsPath)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)

@@ -2682,8 +2682,8 @@ Partial Class frmMain
         Me.lblStdL = New System.Windows.Forms.Label
         Me.txtStdL = New System.Windows.Forms.TextBox
         Me.btnColor = New System.Windows.Forms.Button
-        Me.ch3 = New System.Windows.Forms.CheckBox
-        Me.ch4 = New System.Windows.Forms.CheckBox
+        Me.chkDots = New System.Windows.Forms.CheckBox
+        Me.chkTurn90 = New System.Windows.Forms.CheckBox
         Me.cmbThk = New System.Windows.Forms.ComboBox
         Me.cmbPosition = New System.Windows.Forms.ComboBox
         Me.txtRepeat = New System.Windows.Forms.TextBox
@@ -2696,8 +2696,8 @@ Partial Class frmMain
         Me.grbModule.Controls.Add(Me.lblStdL)
         Me.grbModule.Controls.Add(Me.txtStdL)
         Me.grbModule.Controls.Add(Me.btnColor)
-        Me.grbModule.Controls.Add(Me.ch3)
-        Me.grbModule.Controls.Add(Me.ch4)
+        Me.grbModule.Controls.Add(Me.chkDots)
+        Me.grbModule.Controls.Add(Me.chkTurn90)
         Me.grbModule.Controls.Add(Me.cmbThk)
         Me.grbModule.Controls.Add(Me.cmbPosition)
         Me.grbModule.Controls.Add(Me.txtRepeat)
@@ -2745,22 +2745,22 @@ Partial Class frmMain
         Me.btnColor.Size = New System.Drawing.Size(84, 23)
         Me.btnColor.BackColor = System.Drawing.Color.Red
         '
-        'ch3
+        'chkDots
         '
-        Me.ch3.Location = New System.Drawing.Point(6, 70)
-        Me.ch3.Name = "ch3"
-        Me.ch3.Size = New System.Drawing.Size(80, 17)
-        Me.ch3.Text = "Dots"
-        Me.ch3.Checked = True
-        Me.ch3.UseVisualStyleBackColor = True
+        Me.chkDots.Location = New System.Drawing.Point(6, 70)
+        Me.chkDots.Name = "chkDots"
+        Me.chkDots.Size = New System.Drawing.Size(80, 17)
+        Me.chkDots.Text = "Dots"
+        Me.chkDots.Checked = True
+        Me.chkDots.UseVisualStyleBackColor = True
         '
-        'ch4
+        'chkTurn90
         '
-        Me.ch4.Location = New System.Drawing.Point(90, 70)
-        Me.ch4.Name = "ch4"
-        Me.ch4.Size = New System.Drawing.Size(90, 17)
-        Me.ch4.Text = "Turn 90°"
-        Me.ch4.UseVisualStyleBackColor = True
+        Me.chkTurn90.Location = New System.Drawing.Point(90, 70)
+        Me.chkTurn90.Name = "chkTurn90"
+        Me.chkTurn90.Size = New System.Drawing.Size(90, 17)
+        Me.chkTurn90.Text = "Turn 90°"
+        Me.chkTurn90.UseVisualStyleBackColor = True
         '
         'cmbThk
         '
@@ -5652,34 +5652,34 @@ Partial Class frmMain
         Me.grbSpiral.PerformLayout()
         Me.grbArcs = New System.Windows.Forms.GroupBox
         Me.lblArcSpacing = New System.Windows.Forms.Label
-        Me.cw = New System.Windows.Forms.NumericUpDown
+        Me.nudArcSpacing = New System.Windows.Forms.NumericUpDown
         Me.lblArcGap = New System.Windows.Forms.Label
-        Me.cz = New System.Windows.Forms.NumericUpDown
+        Me.nudArcGap = New System.Windows.Forms.NumericUpDown
         Me.chkRotationCenter = New System.Windows.Forms.CheckBox
-        Me.db = New System.Windows.Forms.CheckBox
-        Me.bd = New System.Windows.Forms.CheckBox
-        Me.bj = New System.Windows.Forms.CheckBox
+        Me.chkClickedModule = New System.Windows.Forms.CheckBox
+        Me.chkColourFromOutline = New System.Windows.Forms.CheckBox
+        Me.chkSplitAtCusps = New System.Windows.Forms.CheckBox
         Me.chkNoOutline = New System.Windows.Forms.CheckBox
-        Me.be = New System.Windows.Forms.CheckBox
+        Me.chkKeepArcs = New System.Windows.Forms.CheckBox
         Me.btnArcsUndo = New System.Windows.Forms.Button
         Me.ArcsStyleToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.SelectUnderTheOutlineToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        CType(Me.cw, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.cz, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudArcSpacing, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudArcGap, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.grbArcs.SuspendLayout()
         '
         'grbArcs
         '
         Me.grbArcs.Controls.Add(Me.lblArcSpacing)
-        Me.grbArcs.Controls.Add(Me.cw)
+        Me.grbArcs.Controls.Add(Me.nudArcSpacing)
         Me.grbArcs.Controls.Add(Me.lblArcGap)
-        Me.grbArcs.Controls.Add(Me.cz)
+        Me.grbArcs.Controls.Add(Me.nudArcGap)
         Me.grbArcs.Controls.Add(Me.chkRotationCenter)
-        Me.grbArcs.Controls.Add(Me.db)
-        Me.grbArcs.Controls.Add(Me.bd)
-        Me.grbArcs.Controls.Add(Me.bj)
+        Me.grbArcs.Controls.Add(Me.chkClickedModule)
+        Me.grbArcs.Controls.Add(Me.chkColourFromOutline)
+        Me.grbArcs.Controls.Add(Me.chkSplitAtCusps)
         Me.grbArcs.Controls.Add(Me.chkNoOutline)
-        Me.grbArcs.Controls.Add(Me.be)
+        Me.grbArcs.Controls.Add(Me.chkKeepArcs)
         Me.grbArcs.Controls.Add(Me.btnArcsUndo)
         Me.grbArcs.Name = "grbArcs"
         Me.grbArcs.Size = New System.Drawing.Size(270, 145)
@@ -5693,13 +5693,13 @@ Partial Class frmMain
         Me.lblArcSpacing.Size = New System.Drawing.Size(60, 13)
         Me.lblArcSpacing.Text = "Spacing"
         '
-        'cw
+        'nudArcSpacing
         '
-        Me.cw.Location = New System.Drawing.Point(70, 19)
-        Me.cw.Name = "cw"
-        Me.cw.Size = New System.Drawing.Size(60, 20)
-        Me.cw.DecimalPlaces = 3
-        Me.cw.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        Me.nudArcSpacing.Location = New System.Drawing.Point(70, 19)
+        Me.nudArcSpacing.Name = "nudArcSpacing"
+        Me.nudArcSpacing.Size = New System.Drawing.Size(60, 20)
+        Me.nudArcSpacing.DecimalPlaces = 3
+        Me.nudArcSpacing.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
         '
         'lblArcGap
         '
@@ -5708,13 +5708,13 @@ Partial Class frmMain
         Me.lblArcGap.Size = New System.Drawing.Size(60, 13)
         Me.lblArcGap.Text = "Arc gap"
         '
-        'cz
+        'nudArcGap
         '
-        Me.cz.Location = New System.Drawing.Point(200, 19)
-        Me.cz.Name = "cz"
-        Me.cz.Size = New System.Drawing.Size(60, 20)
-        Me.cz.DecimalPlaces = 3
-        Me.cz.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        Me.nudArcGap.Location = New System.Drawing.Point(200, 19)
+        Me.nudArcGap.Name = "nudArcGap"
+        Me.nudArcGap.Size = New System.Drawing.Size(60, 20)
+        Me.nudArcGap.DecimalPlaces = 3
+        Me.nudArcGap.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
         '
         'chkRotationCenter
         '
@@ -5724,29 +5724,29 @@ Partial Class frmMain
         Me.chkRotationCenter.Text = "Rotation centre"
         Me.chkRotationCenter.UseVisualStyleBackColor = True
         '
-        'db
+        'chkClickedModule
         '
-        Me.db.Location = New System.Drawing.Point(136, 45)
-        Me.db.Name = "db"
-        Me.db.Size = New System.Drawing.Size(125, 17)
-        Me.db.Text = "Clicked module"
-        Me.db.UseVisualStyleBackColor = True
+        Me.chkClickedModule.Location = New System.Drawing.Point(136, 45)
+        Me.chkClickedModule.Name = "chkClickedModule"
+        Me.chkClickedModule.Size = New System.Drawing.Size(125, 17)
+        Me.chkClickedModule.Text = "Clicked module"
+        Me.chkClickedModule.UseVisualStyleBackColor = True
         '
-        'bd
+        'chkColourFromOutline
         '
-        Me.bd.Location = New System.Drawing.Point(6, 66)
-        Me.bd.Name = "bd"
-        Me.bd.Size = New System.Drawing.Size(125, 17)
-        Me.bd.Text = "Colour from outline"
-        Me.bd.UseVisualStyleBackColor = True
+        Me.chkColourFromOutline.Location = New System.Drawing.Point(6, 66)
+        Me.chkColourFromOutline.Name = "chkColourFromOutline"
+        Me.chkColourFromOutline.Size = New System.Drawing.Size(125, 17)
+        Me.chkColourFromOutline.Text = "Colour from outline"
+        Me.chkColourFromOutline.UseVisualStyleBackColor = True
         '
-        'bj
+        'chkSplitAtCusps
         '
-        Me.bj.Location = New System.Drawing.Point(136, 66)
-        Me.bj.Name = "bj"
-        Me.bj.Size = New System.Drawing.Size(125, 17)
-        Me.bj.Text = "Split at cusps"
-        Me.bj.UseVisualStyleBackColor = True
+        Me.chkSplitAtCusps.Location = New System.Drawing.Point(136, 66)
+        Me.chkSplitAtCusps.Name = "chkSplitAtCusps"
+        Me.chkSplitAtCusps.Size = New System.Drawing.Size(125, 17)
+        Me.chkSplitAtCusps.Text = "Split at cusps"
+        Me.chkSplitAtCusps.UseVisualStyleBackColor = True
         '
         'chkNoOutline
         '
@@ -5756,13 +5756,13 @@ Partial Class frmMain
         Me.chkNoOutline.Text = "Leave outline out"
         Me.chkNoOutline.UseVisualStyleBackColor = True
         '
-        'be
+        'chkKeepArcs
         '
-        Me.be.Location = New System.Drawing.Point(136, 87)
-        Me.be.Name = "be"
-        Me.be.Size = New System.Drawing.Size(125, 17)
-        Me.be.Text = "Keep arcs"
-        Me.be.UseVisualStyleBackColor = True
+        Me.chkKeepArcs.Location = New System.Drawing.Point(136, 87)
+        Me.chkKeepArcs.Name = "chkKeepArcs"
+        Me.chkKeepArcs.Size = New System.Drawing.Size(125, 17)
+        Me.chkKeepArcs.Text = "Keep arcs"
+        Me.chkKeepArcs.UseVisualStyleBackColor = True
         '
         'btnArcsUndo
         '
@@ -5786,8 +5786,8 @@ Partial Class frmMain
         Me.SelectUnderTheOutlineToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
         Me.SelectUnderTheOutlineToolStripMenuItem.Text = "Select under the outline"
         Me.pnlTools.Controls.Add(Me.grbArcs)
-        CType(Me.cw, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.cz, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudArcSpacing, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudArcGap, System.ComponentModel.ISupportInitialize).EndInit()
         Me.grbArcs.ResumeLayout(False)
         Me.grbArcs.PerformLayout()
         '

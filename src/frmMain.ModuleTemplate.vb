@@ -133,7 +133,7 @@ Partial Public Class frmMain
             gl_rec.ConvertToCurves()
             Dim P_h As Single = VG.ActiveDocument.ToUnits(htt, cdrUnit.cdrMillimeter)
 
-            If ch3.Checked Then
+            If chkDots.Checked Then
                 ' A single dot goes at the centre of the rectangle; for 120 x 40 that is (60, 20).
                 LED_CIRCLE = VG.ActiveLayer.CreateEllipse2(cd_w / 2, cd_l / 2, P_h / 2, 0, 90, 90)
                 env_col = btnColor.BackColor
@@ -149,8 +149,8 @@ Partial Public Class frmMain
                 Restd_GP = VG.ActiveSelection.Group
                 Restd_GP.Name = "+Rd:" & cmbShape.Text & ":" & txtStdL.Text & ":" & T_par & ":" & repeat & ":" & position_on_sheet
 
-                ' When ch4 is ticked, the whole current selection is rotated by 90 degrees.
-                If ch4.Checked Then
+                ' When chkTurn90 is ticked, the whole current selection is rotated by 90 degrees.
+                If chkTurn90.Checked Then
                     VG.ActiveSelection.Rotate(90)
                 End If
             Else
@@ -158,7 +158,7 @@ Partial Public Class frmMain
                 ' Without dots, the rectangle alone takes the name and any rotation.
                 ReSTDL = gl_rec
                 ReSTDL.Name = "+Rd:" & cmbShape.Text & ":" & txtStdL.Text & ":" & T_par & ":" & repeat & ":" & position_on_sheet
-                If ch4.Checked Then
+                If chkTurn90.Checked Then
                     gl_rec.Rotate(90)
                 End If
             End If
@@ -179,7 +179,7 @@ Partial Public Class frmMain
             gl_rec.ConvertToCurves()
             Dim P_h As Single = VG.ActiveDocument.ToUnits(htt, cdrUnit.cdrMillimeter)
 
-            If ch3.Checked Then
+            If chkDots.Checked Then
                 ' There are two dots, each inset half the length from a short end, on the centre
                 ' line; for 120 x 40 they sit at (20, 20) and (100, 20).
                 LED_CIRCLE_S = VG.ActiveLayer.CreateEllipse2(cd_l / 2, cd_l / 2, P_h / 2, 0, 90, 90)
@@ -202,14 +202,14 @@ Partial Public Class frmMain
                 Restd_GP = VG.ActiveSelection.Group
                 Restd_GP.Name = "+Rd:" & cmbShape.Text & ":" & txtStdL.Text & ":" & T_par & ":" & repeat & ":" & position_on_sheet
 
-                If ch4.Checked Then
+                If chkTurn90.Checked Then
                     VG.ActiveSelection.Rotate(90)
                 End If
             Else
                 Dim ReSTDL As CorelDRAW.Shape
                 ReSTDL = gl_rec
                 ReSTDL.Name = "+Rd:" & cmbShape.Text & ":" & txtStdL.Text & ":" & T_par & ":" & repeat & ":" & position_on_sheet
-                If ch4.Checked Then
+                If chkTurn90.Checked Then
                     gl_rec.Rotate(90)
                 End If
             End If
@@ -232,7 +232,7 @@ Partial Public Class frmMain
             gl_rec.ConvertToCurves()
             Dim P_h As Single = VG.ActiveDocument.ToUnits(htt, cdrUnit.cdrMillimeter)
 
-            If ch3.Checked Then
+            If chkDots.Checked Then
                 LED_CIRCLE_S = VG.ActiveLayer.CreateEllipse2(cd_l / 2, cd_l / 2, P_h / 2, 0, 90, 90)
                 env_col = btnColor.BackColor
                 LED_CIRCLE_S.Fill.UniformColor.RGBAssign(env_col.R, env_col.G, env_col.B)
@@ -261,14 +261,14 @@ Partial Public Class frmMain
                 Restd_GP = VG.ActiveSelection.Group
                 Restd_GP.Name = "+Rd:" & cmbShape.Text & ":" & txtStdL.Text & ":" & T_par & ":" & repeat & ":" & position_on_sheet
 
-                If ch4.Checked Then
+                If chkTurn90.Checked Then
                     VG.ActiveSelection.Rotate(90)
                 End If
             Else
                 Dim ReSTDL As CorelDRAW.Shape
                 ReSTDL = gl_rec
                 ReSTDL.Name = "+Rd:" & cmbShape.Text & ":" & txtStdL.Text & ":" & T_par & ":" & repeat & ":" & position_on_sheet
-                If ch4.Checked Then
+                If chkTurn90.Checked Then
                     gl_rec.Rotate(90)
                 End If
             End If
@@ -288,7 +288,7 @@ Partial Public Class frmMain
             gl_rec2.ConvertToCurves()
             dotSize = VG.ActiveDocument.ToUnits(htt, cdrUnit.cdrMillimeter)
 
-            If ch3.Checked Then
+            If chkDots.Checked Then
 
                 ' This copy is scaled to half size about its centre, and its four nodes mark where
                 ' the corner dots go. It is deleted once the dots exist.
@@ -327,14 +327,14 @@ Partial Public Class frmMain
                 Restd_GP = VG.ActiveSelection.Group
                 Restd_GP.Name = "+Rd:" & cmbShape.Text & ":" & txtStdL.Text & ":" & T_par & ":" & repeat & ":" & position_on_sheet
 
-                If ch4.Checked Then
+                If chkTurn90.Checked Then
                     VG.ActiveSelection.Rotate(90)
                 End If
             Else
                 Dim ReSTDL As CorelDRAW.Shape
                 ReSTDL = gl_rec2
                 ReSTDL.Name = "+Rd:" & cmbShape.Text & ":" & txtStdL.Text & ":" & T_par & ":" & repeat & ":" & position_on_sheet
-                If ch4.Checked Then
+                If chkTurn90.Checked Then
                     gl_rec2.Rotate(90)
                 End If
             End If
@@ -355,7 +355,7 @@ Partial Public Class frmMain
 
             dotSize = VG.ActiveDocument.ToUnits(htt, cdrUnit.cdrMillimeter)
 
-            If ch3.Checked Then
+            If chkDots.Checked Then
 
                 pltop4r = VG.ActiveShape.Duplicate(0, 0)
                 VG.ActiveDocument.ReferencePoint = cdrReferencePoint.cdrCenter
@@ -394,14 +394,14 @@ Partial Public Class frmMain
                 Restd_GP = VG.ActiveSelection.Group
                 Restd_GP.Name = "+Rd:" & cmbShape.Text & ":" & txtStdL.Text & ":" & T_par & ":" & repeat & ":" & position_on_sheet
 
-                If ch4.Checked Then
+                If chkTurn90.Checked Then
                     VG.ActiveSelection.Rotate(90)
                 End If
             Else
                 Dim ReSTDL As CorelDRAW.Shape
                 ReSTDL = gl_rec4r
                 ReSTDL.Name = "+Rd:" & cmbShape.Text & ":" & txtStdL.Text & ":" & T_par & ":" & repeat & ":" & position_on_sheet
-                If ch4.Checked Then
+                If chkTurn90.Checked Then
                     gl_rec4r.Rotate(90)
                 End If
             End If
@@ -422,7 +422,7 @@ Partial Public Class frmMain
             gl_rec3.ConvertToCurves()
             dotSize = VG.ActiveDocument.ToUnits(htt, cdrUnit.cdrMillimeter)
 
-            If ch3.Checked Then
+            If chkDots.Checked Then
 
 
                 led_circle3 = VG.ActiveLayer.CreateEllipse2(hdt3 / 2, hdt3 / 2, dotSize / 2, 0, 90, 90)
@@ -450,14 +450,14 @@ Partial Public Class frmMain
                 Restd_GP = VG.ActiveSelection.Group
                 Restd_GP.Name = "+Rd:" & cmbShape.Text & ":" & txtStdL.Text & ":" & T_par & ":" & repeat & ":" & position_on_sheet
 
-                If ch4.Checked Then
+                If chkTurn90.Checked Then
                     VG.ActiveSelection.Rotate(90)
                 End If
             Else
                 Dim ReSTDL As CorelDRAW.Shape
                 ReSTDL = gl_rec3
                 ReSTDL.Name = "+Rd:" & cmbShape.Text & ":" & txtStdL.Text & ":" & T_par & ":" & repeat & ":" & position_on_sheet
-                If ch4.Checked Then
+                If chkTurn90.Checked Then
                     gl_rec3.Rotate(90)
                 End If
             End If

@@ -270,15 +270,15 @@ Partial Public Class frmMain
     Friend WithEvents SpirographeShapeCtl As System.Windows.Forms.Button
     Friend WithEvents grbArcs As System.Windows.Forms.GroupBox
     Friend WithEvents lblArcSpacing As System.Windows.Forms.Label
-    Friend WithEvents cw As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudArcSpacing As System.Windows.Forms.NumericUpDown
     Friend WithEvents lblArcGap As System.Windows.Forms.Label
-    Friend WithEvents cz As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudArcGap As System.Windows.Forms.NumericUpDown
     Friend WithEvents chkRotationCenter As System.Windows.Forms.CheckBox
-    Friend WithEvents db As System.Windows.Forms.CheckBox
-    Friend WithEvents bd As System.Windows.Forms.CheckBox
-    Friend WithEvents bj As System.Windows.Forms.CheckBox
+    Friend WithEvents chkClickedModule As System.Windows.Forms.CheckBox
+    Friend WithEvents chkColourFromOutline As System.Windows.Forms.CheckBox
+    Friend WithEvents chkSplitAtCusps As System.Windows.Forms.CheckBox
     Friend WithEvents chkNoOutline As System.Windows.Forms.CheckBox
-    Friend WithEvents be As System.Windows.Forms.CheckBox
+    Friend WithEvents chkKeepArcs As System.Windows.Forms.CheckBox
     Friend WithEvents btnArcsUndo As System.Windows.Forms.Button
     Friend WithEvents grbMatrix As System.Windows.Forms.GroupBox
     Friend WithEvents chkCustomLed As System.Windows.Forms.CheckBox
@@ -411,8 +411,8 @@ Partial Public Class frmMain
     Friend WithEvents cmbShape As System.Windows.Forms.ComboBox
     Friend WithEvents txtStdL As System.Windows.Forms.TextBox
     Friend WithEvents btnColor As System.Windows.Forms.Button
-    Friend WithEvents ch3 As System.Windows.Forms.CheckBox
-    Friend WithEvents ch4 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkDots As System.Windows.Forms.CheckBox
+    Friend WithEvents chkTurn90 As System.Windows.Forms.CheckBox
     Friend WithEvents cmbThk As System.Windows.Forms.ComboBox
     Friend WithEvents cmbPosition As System.Windows.Forms.ComboBox
     Friend WithEvents txtRepeat As System.Windows.Forms.TextBox

@@ -1122,7 +1122,7 @@ OutMy:
     End Sub
 
     Private Sub Timer2_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer2.Tick
-        If GetAsyncKeyState(1) <> 0 Then
+        If GetAsyncKeyState(Keys.LButton) <> 0 Then
             Timer1.Stop()
         End If
     End Sub

@@ -11,7 +11,7 @@ Public Class ArcsTests
     Private Shared Sub ShippedSettings(ByVal w As frmMain)
         Ui.Do(Sub()
                   a.UserUnit = cdrUnit.cdrMillimeter
-                  w.cw.Value = 20 : w.cz.Value = 0.08D
+                  w.nudArcSpacing.Value = 20 : w.nudArcGap.Value = 0.08D
               End Sub)
     End Sub
 
@@ -23,8 +23,8 @@ Public Class ArcsTests
         ' square, out to the corners at 70.7; the outline gets modules too.
         Ui.Do(Sub()
                   w.cmbShape.SelectedIndex = 0 : w.txtStdL.Text = "3"
-                  w.chkRotationCenter.Checked = False : w.db.Checked = False : w.chkNoOutline.Checked = False : w.be.Checked = False : w.bj.Checked = False
-                  w.cw.Value = 2 : w.cz.Value = 2
+                  w.chkRotationCenter.Checked = False : w.chkClickedModule.Checked = False : w.chkNoOutline.Checked = False : w.chkKeepArcs.Checked = False : w.chkSplitAtCusps.Checked = False
+                  w.nudArcSpacing.Value = 2 : w.nudArcGap.Value = 2
                   a.CorelApp.ActiveLayer.CreateRectangle2(0, 0, 100, 100)
                   ShapePanelTests.Click(50, 50)
                   w.ArcsStyleToolStripMenuItem.PerformClick()
@@ -61,14 +61,14 @@ Public Class ArcsTests
         ' The line runs from (0, 0) to (40, 20): it crosses the modules at (10, 5) and (30, 15) and
         ' passes above the one at (30, 5), which lies inside its box.
         Ui.Do(Sub()
-                  w.bd.Checked = True
+                  w.chkColourFromOutline.Checked = True
                   crossed.Add(a.CorelApp.ActiveLayer.CreateEllipse2(10, 5, 1.5))
                   crossed.Add(a.CorelApp.ActiveLayer.CreateEllipse2(30, 15, 1.5))
                   other = a.CorelApp.ActiveLayer.CreateEllipse2(30, 5, 1.5)
                   Dim line = a.CorelApp.ActiveLayer.CreateLineSegment(0, 0, 40, 20)
                   line.Outline.Color.RGBAssign(255, 0, 0)
                   w.SelectUnderTheOutlineToolStripMenuItem.PerformClick()
-                  w.bd.Checked = False
+                  w.chkColourFromOutline.Checked = False
               End Sub)
         Assert.Equal(crossed.Select(Function(s) s.StaticID).OrderBy(Function(i) i), a.CorelApp.ActiveSelectionRange.Shapes.Cast(Of CorelDRAW.Shape).Select(Function(s) s.StaticID).OrderBy(Function(i) i))
         Assert.All(crossed, Sub(s) Assert.Equal({255, 0, 0}, {s.Fill.UniformColor.RGBRed, s.Fill.UniformColor.RGBGreen, s.Fill.UniformColor.RGBBlue}))
@@ -85,7 +85,7 @@ Public Class ArcsTests
         Try
             Ui.Do(Sub()
                       a.UserUnit = cdrUnit.cdrInch
-                      w.cw.Value = 0.5D : w.cz.Value = 0.25D
+                      w.nudArcSpacing.Value = 0.5D : w.nudArcGap.Value = 0.25D
                   End Sub)
             Dim x As New XmlDocument
             x.Load(file)

@@ -20,7 +20,7 @@ Public Class FillTests
                   Assert.Equal(10, round.SizeWidth, 3)
                   Assert.Equal(0, round.CenterX, 3)
                   Assert.Equal(cdrOutlineType.cdrNoOutline, round.Outline.Type)
-                  w.ch3.Checked = True
+                  w.chkDots.Checked = True
                   Template(w, 2, "120 x 40")
                   Dim two = a.CorelApp.ActiveShape
                   Assert.Equal(cdrShapeType.cdrGroupShape, two.Type)
@@ -36,7 +36,7 @@ Public Class FillTests
                       Assert.Equal(shape, more.Count)
                       Assert.All(more, Sub(s) Assert.Equal(3, s.SizeWidth, 3))
                   Next
-                  w.ch3.Checked = False
+                  w.chkDots.Checked = False
               End Sub)
     End Sub
 
